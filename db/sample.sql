@@ -1,0 +1,1 @@
+-- A small school to try every screen with.

@@ -1,0 +1,1 @@
+-- Tables the program reads and writes; column names are those of the record properties.
