@@ -133,8 +133,13 @@ Namespace AdvanceSoftware.ExcelCreator.Xls
             CurrentSheet.DeleteColumn(col + 1, count)
         End Sub
 
+        ''' <summary>"B3" or a block "A3:J3"; as in Excel, a block may name its corners in any
+        ''' order ("A4:C3" is A3:C4).</summary>
         Public Function Cell(ByVal address As String) As XlsCell
-            Return New XlsCell(CurrentSheet.Cells(address))
+            Dim parts = address.Split(":"c)
+            Dim a As New ExcelCellAddress(parts(0))
+            Dim b As New ExcelCellAddress(parts(parts.Length - 1))
+            Return New XlsCell(CurrentSheet.Cells(Math.Min(a.Row, b.Row), Math.Min(a.Column, b.Column), Math.Max(a.Row, b.Row), Math.Max(a.Column, b.Column)))
         End Function
 
     End Class
