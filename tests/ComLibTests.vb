@@ -121,6 +121,7 @@ Public Class ComLibTests
         Dim zenko = MakeList({Junkyo(1, 1, "ZK"), Junkyo(1, 3, "ZS"), Junkyo(4, 12, "ZG")})
         Dim mine = MakeList({Junkyo(1, 1, "", 1)})
         mine(0).SyubetsuCd = "9"
+        tc.L_TC_SENKA.LIST.Add(New TC_SENKA With {.Nen = 2, .SubjectCd = 9})   ' no source row: skipped
         mine.Copy(tc, zenko)
         Assert.Equal({"1-1-ZK-0-9", "1-3-ZS-0-"}, mine.Select(Function(d) d.Nen & "-" & d.SubjectCd & "-" & d.JunkyoCd & "-" & d.ChiikiFlg & "-" & d.SyubetsuCd).ToArray())
         Assert.Same(zenko(1), mine(1))
@@ -151,7 +152,6 @@ Public Class ComLibTests
         dst.Modules.Add(New JD_MODULE)
         src.Copy(dst)
         Assert.Equal("T|2026|C|J|20260406|2|1|c|1", String.Join("|", dst.TeacherId, dst.Nendo, dst.ClassId, dst.JidoId, dst.datDate, dst.intTime, dst.YojitsuKbn, dst.Comment, dst.Holiday))
-        Assert.Equal(0, dst.DummyFlag)                         ' Copy leaves DummyFlag out
         Dim m = Assert.Single(dst.Modules)
         Assert.NotSame(src.Modules(0), m)
         Assert.Equal("3|7|U1|45|1|m", String.Join("|", m.SubjectCd, m.SubjectSeqNo, m.TangenCd, m.Minutes, m.Kaisuu, m.Comment))

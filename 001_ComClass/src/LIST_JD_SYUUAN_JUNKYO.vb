@@ -237,6 +237,10 @@ Public Class LIST_JD_SYUUAN_JUNKYO
 
             '科目が存在しない場合は追加
             Dim Z_JD_SYUUAN_JUNKYO_DAT As JD_SYUUAN_JUNKYO = Z_JD_SYUUAN_JUNKYO.Pickup(T_TC_SENKA.Nen, T_TC_SENKA.SubjectCd)
+            ' A subject the source list has no row for is left as it is.
+            If Z_JD_SYUUAN_JUNKYO_DAT Is Nothing Then
+                Continue For
+            End If
             If MyDat IsNot Nothing Then
                 MyDat.JunkyoCd = Z_JD_SYUUAN_JUNKYO_DAT.JunkyoCd
                 ' An existing blank row takes only the JunkyoCd and loses its ChiikiFlg.
