@@ -35,6 +35,11 @@ Namespace ComSys
         Public Property Gaki As Integer = -1
         Public Property NmGaki As String = String.Empty
         Public Property NmGakiOmit1 As String = String.Empty
+
+        ''' <summary>A term written as a cell value or list item shows as its name.</summary>
+        Public Overrides Function ToString() As String
+            Return NmGaki
+        End Function
     End Class
 
     Public Class LIST_SY_GAKI
