@@ -1,10 +1,43 @@
 -- A small school to try every screen with.
 
+-- h-lib: teacher T001 in school year 2026 (three terms), the term names, classes, activity
+-- names, a function switch, the subjects taught and some weekly-plan reference codes.
+INSERT INTO M_TC_INFO (TeacherId, Nendo, Gakisei, StartMonth1, EndMonth1, StartMonth2, EndMonth2, StartMonth3, EndMonth3)
+VALUES ('T001', 2026, 0, 4, 8, 9, 12, 1, 3);
+
+INSERT INTO M_SY_GAKI (Gakisei, Gaki, NmGaki, NmGakiOmit1) VALUES
+    (0, 1, '1学期', '1'), (0, 2, '2学期', '2'), (0, 3, '3学期', '3'), (0, 9, '学年', '年'),
+    (1, 1, '前期', '前'), (1, 2, '後期', '後'), (1, 9, '学年', '年'),
+    (2, 1, '1学期', '1'), (2, 2, '2学期', '2'), (2, 9, '学年', '年');
+
+INSERT INTO M_TC_CLASS (TeacherId, Nendo, ClassId) VALUES ('T001', 2026, 'C0101'), ('T001', 2026, 'C0201');
+
+INSERT INTO M_TC_FNC (TeacherId, Nendo, Nen, SyuFontControl) VALUES ('T001', 2026, 1, 1);
+
+INSERT INTO M_TC_KOMOKU (TeacherId, RenNo, Gkatsu, Jkatsu, Ckatsu, Gyoji) VALUES
+    ('T001', 1, '学級委員', '運営委員会', '科学クラブ', '運動会'),
+    ('T001', 2, '図書係', '図書委員会', 'スポーツクラブ', '学習発表会'),
+    ('T001', 3, '生き物係', '放送委員会', '音楽クラブ', '遠足'),
+    ('T001', 4, '保健係', '', '', '');
+
+-- 国語 1, 算数 3, 生活 5, 総合的な学習の時間 12 (ComShare.CS.clsCst.教科コード)
+INSERT INTO M_TC_SENKA (TeacherId, Nendo, Nen, SubjectCd) VALUES
+    ('T001', 2026, 1, 1), ('T001', 2026, 1, 3), ('T001', 2026, 1, 5), ('T001', 2026, 5, 12);
+
+INSERT INTO M_SYUUAN_JUNKYO (TeacherId, Nendo, Nen, SubjectCd, JunkyoCd, ChiikiFlg, SyubetsuCd) VALUES
+    ('T001', 2026, 1, 1, 'K1', 0, '1'),
+    ('T001', 2026, 1, 3, 'S1', 0, '1');
+INSERT INTO M_SYUUAN_JUNKYO_ZENKO (Nendo, Nen, SubjectCd, JunkyoCd) VALUES
+    (2026, 1, 1, 'K1'), (2026, 1, 3, 'S1'), (2026, 1, 5, 'L1'), (2026, 5, 12, 'G5');
+INSERT INTO M_NENKANSHIDOU_JUNKYO (Nendo, Nen, SubjectCd, JunkyoCd) VALUES
+    (2026, 1, 1, 'N1');
+
 -- h-class: teacher T001's classes of school year 2026, C0101 (grade 1, 組 1) and C0201 (grade 2,
 -- 組 1), ten pupils each. J010110 transferred into C0101 on 2026-05-11 (days before are
 -- 転入前); J020110 left C0201 after 2026-04-24 (TenFlg 1, days after are 転出後). Three terms
 -- (Apr-Jul, Sep-Dec, Jan-Mar), a calendar of weekends and holidays, April's attendance book, a
 -- few remarks and ratings, and C0201's April and term-1 figures as entered by month and term.
+-- Months are month values (April = 1, March = 12).
 INSERT INTO M_CLASS (ClassId, Nendo, TeacherId, Nen, Kumi) VALUES
     ('C0101', 2026, 'T001', 1, '1'),
     ('C0201', 2026, 'T001', 2, '1');
@@ -48,7 +81,7 @@ c AS (
            (Bo IN ('6', '9'))::int AS Ch, (Bo IN ('7', '9'))::int AS So FROM v)
 INSERT INTO D_SYUSSEKI_D (JidoId, Gaki, Month, Day, Jnichi, Teishi, Kibiki, YouSyuseki, Byouki, Jiko, Syuseki,
     Chikoku, Soutai, SyusekiKigo, TeishiKigo, KibikiKigo, ByoukiKigo, JikoKigo, ChikokuKigo, SoutaiKigo, BoValue, TenNyuSyu)
-SELECT JidoId, 1, 4, Day, Jn, Te, Ki, Jn - Te - Ki, By, Ji, Jn - Te - Ki - By - Ji, Ch, So,
+SELECT JidoId, 1, 1, Day, Jn, Te, Ki, Jn - Te - Ki, By, Ji, Jn - Te - Ki - By - Ji, Ch, So,
        CASE WHEN Bo IN ('1', '6', '7', '9') THEN '○' ELSE '' END,
        CASE WHEN Te = 1 THEN '○' ELSE '' END, CASE WHEN Ki = 1 THEN '○' ELSE '' END,
        CASE WHEN By = 1 THEN '○' ELSE '' END, CASE WHEN Ji = 1 THEN '○' ELSE '' END,
@@ -57,17 +90,17 @@ SELECT JidoId, 1, 4, Day, Jn, Te, Ki, Jn - Te - Ki, By, Ji, Jn - Te - Ki - By - 
 FROM c;
 -- 転入前 days of May for J010110, and every later day of J020110, ahead of their daily rows.
 INSERT INTO D_SYUSSEKI_BO (JidoId, Month, Day, TenNyuSyu, SansyoFlg)
-SELECT 'J010110', 5, d, 1, 0 FROM generate_series(1, 10) d
+SELECT 'J010110', 2, d, 1, 0 FROM generate_series(1, 10) d
 UNION ALL
-SELECT 'J020110', m, d, 1, 0 FROM generate_series(1, 12) m, generate_series(1, 31) d WHERE m NOT IN (4);
+SELECT 'J020110', m, d, 1, 0 FROM generate_series(2, 12) m, generate_series(1, 31) d;
 INSERT INTO D_JIDO_INFO (JidoId, Gaki, Koudou1, Koudou2, Koudou5, Gkatsu, GkatsuM, Biko) VALUES
     ('J010101', 1, '○', '○', '', '01', '係活動に熱心に取り組んだ。', '元気に登校している。'),
     ('J010102', 1, '', '○', '○', '02', '', '体調を崩しがち。');
 INSERT INTO D_JIDO_INFO_M (JidoId, Month, Biko) VALUES
-    ('J010102', 4, '8日・9日 発熱のため欠席'),
-    ('J010104', 4, '17日 忌引');
+    ('J010102', 1, '8日・9日 発熱のため欠席'),
+    ('J010104', 1, '17日 忌引');
 INSERT INTO D_SYUSSEKI_M (JidoId, Gaki, Month, Jnichi, Teishi, Kibiki, YouSyuseki, Byouki, Jiko, Syuseki, Chikoku, Soutai)
-SELECT JidoId, 1, 4, 18, 0, 0, 18, CASE WHEN MeiboNo = 2 THEN 1 ELSE 0 END, 0,
+SELECT JidoId, 1, 1, 18, 0, 0, 18, CASE WHEN MeiboNo = 2 THEN 1 ELSE 0 END, 0,
        CASE WHEN MeiboNo = 2 THEN 17 ELSE 18 END, 0, 0
 FROM M_JIDO WHERE ClassId = 'C0201' AND TenFlg = 0;
 INSERT INTO D_SYUSSEKI_S (JidoId, Gaki, Jnichi, Teishi, Kibiki, YouSyuseki, Byouki, Jiko, Syuseki, Chikoku, Soutai)
