@@ -59,6 +59,19 @@ Public Class ClassDataTests
     End Sub
 
     <Fact>
+    Public Sub Pupil_combo_lists_the_class_in_roster_order()
+        Using f As New Form, cmb As New ComboBox
+            f.Controls.Add(cmb)
+            f.CreateControl()
+            Load("C0101").SetJidoCombo(cmb, CL.児童並び順.名簿番号順)
+            Assert.Equal(10, cmb.Items.Count)
+            Assert.Equal("J010101", cmb.SelectedValue)
+            cmb.SelectedValue = "J010110"
+            Assert.Equal("田中　陽菜", cmb.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Term_calendar_gives_terms_months_and_holidays()
         Dim t As New ComTeacher.TCN(_DB, "C0101")
         Assert.Equal(1, t.L_TC_PERIOD.FindData().Gakisei)
