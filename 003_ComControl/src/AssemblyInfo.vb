@@ -1,1 +1,2 @@
 <Assembly: System.Reflection.AssemblyTitle("ComControl")>
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tests")>
