@@ -503,7 +503,10 @@ Namespace FarPoint.Win.Spread
             PositionEditor()
             _editor.Visible = True
             If ContainsFocus Then _editor.Focus()
-            If tt IsNot Nothing AndAlso tt.FocusPosition = CellType.EditorFocusCursorPosition.SelectAll AndAlso initialText Is Nothing Then
+            ' EditModeReplace: typing replaces the text unless the cell type puts the caret elsewhere.
+            Dim pos As CellType.EditorFocusCursorPosition = If(tt Is Nothing, CellType.EditorFocusCursorPosition.Inherit, tt.FocusPosition)
+            If initialText Is Nothing AndAlso (pos = CellType.EditorFocusCursorPosition.SelectAll OrElse
+                                               (EditModeReplace AndAlso pos = CellType.EditorFocusCursorPosition.Inherit)) Then
                 _editor.SelectAll()
             Else
                 _editor.SelectionStart = _editor.TextLength
