@@ -2,10 +2,9 @@
 ' paper is a device here. PrintSheet lays the sheet's cells out on page images (System.Drawing
 ' Bitmaps, 100 pixels an inch, so one pixel is the 1/100 inch a printer Graphics uses), splits the
 ' sheet at the page edge and at the page breaks set on rows and columns, draws the header and
-' footer (with the /l /c /r /n /fn /fz /fb /fi /fu /p /pc /ds /dl /ts /tl // codes; /cl is read
-' and the text stays black), raises
-' PrintBackground once a page, and saves each page as a PNG file into the folder that the program
-' setting PrintFolder names. Only the members the program and its print dialog use.
+' footer (codes /l /c /r /n /fn /fz /fb /fi /fu /p /pc /ds /dl /ts /tl //; /cl is read and the
+' text stays black), raises PrintBackground once a page, and saves each page as a PNG file into
+' the folder that the program setting PrintFolder names. Only the members a print dialog needs.
 Imports System.Configuration
 Imports System.Drawing.Printing
 Imports System.IO
