@@ -1,0 +1,8 @@
+Namespace ComControl
+
+    ''' <summary>Pupil list.</summary>
+    Public Class ComListJido
+        Inherits ListBox
+    End Class
+
+End Namespace

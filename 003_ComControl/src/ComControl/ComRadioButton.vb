@@ -1,0 +1,8 @@
+Namespace ComControl
+
+    ''' <summary>Radio button.</summary>
+    Public Class ComRadioButton
+        Inherits RadioButton
+    End Class
+
+End Namespace
