@@ -253,17 +253,9 @@ Namespace ComControl
         Private Sub SetGakiCombo()
             cmbGaki.Visible = (学期コンボ種類 <> 学期種類.なし)
             If 学期コンボ種類 = 学期種類.なし Then Return
-            Dim gakisei = DBGlobal.G_TC.D_TC_INFO.Gakisei
-            Dim dt As New DataTable
-            dt.Columns.Add("Value", GetType(Integer))
-            dt.Columns.Add("Text", GetType(String))
-            For Each g As ComSys.SY_GAKI In DBGlobal.G_SY.L_SY_GAKI.FindList(gakisei)
-                dt.Rows.Add(g.Gaki, g.NmGaki)
-            Next
-            If 学期コンボ種類 <> 学期種類.学期６ Then dt.Rows.Add(9, DBGlobal.G_SY.L_SY_GAKI.FindData(gakisei, 9).NmGaki)
-            cmbGaki.DisplayMember = "Text"
-            cmbGaki.ValueMember = "Value"
-            cmbGaki.DataSource = dt
+            DBGlobal.G_TC.SetGakiCombo(cmbGaki)
+            Dim dt As DataTable = CType(cmbGaki.DataSource, DataTable)
+            If 学期コンボ種類 <> 学期種類.学期６ Then dt.Rows.Add(9, DBGlobal.G_SY.L_SY_GAKI.FindData(DBGlobal.G_TC.D_TC_INFO.Gakisei, 9).NmGaki)
             cmbGaki.SelectedValue = G_Gaki
             If cmbGaki.SelectedIndex < 0 AndAlso dt.Rows.Count > 0 Then
                 cmbGaki.SelectedIndex = 0
