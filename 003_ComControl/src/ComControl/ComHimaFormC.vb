@@ -28,6 +28,8 @@ Namespace ComControl
         ''' <summary>True while the screen loads or refills its selectors; change handlers skip then.</summary>
         Protected _LoadFlag As Boolean
 
+        Private _キャンセルボタン As Boolean
+        Private _所見一覧出力ボタン As Boolean
         Private _キャンセル種類 As キャンセル種類
         Private _戻るボタン As クローズ種類
         Private _学期コンボ種類 As 学期種類 = 学期種類.学期CMB_通常
@@ -61,13 +63,14 @@ Namespace ComControl
             pnlUndoRedo.Visible = False
             cmbGaki.SetBounds(12, 10, 130, 24)
             cmbGaki.DropDownStyle = ComboBoxStyle.DropDownList
-            For Each c As Control In New Control() {cmbKumi, cmbNen, cmbNendo, cmbSubject, btnTenkey, btnSyoken,
+            For Each c As Control In New Control() {cmbKumi, cmbNen, cmbNendo, cmbSubject, btnTenkey,
                                                     picSubject1, picSubject2, picSubject3, picSubject4, picSubject5,
                                                     picSubject6, picSubject7, picSubject8, picSubject9}
                 c.Visible = False
             Next
             cmbSubject.Location = New Point(168, 7)
             btnSyoken.ImageName = "所見一覧"
+            btnSyoken.Visible = False
             btnSyoken.Location = New Point(283, 7)
             btnTenkey.ImageName = "テンキー"
             btnPrint.ImageName = "印刷"
@@ -84,12 +87,12 @@ Namespace ComControl
             cmbClass.DropDownStyle = ComboBoxStyle.DropDownList
             btnCancel.SetBounds(880, 8, 120, 33)
             btnCancel.Anchor = AnchorStyles.Top Or AnchorStyles.Right
-            btnCancel.Visible = False
             btnClose.SetBounds(1010, 8, 120, 33)
             btnClose.Anchor = AnchorStyles.Top Or AnchorStyles.Right
             pnlTitle.Controls.AddRange(New Control() {cmbClass, btnCancel, btnClose})
             Controls.Add(pnlBase)
             pnlBase.BringToFront()
+            キャンセルボタン = False
             キャンセルボタン種類 = キャンセル種類.戻る
             戻るボタン = クローズ種類.戻る
         End Sub
@@ -139,6 +142,14 @@ Namespace ComControl
 #Region "Frame settings"
         ''' <summary>Shows the cancel button.</summary>
         Public Property キャンセルボタン As Boolean
+            Get
+                Return _キャンセルボタン
+            End Get
+            Set(value As Boolean)
+                _キャンセルボタン = value
+                btnCancel.Visible = value
+            End Set
+        End Property
 
         Public Property キャンセルボタン種類 As キャンセル種類
             Get
@@ -174,6 +185,14 @@ Namespace ComControl
 
         ''' <summary>Shows the 所見一覧 button.</summary>
         Public Property 所見一覧出力ボタン As Boolean
+            Get
+                Return _所見一覧出力ボタン
+            End Get
+            Set(value As Boolean)
+                _所見一覧出力ボタン = value
+                btnSyoken.Visible = value
+            End Set
+        End Property
 
         Public Property UseMaximumButton As Boolean
             Get
@@ -218,8 +237,6 @@ Namespace ComControl
                 Finally
                     DBGlobal.G_DB.DisConnect(True)
                 End Try
-                btnCancel.Visible = キャンセルボタン
-                btnSyoken.Visible = 所見一覧出力ボタン
                 SetGakiCombo()
                 ModuleInitialize()
                 ProcSearch(画面表示理由.起動時)

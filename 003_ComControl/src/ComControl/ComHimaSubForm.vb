@@ -22,6 +22,7 @@ Namespace ComControl
             pnlTitle.Dock = DockStyle.Top
             pnlTitle.Height = 32
             pnlTitle.BackColor = TitleColors(0)
+            pnlTitle.Padding = New Padding(8, 0, 0, 0)
             lblTitle.Dock = DockStyle.Fill
             lblTitle.TextAlign = ContentAlignment.MiddleLeft
             lblTitle.ForeColor = Color.White
