@@ -26,7 +26,7 @@ Namespace ComControl
             _Button.FlatStyle = FlatStyle.Flat
             _Button.FlatAppearance.BorderColor = Color.FromArgb(110, 90, 70)
             _Button.BackColor = Color.FromArgb(250, 245, 235)
-            _Button.ForeColor = Color.FromArgb(80, 60, 40)
+            ForeColor = Color.FromArgb(80, 60, 40)
             Controls.Add(_Button)
             Size = New Size(120, 33)
         End Sub
