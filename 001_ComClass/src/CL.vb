@@ -91,9 +91,9 @@ Public Class CL
         Next
     End Sub
 
-    ''' <summary>Position of a day in the school year (April first).</summary>
+    ''' <summary>Position of a day in the school year (months are month values, April = 1).</summary>
     Private Shared Function DayKey(ByVal prmMonth As Integer, ByVal prmDay As Integer) As Integer
-        Return ((prmMonth + 8) Mod 12) * 100 + prmDay
+        Return prmMonth * 100 + prmDay
     End Function
 
     Private Shared Function InRange(ByVal k As Integer, ByVal key As Integer, ByVal prmAfter As Boolean) As Boolean
