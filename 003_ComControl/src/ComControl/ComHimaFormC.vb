@@ -212,12 +212,18 @@ Namespace ComControl
             btnSyoken.Location = p
         End Sub
 
-        ''' <summary>
-        ''' Clears the undo/redo history. The frame keeps no history (no recorder exists), so
-        ''' there is nothing to clear.
-        ''' </summary>
+        ''' <summary>Clears the undo/redo history of every grid on the screen.</summary>
         Public Sub AllClearUndoRedo()
+            ClearUndoRedo(Me)
         End Sub
+
+        Private Shared Sub ClearUndoRedo(parent As Control)
+            For Each c As Control In parent.Controls
+                If TypeOf c Is ComSpread.ComSpread Then CType(c, ComSpread.ComSpread).AllClearUndoRedo()
+                ClearUndoRedo(c)
+            Next
+        End Sub
+
 #End Region
 
 #Region "Start"
