@@ -590,11 +590,12 @@ Namespace FarPoint.Win.Spread
             If sh Is Nothing Then Return
             Dim hit As Point = HitTest(e.Location)
             If hit.X < 0 Then Focus() : Return
-            If Not ContainsFocus Then Focus()
-            If MoveActiveCell(hit.Y, hit.X) AndAlso _editing Then
-                _editor.Focus()
-                _editor.RaiseClick(New MouseEventArgs(e.Button, e.Clicks, e.X - _editor.Left, e.Y - _editor.Top, e.Delta))
-            End If
+            ' Focus goes straight to the editor when there is one, so the grid is validated once.
+            Dim moved As Boolean = MoveActiveCell(hit.Y, hit.X)
+            If moved AndAlso EditModePermanent AndAlso Not _editing Then BeginEdit(Nothing)
+            If Not _editing Then Focus() : Return
+            _editor.Focus()
+            If moved Then _editor.RaiseClick(New MouseEventArgs(e.Button, e.Clicks, e.X - _editor.Left, e.Y - _editor.Top, e.Delta))
         End Sub
 
         Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
