@@ -519,6 +519,8 @@ Namespace FarPoint.Win.Spread
             EndEdit(True)
         End Sub
 
+        Private _leaving As Boolean
+
         Private Sub EndEdit(commit As Boolean)
             If Not _editing Then Return
             _editing = False
@@ -530,7 +532,7 @@ Namespace FarPoint.Win.Spread
                     RaiseEvent Change(Me, New ChangeEventArgs(sh, _editRow, _editCol))
                 End If
             End If
-            If _editor.Focused Then Focus()
+            If _editor.Focused AndAlso Not _leaving Then Focus()
             _editor.Visible = False
             RaiseEvent EditModeOff(Me, EventArgs.Empty)
             Invalidate()
@@ -579,7 +581,9 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         Protected Overrides Sub OnLeave(e As EventArgs)
+            _leaving = True
             StopCellEditing()
+            _leaving = False
             MyBase.OnLeave(e)
             Invalidate()
         End Sub
