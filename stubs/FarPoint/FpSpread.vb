@@ -519,6 +519,8 @@ Namespace FarPoint.Win.Spread
             EndEdit(True)
         End Sub
 
+        Private _leaving As Boolean
+
         Private Sub EndEdit(commit As Boolean)
             If Not _editing Then Return
             _editing = False
@@ -530,7 +532,7 @@ Namespace FarPoint.Win.Spread
                     RaiseEvent Change(Me, New ChangeEventArgs(sh, _editRow, _editCol))
                 End If
             End If
-            If _editor.Focused Then Focus()
+            If _editor.Focused AndAlso Not _leaving Then Focus()
             _editor.Visible = False
             RaiseEvent EditModeOff(Me, EventArgs.Empty)
             Invalidate()
@@ -579,7 +581,9 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         Protected Overrides Sub OnLeave(e As EventArgs)
+            _leaving = True
             StopCellEditing()
+            _leaving = False
             MyBase.OnLeave(e)
             Invalidate()
         End Sub
@@ -590,11 +594,12 @@ Namespace FarPoint.Win.Spread
             If sh Is Nothing Then Return
             Dim hit As Point = HitTest(e.Location)
             If hit.X < 0 Then Focus() : Return
-            If Not ContainsFocus Then Focus()
-            If MoveActiveCell(hit.Y, hit.X) AndAlso _editing Then
-                _editor.Focus()
-                _editor.RaiseClick(New MouseEventArgs(e.Button, e.Clicks, e.X - _editor.Left, e.Y - _editor.Top, e.Delta))
-            End If
+            ' Focus goes straight to the editor when there is one, so the grid is validated once.
+            Dim moved As Boolean = MoveActiveCell(hit.Y, hit.X)
+            If moved AndAlso EditModePermanent AndAlso Not _editing Then BeginEdit(Nothing)
+            If Not _editing Then Focus() : Return
+            _editor.Focus()
+            If moved Then _editor.RaiseClick(New MouseEventArgs(e.Button, e.Clicks, e.X - _editor.Left, e.Y - _editor.Top, e.Delta))
         End Sub
 
         Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
