@@ -7,9 +7,6 @@ Imports ComTeacher
 Partial Public Class F_JIDOU_KATSUDOI
     Inherits ComControl.ComHimaFormC
 
-    Private ReadOnly COL_JidoNm, COL_Koudou1, COL_Koudou2, COL_Koudou3, COL_Koudou4, COL_Koudou5,
-                COL_Koudou6, COL_Koudou7, COL_Koudou8, COL_Koudou9, COL_Koudou10, COL_KoudouSum As Integer
-
     ''' <summary>
     ''' Builds one row per pupil of G_ClassId for the report, with every value held as text. Sums
     ''' and class values are read from the displayed grids, so this must run after they are filled.

@@ -167,10 +167,6 @@ Partial Public Class F_JIDOU_KATSUDOI
         btnExcelIchiran_Click()
     End Sub
 
-    Private Sub OnChkTenFlgCheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkTenFlg.CheckedChanged
-        chkTenFlg_CheckedChanged()
-    End Sub
-
     Private Sub OnBtnExcelRWClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExcelRW.Click
         btnExcelRW_Click()
     End Sub

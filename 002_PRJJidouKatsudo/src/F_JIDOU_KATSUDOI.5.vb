@@ -53,8 +53,8 @@ Partial Public Class F_JIDOU_KATSUDOI
                 Select Case Me._ExecMode
                     Case 起動モード.児童情報
                         r = New R_Jidou_KatsudoIGaki()
-                        CType(r, R_Jidou_KatsudoIGaki).SetNen = CByte(D_CL_INFO.Nen)
-                        CType(r, R_Jidou_KatsudoIGaki).SetKumi = D_CL_INFO.Kumi
+                        CType(r, R_Jidou_KatsudoIGaki).SetNen = CByte(C_CL.D_CL_INFO.Nen)
+                        CType(r, R_Jidou_KatsudoIGaki).SetKumi = C_CL.D_CL_INFO.Kumi
                         If Not clsGlobal.G_Gaki = 9 Then
                             CType(r, R_Jidou_KatsudoIGaki).SetGakki = G_SY.L_SY_GAKI.FindData(G_TC.D_TC_INFO.Gakisei, clsGlobal.G_Gaki).NmGaki
                         Else
@@ -66,8 +66,8 @@ Partial Public Class F_JIDOU_KATSUDOI
                         If Me._ExecMode = 起動モード.校務支援連携_指導要録 Then
                             CType(r, R_Jidou_KatsudoIGaki_SIDO).P_校務支援連携 = True
                         End If
-                        CType(r, R_Jidou_KatsudoIGaki_SIDO).SetNen = CByte(D_CL_INFO.Nen)
-                        CType(r, R_Jidou_KatsudoIGaki_SIDO).SetKumi = D_CL_INFO.Kumi
+                        CType(r, R_Jidou_KatsudoIGaki_SIDO).SetNen = CByte(C_CL.D_CL_INFO.Nen)
+                        CType(r, R_Jidou_KatsudoIGaki_SIDO).SetKumi = C_CL.D_CL_INFO.Kumi
                         If Not clsGlobal.G_Gaki = 9 Then
                             CType(r, R_Jidou_KatsudoIGaki_SIDO).SetGakki = G_SY.L_SY_GAKI.FindData(G_TC.D_TC_INFO.Gakisei, clsGlobal.G_Gaki).NmGaki
                         Else
@@ -91,8 +91,8 @@ Partial Public Class F_JIDOU_KATSUDOI
                 Select Case Me._ExecMode
                     Case 起動モード.児童情報
                         r = New R_Jidou_KatsudoINen
-                        CType(r, R_Jidou_KatsudoINen).SetNen = CByte(D_CL_INFO.Nen)
-                        CType(r, R_Jidou_KatsudoINen).SetKumi = D_CL_INFO.Kumi
+                        CType(r, R_Jidou_KatsudoINen).SetNen = CByte(C_CL.D_CL_INFO.Nen)
+                        CType(r, R_Jidou_KatsudoINen).SetKumi = C_CL.D_CL_INFO.Kumi
                         CType(r, R_Jidou_KatsudoINen).SetGakki = "年　間"
                         CType(r, R_Jidou_KatsudoINen).SetGakisei = DBGlobal.G_TC.D_TC_INFO.Gakisei
 
@@ -101,8 +101,8 @@ Partial Public Class F_JIDOU_KATSUDOI
                         If Me._ExecMode = 起動モード.校務支援連携_指導要録 Then
                             CType(r, R_Jidou_KatsudoINen_SIDO).P_校務支援連携 = True
                         End If
-                        CType(r, R_Jidou_KatsudoINen_SIDO).SetNen = CByte(D_CL_INFO.Nen)
-                        CType(r, R_Jidou_KatsudoINen_SIDO).SetKumi = D_CL_INFO.Kumi
+                        CType(r, R_Jidou_KatsudoINen_SIDO).SetNen = CByte(C_CL.D_CL_INFO.Nen)
+                        CType(r, R_Jidou_KatsudoINen_SIDO).SetKumi = C_CL.D_CL_INFO.Kumi
                         CType(r, R_Jidou_KatsudoINen_SIDO).SetGakki = "年　間"
                         CType(r, R_Jidou_KatsudoINen_SIDO).SetGakisei = DBGlobal.G_TC.D_TC_INFO.Gakisei
                         CType(r, R_Jidou_KatsudoINen_SIDO).m_intKeninsu = CInt(tcprprint.S01)

@@ -281,10 +281,10 @@ Partial Public Class F_JIDOU_KATSUDOI
 
                             Finally
                                 If xlShapeText1 IsNot Nothing Then
-                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlShapeText1)
+                                    If System.Runtime.InteropServices.Marshal.IsComObject(xlShapeText1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlShapeText1)
                                 End If
                                 If xlShapeText2 IsNot Nothing Then
-                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlShapeText2)
+                                    If System.Runtime.InteropServices.Marshal.IsComObject(xlShapeText2) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlShapeText2)
                                 End If
                             End Try
 
@@ -302,24 +302,24 @@ Partial Public Class F_JIDOU_KATSUDOI
                         Throw ex
                     Finally
                         If xlsRange IsNot Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsRange)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(xlsRange) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsRange)
                         End If
                         If xlsSheet IsNot Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(xlsSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
                         End If
                         If xlsSheets IsNot Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(xlsSheets) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
                         End If
                         If xlsBook IsNot Nothing Then
                             xlsBook.Close(False)
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBook)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(xlsBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBook)
                         End If
                         If xlsBooks IsNot Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBooks)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(xlsBooks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsBooks)
                         End If
                         If xlsApp IsNot Nothing Then
                             xlsApp.Quit()
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsApp)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(xlsApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsApp)
                         End If
 
                         ' Runs after Quit and every release, so the process is stopped even if

@@ -404,10 +404,10 @@ Partial Public Class F_JIDOU_KATSUDOI
 
                         Finally
                             If ExcelShapeTitle IsNot Nothing Then
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelShapeTitle)
+                                If System.Runtime.InteropServices.Marshal.IsComObject(ExcelShapeTitle) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelShapeTitle)
                             End If
                             If ExcelShape IsNot Nothing Then
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelShape)
+                                If System.Runtime.InteropServices.Marshal.IsComObject(ExcelShape) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelShape)
                             End If
                         End Try
 
@@ -431,13 +431,13 @@ Partial Public Class F_JIDOU_KATSUDOI
                 Finally
                     ' COMオブジェクト解放
                     If ExcelCells IsNot Nothing Then
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelCells)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(ExcelCells) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelCells)
                     End If
                     If ExcelSheet IsNot Nothing Then
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelSheet)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(ExcelSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelSheet)
                     End If
                     If ExcelSheets IsNot Nothing Then
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelSheets)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(ExcelSheets) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelSheets)
                     End If
                     ' Changes were already saved above, so the book is closed without saving
                     ' again. Children are released before their parents, and the application is
@@ -445,14 +445,14 @@ Partial Public Class F_JIDOU_KATSUDOI
                     If ExcelBook IsNot Nothing Then
                         ' ブックを破棄
                         ExcelBook.Close(False)
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelBook)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(ExcelBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelBook)
                     End If
                     If ExcelBooks IsNot Nothing Then
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelBooks)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(ExcelBooks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelBooks)
                     End If
                     If ExcelApp IsNot Nothing Then
                         ExcelApp.Quit()
-                        System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelApp)
+                        If System.Runtime.InteropServices.Marshal.IsComObject(ExcelApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelApp)
                     End If
 
                     ' Runs even after a failure. It is given both ID lists so it can tell which

@@ -72,7 +72,7 @@ Partial Public Class F_JIDOU_KATSUDOI
                 ' any exception both are rolled back.
                 DBGlobal.G_DB.BeginTransaction()
 
-                L_JD_INFO.updateD_JIDO_INFO()
+                C_CL.L_JD_INFO.updateD_JIDO_INFO()
 
                 DBGlobal.G_TC.L_TC_PRINT_DEFAULT.updateM_PRINT_DEFAULT()
 
@@ -272,7 +272,7 @@ Partial Public Class F_JIDOU_KATSUDOI
         Dim i, j, k, l As Integer
 
         Dim CNTJIDO As Integer = 0
-        For Each JD_BASE As ComClass.JD_BASE In L_JD_BASE.LIST
+        For Each JD_BASE As ComClass.JD_BASE In C_CL.L_JD_BASE.LIST
             If _ExecMode = 起動モード.校務支援連携_指導要録 AndAlso _
                chkTenFlg.Checked = True AndAlso JD_BASE.TenFlg = 1 Then
                 Continue For
