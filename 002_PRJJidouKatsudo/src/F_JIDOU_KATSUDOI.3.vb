@@ -30,13 +30,13 @@ Partial Public Class F_JIDOU_KATSUDOI
             '３学期の場合
             '--------------------------------------
             'ｸﾘｱしますか？
-            If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.S_905) = DialogResult.No Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.S_905) = DialogResult.No Then
                 '「いいえ」ボタン押下時
                 Exit Sub
             End If
         Else
             'ｸﾘｱしますか？
-            If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.S_095) = DialogResult.No Then
+            If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.S_095) = DialogResult.No Then
                 '「いいえ」ボタン押下時
                 Exit Sub
             End If

@@ -333,7 +333,7 @@ Partial Public Class F_JIDOU_KATSUDOI
             End If
 
             ' The constant is passed as a message ID. It is shown only after a file was saved.
-            Call MS.clsMsg.ShowMessage(Me, CType(KENIN_T_HEIGHT_EX, MS.clsMsg.メッセージID))
+            Call ComShare.MS.clsMsg.ShowMessage(Me, CType(KENIN_T_HEIGHT_EX, ComShare.MS.clsMsg.メッセージID))
         End If
 
     End Sub

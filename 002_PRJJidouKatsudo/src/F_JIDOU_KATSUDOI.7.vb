@@ -467,7 +467,7 @@ Partial Public Class F_JIDOU_KATSUDOI
 
         ' Reached only when the export finishes. A cancelled dialog returns earlier, and errors
         ' propagate.
-        MS.clsMsg.ShowMessage(Me, KENIN_T_HEIGHT_EX)
+        ComShare.MS.clsMsg.ShowMessage(Me, KENIN_T_HEIGHT_EX)
 
     End Sub
 

@@ -1,0 +1,272 @@
+Imports System.Reflection
+Imports ComDB.DBGlobal
+Imports ComLib.DB
+Imports ComShare.GL
+Imports PRJ_JidouKatsudo
+Imports Xunit
+
+''' <summary>
+''' 行動の記録 (F_JIDOU_KATSUDOI) driven through its own handlers, shown under Xvfb, on the sample
+''' database: teacher T001, class C0201 (ten pupils, the tenth, J020110, transferred; no marks in
+''' the sample). Each test starts with no marks and no saved settings of the screen; message boxes
+''' are answered Yes from a timer.
+''' </summary>
+<Collection("Forms")>
+Public Class JidouKatsudoITests
+    Implements IDisposable
+
+    Private Const ROW1 As Integer = 3            ' first pupil row (J020101)
+    Private Const COL_K1 As Integer = 2          ' term grid: item i is column 1 + i, the count 12
+    Private Const COL_SUM As Integer = 12
+
+    Private ReadOnly _Timer As New Timer With {.Interval = 30}
+    Private _Messages As Integer
+    Private _Form As F_JIDOU_KATSUDOI
+
+    Public Sub New()
+        clsGlobal.G_TeacherId = "T001"
+        clsGlobal.G_Nendo = 2026
+        clsGlobal.G_ClassId = "C0201"
+        clsGlobal.G_Gaki = 1
+        G_DB = New clsDB()
+        CleanUp()
+        AddHandler _Timer.Tick, AddressOf Answer
+        _Timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Timer.Stop()
+        If _Form IsNot Nothing Then _Form.Dispose()
+        CleanUp()
+    End Sub
+
+    ''' <summary>Takes out what the screen saves, and loads the teacher's settings afresh.</summary>
+    Private Shared Sub CleanUp()
+        G_DB.Connect()
+        Try
+            G_DB.Execute("DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0201%'", True)
+            G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_JIDOU_KATSUDOI', 'F_KoumuSidoL')", True)
+            G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
+            G_SY = New ComSys.SY(G_DB)
+        Finally
+            G_DB.DisConnect(True)
+        End Try
+    End Sub
+
+#Region "Helpers"
+    Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            If f.Visible AndAlso f.Modal AndAlso f.GetType().Name = "MessageBoxForm" Then
+                _Messages += 1
+                f.DialogResult = DialogResult.Yes
+            End If
+        Next
+    End Sub
+
+    Private Const ANY As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>A field, property or control of the form.</summary>
+    Private Function Member(Of T)(ByVal name As String) As T
+        Dim ty As Type = _Form.GetType()
+        Do While ty IsNot Nothing
+            Dim f As FieldInfo = ty.GetField(name, ANY Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return CType(f.GetValue(_Form), T)
+            Dim p As PropertyInfo = ty.GetProperty(name, ANY Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return CType(p.GetValue(_Form), T)
+            ty = ty.BaseType
+        Loop
+        Throw New MissingMemberException(name)
+    End Function
+
+    ''' <summary>Runs a handler or method of the form.</summary>
+    Private Sub Run(ByVal name As String, ByVal ParamArray args() As Object)
+        Dim m As MethodInfo = _Form.GetType().GetMethods(ANY).First(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
+        m.Invoke(_Form, args)
+        Application.DoEvents()
+    End Sub
+
+    Private Function Grid(ByVal name As String) As ComSpread.ComSpread
+        Return Member(Of ComSpread.ComSpread)(name)
+    End Function
+
+    Private Function Sheet(ByVal name As String) As FarPoint.Win.Spread.SheetView
+        Return Grid(name).ActiveSheet
+    End Function
+
+    ''' <summary>Starts the screen in the mode, as the program's start does.</summary>
+    Private Function Start(ByVal mode As F_JIDOU_KATSUDOI.起動モード) As F_JIDOU_KATSUDOI
+        _Form = New F_JIDOU_KATSUDOI()
+        _Form.ExecMode = mode
+        _Form.Show()
+        Application.DoEvents()
+        Return _Form
+    End Function
+
+    ''' <summary>A new start of the program: the teacher's settings read again, the screen opened.</summary>
+    Private Sub Restart()
+        G_DB.Connect()
+        Try
+            G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
+        Finally
+            G_DB.DisConnect(True)
+        End Try
+        Start(F_JIDOU_KATSUDOI.起動モード.児童情報)
+    End Sub
+
+    ''' <summary>A left click on the cell of the grid ("FpSpread1" or "FpSpread2").</summary>
+    Private Sub ClickCell(ByVal name As String, ByVal r As Integer, ByVal c As Integer)
+        Sheet(name).SetActiveCell(r, c)
+        Run(name & "_EditingControlClick", Grid(name), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+    End Sub
+
+    ''' <summary>The Z key on the cell of the term grid; returns whether the key was taken.</summary>
+    Private Function KeyZ(ByVal r As Integer, ByVal c As Integer) As Boolean
+        Sheet("FpSpread1").SetActiveCell(r, c)
+        Dim e As New KeyEventArgs(Keys.Z)
+        Run("FpSpread1_CustomEditingControlKeyDown", Grid("FpSpread1"), e)
+        Return e.SuppressKeyPress
+    End Function
+
+    Private Function Counts(ByVal name As String, ByVal row As Integer, ByVal ParamArray cols() As Integer) As String()
+        Return cols.Select(Function(c) Sheet(name).Cells(row, c).Text).ToArray()
+    End Function
+
+    Private Function LastRow(ByVal name As String) As Integer
+        Return Sheet(name).RowCount - 1
+    End Function
+#End Region
+
+    <Theory>
+    <InlineData(F_JIDOU_KATSUDOI.起動モード.児童情報)>
+    <InlineData(F_JIDOU_KATSUDOI.起動モード.通知表)>
+    <InlineData(F_JIDOU_KATSUDOI.起動モード.指導要録)>
+    <InlineData(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)>
+    Public Sub Click_and_Z_mark_and_count_per_pupil_and_class(ByVal mode As F_JIDOU_KATSUDOI.起動モード)
+        Start(mode)
+        Dim s = Sheet("FpSpread1")
+        Assert.Equal(3 + 10 + 2, s.RowCount)
+        Assert.Equal("中村　悠真", s.Cells(ROW1, 1).Text)
+        ClickCell("FpSpread1", ROW1, COL_K1)
+        ClickCell("FpSpread1", ROW1 + 1, COL_K1)
+        ClickCell("FpSpread1", ROW1 + 1, COL_K1)               ' a second click takes the mark off
+        Assert.True(KeyZ(ROW1, COL_K1 + 4))
+        Assert.Equal(COL_K1 + 5, s.ActiveColumnIndex)            ' and moves right
+        Assert.Equal({"○", "", "", "", "○"}, Counts("FpSpread1", ROW1, COL_K1, COL_K1 + 1, COL_K1 + 2, COL_K1 + 3, COL_K1 + 4))
+        Assert.Equal("", s.Cells(ROW1 + 1, COL_K1).Text)
+        Assert.Equal("2", s.Cells(ROW1, COL_SUM).Text)
+        Assert.Equal("0", s.Cells(ROW1 + 1, COL_SUM).Text)
+        Assert.Equal({"1", "0", "1", "2"}, Counts("FpSpread1", LastRow("FpSpread1"), COL_K1, COL_K1 + 1, COL_K1 + 4, COL_SUM))
+        Dim press As New KeyPressEventArgs("a"c)
+        Run("FpSpread1_CustomEditingControlKeyPress", Grid("FpSpread1"), press)
+        Assert.True(press.Handled)                               ' any other key is refused
+    End Sub
+
+    <Fact>
+    Public Sub Paste_takes_only_the_mark()
+        Start(F_JIDOU_KATSUDOI.起動モード.児童情報)
+        Dim bad As New ComSpread.PasteItemCheckEventArgs With {.PasteValue = "×", .PasteRow = ROW1, .PasteCol = COL_K1}
+        Run("FpSpread1_PasteItemCheck2", Grid("FpSpread1"), bad)
+        Assert.True(bad.Cancel)
+        Assert.Equal("", bad.PasteValue)
+        Dim good As New ComSpread.PasteItemCheckEventArgs With {.PasteValue = "○", .PasteRow = ROW1, .PasteCol = COL_K1}
+        Run("FpSpread1_PasteItemCheck2", Grid("FpSpread1"), good)
+        Assert.False(good.Cancel)
+        Sheet("FpSpread1").Cells(ROW1, COL_K1).Value = good.PasteValue
+        Run("FpSpread1_PasteItemExec", Grid("FpSpread1"), New ComSpread.PasteItemExecEventArgs With {.PasteRow = ROW1, .PasteCol = COL_K1})
+        Assert.Equal("1", Sheet("FpSpread1").Cells(ROW1, COL_SUM).Text)
+        Assert.Equal({"1", "1"}, Counts("FpSpread1", LastRow("FpSpread1"), COL_K1, COL_SUM))
+    End Sub
+
+    <Fact>
+    Public Sub All_marks_and_clear_on_the_term_grid()
+        Start(F_JIDOU_KATSUDOI.起動モード.児童情報)
+        Click(Member(Of Control)("btnAllMaru"))
+        Assert.Equal("10", Sheet("FpSpread1").Cells(ROW1 + 9, COL_SUM).Text)
+        Assert.Equal({"10", "10", "100"}, Counts("FpSpread1", LastRow("FpSpread1"), COL_K1, COL_K1 + 9, COL_SUM))
+        Click(Member(Of Control)("btnClear"))
+        Assert.Equal("", Sheet("FpSpread1").Cells(ROW1, COL_K1).Text)
+        Assert.Equal({"0", "0"}, Counts("FpSpread1", LastRow("FpSpread1"), COL_K1, COL_SUM))
+        Assert.Equal(2, _Messages)
+    End Sub
+
+    ''' <summary>Clicks a control as the user does (its Click event).</summary>
+    Private Shared Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ' Year grid: item i has the columns 4i-2 (term 1), 4i-1, 4i and 4i+1 (the year); the counts 42 to 45.
+    <Fact>
+    Public Sub Year_view_shows_terms_one_to_three_and_the_year()
+        Start(F_JIDOU_KATSUDOI.起動モード.児童情報)
+        ClickCell("FpSpread1", ROW1, COL_K1)                   ' term 1, item 1
+        Member(Of ComboBox)("cmbGaki").SelectedValue = 9
+        Application.DoEvents()
+        Assert.True(Grid("FpSpread2").Visible)
+        Assert.False(Grid("FpSpread1").Visible)
+        Dim y = Sheet("FpSpread2")
+        Assert.Equal("○", y.Cells(ROW1, 2).Text)
+        Assert.Equal("1", y.Cells(ROW1, 42).Text)
+        Assert.True(y.Cells(ROW1, 2).Locked)
+        Assert.False(y.Cells(ROW1, 5).Locked)
+        Click(Member(Of Control)("btnAllMaru"))                ' only the year's cells
+        Assert.Equal({"○", "○", "○", "1", "10"}, Counts("FpSpread2", ROW1, 2, 5, 41, 42, 45))
+        Assert.Equal({"", "0", "10"}, Counts("FpSpread2", ROW1 + 1, 2, 42, 45))
+        Assert.Equal({"1", "100"}, Counts("FpSpread2", LastRow("FpSpread2"), 42, 45))
+        Click(Member(Of Control)("btnClear"))
+        Assert.Equal({"○", "", "1", "0"}, Counts("FpSpread2", ROW1, 2, 5, 42, 45))
+        Member(Of RadioButton)("rdbNenkan1").Checked = True     ' the year alone, on the term grid
+        Application.DoEvents()
+        Assert.True(Grid("FpSpread1").Visible)
+        Assert.Equal("", Sheet("FpSpread1").Cells(ROW1, COL_K1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub Display_only_locks_the_marks()
+        Start(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
+        Member(Of CheckBox)("chkDisp").Checked = True
+        Application.DoEvents()
+        ClickCell("FpSpread1", ROW1, COL_K1)
+        Assert.Equal("", Sheet("FpSpread1").Cells(ROW1, COL_K1).Text)
+        Member(Of CheckBox)("chkDisp").Checked = False
+        Application.DoEvents()
+        ClickCell("FpSpread1", ROW1, COL_K1)
+        Assert.Equal("○", Sheet("FpSpread1").Cells(ROW1, COL_K1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub Transferred_pupils_are_hidden_on_request_in_linkage_mode()
+        Start(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
+        Member(Of CheckBox)("chkTenFlg").Checked = True
+        Application.DoEvents()
+        Dim s = Sheet("FpSpread1")
+        Assert.Equal(3 + 9 + 2, s.RowCount)
+        Assert.DoesNotContain("J020110", Enumerable.Range(ROW1, 9).Select(Function(r) CStr(s.Cells(r, 1).Tag)))
+        Member(Of CheckBox)("chkTenFlg").Checked = False
+        Application.DoEvents()
+        Assert.Equal("J020110", s.Cells(ROW1 + 9, 1).Tag)
+    End Sub
+
+    <Fact>
+    Public Sub Cursor_direction_moves_down_and_is_kept()
+        Start(F_JIDOU_KATSUDOI.起動モード.児童情報)
+        Member(Of RadioButton)("rdbCursor2").Checked = True
+        KeyZ(ROW1, COL_K1)
+        Assert.Equal(ROW1 + 1, Sheet("FpSpread1").ActiveRowIndex)
+        Click(Member(Of Control)("btnClose"))
+        Restart()
+        Assert.True(Member(Of RadioButton)("rdbCursor2").Checked)
+    End Sub
+
+    <Fact>
+    Public Sub Closing_saves_and_a_new_start_shows_the_marks()
+        Start(F_JIDOU_KATSUDOI.起動モード.児童情報)
+        ClickCell("FpSpread1", ROW1 + 2, COL_K1 + 9)
+        Click(Member(Of Control)("btnClose"))
+        Assert.False(_Form.Visible)
+        Restart()
+        Assert.Equal("○", Sheet("FpSpread1").Cells(ROW1 + 2, COL_K1 + 9).Text)
+        Assert.Equal({"1", "1"}, Counts("FpSpread1", LastRow("FpSpread1"), COL_K1 + 9, COL_SUM))
+    End Sub
+
+End Class
