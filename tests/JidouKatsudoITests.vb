@@ -21,6 +21,7 @@ Public Class JidouKatsudoITests
 
     Private ReadOnly _Timer As New Timer With {.Interval = 30}
     Private _Messages As Integer
+    Private _Kenin As ComDialog.ComKenin
     Private _Form As F_JIDOU_KATSUDOI
 
     Public Sub New()
@@ -56,9 +57,13 @@ Public Class JidouKatsudoITests
 #Region "Helpers"
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If f.Visible AndAlso f.Modal AndAlso f.GetType().Name = "MessageBoxForm" Then
+            If Not f.Visible OrElse Not f.Modal Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
                 _Messages += 1
                 f.DialogResult = DialogResult.Yes
+            ElseIf TypeOf f Is ComDialog.ComKenin Then
+                _Kenin = CType(f, ComDialog.ComKenin)
+                f.DialogResult = DialogResult.Cancel
             End If
         Next
     End Sub
@@ -267,6 +272,22 @@ Public Class JidouKatsudoITests
         Restart()
         Assert.Equal("○", Sheet("FpSpread1").Cells(ROW1 + 2, COL_K1 + 9).Text)
         Assert.Equal({"1", "1"}, Counts("FpSpread1", LastRow("FpSpread1"), COL_K1 + 9, COL_SUM))
+    End Sub
+
+    <Fact>
+    Public Sub Linkage_Excel_goes_on_only_when_the_host_agrees()
+        Start(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
+        Click(Member(Of Control)("btnExcel"))
+        Assert.Null(_Kenin)                                      ' no host: nothing is written
+        Dim asked As ComClass.CL = Nothing
+        AddHandler _Form.校務支援連携指導要録, Sub(tcn, cl, tenFlg, e)
+                                                 asked = cl
+                                                 e.Cancel = True
+                                             End Sub
+        Click(Member(Of Control)("btnExcel"))
+        Assert.Same(_Form.C_CL, asked)
+        Assert.True(_Kenin.P_校務支援行動の記録)                   ' the linkage file: no seal boxes
+        Assert.True(_Kenin.P_C4)
     End Sub
 
 End Class

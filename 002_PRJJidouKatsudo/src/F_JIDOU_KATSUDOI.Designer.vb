@@ -190,28 +190,28 @@ Partial Public Class F_JIDOU_KATSUDOI
         'ComHimaSubPanel2: カーソルの方向
         '
         Me.ComHimaSubPanel2.BackColor = System.Drawing.Color.White
-        Me.ComHimaSubPanel2.Controls.Add(Me.Label73)
-        Me.ComHimaSubPanel2.Controls.Add(Me.Label74)
         Me.ComHimaSubPanel2.Controls.Add(Me.rdbCursor1)
         Me.ComHimaSubPanel2.Controls.Add(Me.rdbCursor2)
+        Me.ComHimaSubPanel2.Controls.Add(Me.Label73)
+        Me.ComHimaSubPanel2.Controls.Add(Me.Label74)
         Me.ComHimaSubPanel2.SetBounds(0, 166, 212, 67)
         Me.ComHimaSubPanel2.Name = "ComHimaSubPanel2"
         Me.ComHimaSubPanel2.Title = "カーソルの方向"
         Me.rdbCursor1.AutoSize = True
         Me.rdbCursor1.Checked = True
-        Me.rdbCursor1.Location = New System.Drawing.Point(37, 34)
+        Me.rdbCursor1.Location = New System.Drawing.Point(24, 32)
         Me.rdbCursor1.Name = "rdbCursor1"
         Me.rdbCursor1.Text = "右"
         Me.rdbCursor2.AutoSize = True
-        Me.rdbCursor2.Location = New System.Drawing.Point(118, 34)
+        Me.rdbCursor2.Location = New System.Drawing.Point(112, 32)
         Me.rdbCursor2.Name = "rdbCursor2"
         Me.rdbCursor2.Text = "下"
         Me.Label73.AutoSize = True
-        Me.Label73.Location = New System.Drawing.Point(80, 36)
+        Me.Label73.Location = New System.Drawing.Point(70, 36)
         Me.Label73.Name = "Label73"
         Me.Label73.Text = "→"
         Me.Label74.AutoSize = True
-        Me.Label74.Location = New System.Drawing.Point(161, 36)
+        Me.Label74.Location = New System.Drawing.Point(158, 36)
         Me.Label74.Name = "Label74"
         Me.Label74.Text = "↓"
         '
