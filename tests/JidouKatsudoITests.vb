@@ -169,17 +169,12 @@ Public Class JidouKatsudoITests
     <Fact>
     Public Sub Paste_takes_only_the_mark()
         Start(F_JIDOU_KATSUDOI.起動モード.児童情報)
-        Dim bad As New ComSpread.PasteItemCheckEventArgs With {.PasteValue = "×", .PasteRow = ROW1, .PasteCol = COL_K1}
-        Run("FpSpread1_PasteItemCheck2", Grid("FpSpread1"), bad)
-        Assert.True(bad.Cancel)
-        Assert.Equal("", bad.PasteValue)
-        Dim good As New ComSpread.PasteItemCheckEventArgs With {.PasteValue = "○", .PasteRow = ROW1, .PasteCol = COL_K1}
-        Run("FpSpread1_PasteItemCheck2", Grid("FpSpread1"), good)
-        Assert.False(good.Cancel)
-        Sheet("FpSpread1").Cells(ROW1, COL_K1).Value = good.PasteValue
-        Run("FpSpread1_PasteItemExec", Grid("FpSpread1"), New ComSpread.PasteItemExecEventArgs With {.PasteRow = ROW1, .PasteCol = COL_K1})
-        Assert.Equal("1", Sheet("FpSpread1").Cells(ROW1, COL_SUM).Text)
-        Assert.Equal({"1", "1"}, Counts("FpSpread1", LastRow("FpSpread1"), COL_K1, COL_SUM))
+        Sheet("FpSpread1").SetActiveCell(ROW1, COL_K1)
+        Dim paste As MethodInfo = GetType(ComSpread.ComSpread).GetMethod("Paste", ANY)
+        paste.Invoke(Grid("FpSpread1"), {"○" & vbTab & "×" & vbTab & "○" & vbLf & "a" & vbTab & "○"})
+        Assert.Equal({"○", "", "○", "2"}, Counts("FpSpread1", ROW1, COL_K1, COL_K1 + 1, COL_K1 + 2, COL_SUM))
+        Assert.Equal({"", "○", "1"}, Counts("FpSpread1", ROW1 + 1, COL_K1, COL_K1 + 1, COL_SUM))
+        Assert.Equal({"1", "1", "1", "3"}, Counts("FpSpread1", LastRow("FpSpread1"), COL_K1, COL_K1 + 1, COL_K1 + 2, COL_SUM))
     End Sub
 
     <Fact>
