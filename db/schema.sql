@@ -181,3 +181,11 @@ CREATE TABLE M_TC_CALENDAR (
     KyujitsuFlg integer NOT NULL DEFAULT 0,
     PRIMARY KEY (ClassId, Ymd)
 );
+
+-- h-ay: 総合所見 (overall findings) of F_AYUMI_SOUGOU, one per pupil and term (9: the year).
+CREATE TABLE D_JIDO_TSYOKEN (
+    JidoId  varchar(10) NOT NULL REFERENCES M_JIDO,
+    Gaki    integer NOT NULL,
+    TSyoken text NOT NULL DEFAULT '',
+    PRIMARY KEY (JidoId, Gaki)
+);

@@ -31,7 +31,7 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
 
         Dim OutputFilePath As String = String.Empty
         tmpFileWk = String.Empty
-        pfncout = G_Nen & "年" & D_CL_INFO.Kumi & "組_"
+        pfncout = G_Nen & "年" & C_CL.D_CL_INFO.Kumi & "組_"
 
         Select Case _ExecMode
             Case 起動モード.児童情報, 起動モード.指導要録
@@ -65,10 +65,10 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
             XlsCreator1.OpenBook(strFileName, String.Empty)
 
             '組名をシート名にする
-            XlsCreator1.SheetName = D_CL_INFO.Nen.ToString() & " 年 " & D_CL_INFO.Kumi & " 組"
+            XlsCreator1.SheetName = C_CL.D_CL_INFO.Nen.ToString() & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"
 
             '組名をセル(E1)に書式する
-            XlsCreator1.Cell("E1").Value = D_CL_INFO.Nen.ToString() & "年" & D_CL_INFO.Kumi & "組"
+            XlsCreator1.Cell("E1").Value = C_CL.D_CL_INFO.Nen.ToString() & "年" & C_CL.D_CL_INFO.Kumi & "組"
             '学期をセル(G1)に表記する
             XlsCreator1.Cell("G1").Value = DBGlobal.G_SY.L_SY_GAKI.FindData(DBGlobal.G_TC.D_TC_INFO.Gakisei, G_Gaki).NmGaki
 
@@ -224,7 +224,7 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
                         shs = bok.Worksheets
                         appExcel.ScreenUpdating = False
 
-                        sh = CType(shs.Item(D_CL_INFO.Nen.ToString() & " 年 " & D_CL_INFO.Kumi & " 組"), Excel.Worksheet)
+                        sh = CType(shs.Item(C_CL.D_CL_INFO.Nen.ToString() & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"), Excel.Worksheet)
                         objRng = sh.Cells
 
                         ' Example: with l = 500 and S01 = 3, boxes 3, 2 and 1 start at 451, 403
@@ -269,10 +269,10 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
                                 ' Each shape's COM reference is released as soon as it is set up,
                                 ' so Excel can quit cleanly.
                                 If Not objT1 Is Nothing Then
-                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(objT1)
+                                    If System.Runtime.InteropServices.Marshal.IsComObject(objT1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objT1)
                                 End If
                                 If Not objT2 Is Nothing Then
-                                    System.Runtime.InteropServices.Marshal.ReleaseComObject(objT2)
+                                    If System.Runtime.InteropServices.Marshal.IsComObject(objT2) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objT2)
                                 End If
 
                             End Try
@@ -291,30 +291,30 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
                         Throw ex
                     Finally
                         If Not objRng Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(objRng)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(objRng) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objRng)
                         End If
 
                         If Not sh Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(sh)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(sh) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(sh)
                         End If
 
                         If Not shs Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(shs)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(shs) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(shs)
                         End If
 
                         If Not bok Is Nothing Then
                             ' The book was already saved, so it closes without a prompt.
                             bok.Close(False)
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(bok)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(bok) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(bok)
                         End If
 
                         If Not newExcel Is Nothing Then
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(newExcel)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(newExcel) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(newExcel)
                         End If
 
                         If Not appExcel Is Nothing Then
                             appExcel.Quit()
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
+                            If System.Runtime.InteropServices.Marshal.IsComObject(appExcel) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
                         End If
 
                         'プロセス片付け
@@ -323,7 +323,7 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
                 End If
             End If
 
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.EXCEL_OUTPUT_KANRYO)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.EXCEL_OUTPUT_KANRYO)
         End If
     End Sub
 

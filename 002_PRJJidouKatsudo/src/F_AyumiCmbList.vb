@@ -47,7 +47,7 @@ Public Class F_AyumiCmbList
     Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnClear.Click
 
         ' Answering No leaves every entry unchanged.
-        If clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.メッセージ20, "全項目") = Windows.Forms.DialogResult.No Then
+        If clsMsg.ShowMessage(Me, clsMsg.メッセージID.メッセージ20, "全項目") = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
 

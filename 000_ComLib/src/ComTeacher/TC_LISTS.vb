@@ -72,8 +72,12 @@ Namespace ComTeacher
     Public Class LIST_TC_KOMOKU
 
         Public Property LIST As New List(Of TC_KOMOKU)
+        Private ReadOnly _DB As clsDB
+        Private ReadOnly _TeacherId As String
 
         Public Sub New(ByVal prmDB As clsDB, ByVal prmTeacherId As String)
+            _DB = prmDB
+            _TeacherId = prmTeacherId
             Using dt As DataTable = prmDB.Fill("SELECT * FROM M_TC_KOMOKU WHERE TeacherId = @p0 ORDER BY RenNo", prmTeacherId)
                 For Each dr As DataRow In dt.Rows
                     Dim dat As New TC_KOMOKU
@@ -97,6 +101,15 @@ Namespace ComTeacher
             Else
                 LIST(idx) = prmDAT
             End If
+        End Sub
+
+        ''' <summary>Writes the list over the teacher's rows of M_TC_KOMOKU (in the caller's transaction).</summary>
+        Public Sub updateM_TC_KOMOKU()
+            _DB.Execute("DELETE FROM M_TC_KOMOKU WHERE TeacherId = @p0", False, _TeacherId)
+            For Each dat As TC_KOMOKU In LIST
+                _DB.Execute("INSERT INTO M_TC_KOMOKU (TeacherId, RenNo, Gkatsu, Jkatsu, Ckatsu, Gyoji) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
+                            False, _TeacherId, dat.RenNo, dat.Gkatsu, dat.Jkatsu, dat.Ckatsu, dat.Gyoji)
+            Next
         End Sub
 
     End Class

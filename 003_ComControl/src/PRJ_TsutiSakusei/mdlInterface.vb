@@ -8,6 +8,12 @@ Namespace PRJ_TsutiSakusei
             ComShare.GL.clsGlobal.G_Gaki = prmGaki
         End Sub
 
+        ''' <summary>学級の連動: the report-card screens go on with the class chosen on one of them.</summary>
+        Public Sub SetClassInfo(ByVal prmCL As ComClass.CL)
+            ComShare.GL.clsGlobal.G_ClassId = prmCL.D_CL_INFO.ClassId
+            ComShare.GL.clsGlobal.G_Nen = prmCL.D_CL_INFO.Nen
+        End Sub
+
     End Module
 
 End Namespace
