@@ -1,0 +1,19 @@
+Namespace PRJ_TsutiSakusei
+
+    ''' <summary>What the report-card screens share.</summary>
+    Public Module mdlInterface
+
+        ''' <summary>学期の連動: the report-card screens open on the term chosen on one of them.</summary>
+        Public Sub ChangeGaki(ByVal prmGaki As Integer, ByVal prmTCN As ComTeacher.TCN)
+            ComShare.GL.clsGlobal.G_Gaki = prmGaki
+        End Sub
+
+        ''' <summary>学級の連動: the report-card screens go on with the class chosen on one of them.</summary>
+        Public Sub SetClassInfo(ByVal prmCL As ComClass.CL)
+            ComShare.GL.clsGlobal.G_ClassId = prmCL.D_CL_INFO.ClassId
+            ComShare.GL.clsGlobal.G_Nen = prmCL.D_CL_INFO.Nen
+        End Sub
+
+    End Module
+
+End Namespace
