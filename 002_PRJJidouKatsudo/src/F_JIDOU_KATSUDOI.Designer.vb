@@ -105,7 +105,7 @@ Partial Public Class F_JIDOU_KATSUDOI
         Next
         Me.FpSpread1_Sheet1.Columns.Get(12).Width = 40.0!
         Me.FpSpread1_Sheet1.Rows.Get(0).Height = 22.0!
-        Me.FpSpread1_Sheet1.Rows.Get(1).Height = 40.0!
+        Me.FpSpread1_Sheet1.Rows.Get(1).Height = 58.0!
         Me.FpSpread1_Sheet1.Rows.Get(2).Height = 20.0!
         Me.FpSpread1_Sheet1.FrozenColumnCount = 2
         Me.FpSpread1_Sheet1.FrozenRowCount = 3
@@ -139,7 +139,7 @@ Partial Public Class F_JIDOU_KATSUDOI
         Me.FpSpread2_Sheet1.Cells.Get(0, 42).ColumnSpan = 4
         Me.FpSpread2_Sheet1.Cells.Get(0, 42).RowSpan = 2
         Me.FpSpread2_Sheet1.Columns.Get(0).Width = 32.0!
-        Me.FpSpread2_Sheet1.Columns.Get(1).Width = 110.0!
+        Me.FpSpread2_Sheet1.Columns.Get(1).Width = 96.0!
         For i As Integer = 0 To 9
             Me.FpSpread2_Sheet1.Cells.Get(1, 2 + 4 * i).Value = items(i)
             Me.FpSpread2_Sheet1.Cells.Get(1, 2 + 4 * i).ColumnSpan = 4
@@ -150,10 +150,10 @@ Partial Public Class F_JIDOU_KATSUDOI
         Next
         Me.FpSpread2_Sheet1.Cells.Get(2, 45).Value = "年"
         For j As Integer = 42 To 45
-            Me.FpSpread2_Sheet1.Columns.Get(j).Width = 22.0!
+            Me.FpSpread2_Sheet1.Columns.Get(j).Width = 20.0!
         Next
         Me.FpSpread2_Sheet1.Rows.Get(0).Height = 22.0!
-        Me.FpSpread2_Sheet1.Rows.Get(1).Height = 40.0!
+        Me.FpSpread2_Sheet1.Rows.Get(1).Height = 58.0!
         Me.FpSpread2_Sheet1.Rows.Get(2).Height = 20.0!
         Me.FpSpread2_Sheet1.FrozenColumnCount = 2
         Me.FpSpread2_Sheet1.FrozenRowCount = 3
@@ -197,12 +197,12 @@ Partial Public Class F_JIDOU_KATSUDOI
         Me.ComHimaSubPanel2.SetBounds(0, 166, 212, 67)
         Me.ComHimaSubPanel2.Name = "ComHimaSubPanel2"
         Me.ComHimaSubPanel2.Title = "カーソルの方向"
-        Me.rdbCursor1.AutoSize = True
+        Me.rdbCursor1.Size = New System.Drawing.Size(44, 22)
         Me.rdbCursor1.Checked = True
         Me.rdbCursor1.Location = New System.Drawing.Point(24, 32)
         Me.rdbCursor1.Name = "rdbCursor1"
         Me.rdbCursor1.Text = "右"
-        Me.rdbCursor2.AutoSize = True
+        Me.rdbCursor2.Size = New System.Drawing.Size(44, 22)
         Me.rdbCursor2.Location = New System.Drawing.Point(112, 32)
         Me.rdbCursor2.Name = "rdbCursor2"
         Me.rdbCursor2.Text = "下"

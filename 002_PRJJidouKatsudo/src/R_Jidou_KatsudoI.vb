@@ -28,16 +28,21 @@ Public Class R_Jidou_KatsudoIGaki
         Header.Controls.AddRange({lblTitle, lblClass, lblGakki})
         Dim detail As New AR.Detail With {.Height = 0.25F}
         Dim footer As New AR.ReportFooter With {.Height = 0.25F}
-        Cell(Header, "番号", "", 0, 0.95F, 0.4F, 0.35F)
-        Cell(Header, "児童氏名", "", 0.4F, 0.95F, 1.3F, 0.35F)
+        Cell(Header, "番号", "", 0, 0.6F, 0.4F, 0.7F)
+        Cell(Header, "児童氏名", "", 0.4F, 0.6F, 1.3F, 0.7F)
         Cell(detail, "", "MeiboNo", 0, 0, 0.4F, 0.25F)
         Cell(detail, "", "JidoNm", 0.4F, 0, 1.3F, 0.25F)
         Cell(footer, "合計", "", 0, 0, 1.7F, 0.25F)
         Dim x As Single = 1.7F
         For Each item As String In Enumerable.Range(1, 10).Select(Function(i) "Koudou" & i).Concat({"KoudouSum"})
             For Each s As String In suffixes
-                Cell(Header, If(s = "" OrElse s = "_1", If(item = "KoudouSum", "計", item.Substring(6)), ""), "", x, 0.6F, colWidth, 0.35F)
-                Cell(Header, TermName(s), "", x, 0.95F, colWidth, 0.35F)
+                Dim heading As String = If(item = "KoudouSum", "計", item.Substring(6))
+                If s = "" Then
+                    Cell(Header, heading, "", x, 0.6F, colWidth, 0.7F)
+                Else
+                    Cell(Header, If(s = "_1", heading, ""), "", x, 0.6F, colWidth, 0.35F)
+                    Cell(Header, TermName(s), "", x, 0.95F, colWidth, 0.35F)
+                End If
                 Cell(detail, "", item & s, x, 0, colWidth, 0.25F)
                 Cell(footer, "", "Class" & item & s, x, 0, colWidth, 0.25F)
                 x += colWidth
