@@ -22,6 +22,11 @@ Public Class JidouKatsudoITests
     Private ReadOnly _Timer As New Timer With {.Interval = 30}
     Private _Messages As Integer
     Private _Kenin As ComDialog.ComKenin
+    Private _KeninCount As String              ' set: the seal dialog is answered OK with this count
+    Private _Report As GrapeCity.ActiveReports.SectionReport
+    Private _Book As String                    ' set: the Excel read/write dialog writes (or reads) this book
+    Private _ReadBook As Boolean
+    Private _Findings As ListViewItem()
     Private _Form As F_JIDOU_KATSUDOI
 
     Public Sub New()
@@ -46,7 +51,7 @@ Public Class JidouKatsudoITests
         G_DB.Connect()
         Try
             G_DB.Execute("DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0201%'", True)
-            G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_JIDOU_KATSUDOI', 'F_KoumuSidoL')", True)
+            G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_JIDOU_KATSUDOI', 'F_KoumuSidoL', 'KeninSido')", True)
             G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
             G_SY = New ComSys.SY(G_DB)
         Finally
@@ -63,7 +68,24 @@ Public Class JidouKatsudoITests
                 f.DialogResult = DialogResult.Yes
             ElseIf TypeOf f Is ComDialog.ComKenin Then
                 _Kenin = CType(f, ComDialog.ComKenin)
-                f.DialogResult = DialogResult.Cancel
+                If _KeninCount Is Nothing Then
+                    f.DialogResult = DialogResult.Cancel
+                Else
+                    CType(f.Controls.Find("cmbKenin", True)(0), ComboBox).SelectedValue = _KeninCount
+                    CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                End If
+            ElseIf TypeOf f Is PRJ_ExcelReadWrite.F_ReadWriteSelect Then
+                Dim rw = CType(f, PRJ_ExcelReadWrite.F_ReadWriteSelect)
+                rw.GetType().GetMethod(If(_ReadBook, "ReadBook", "WriteBook"), ANY).Invoke(rw, {_Book})
+                rw.P_Result = _ReadBook
+                f.DialogResult = DialogResult.OK
+            ElseIf TypeOf f Is PRJ_KoumuRenkei.F_KoumuAyumiL Then
+                _Findings = CType(f.Controls.Find("lvwList", True)(0), ListView).Items.Cast(Of ListViewItem)().ToArray()
+                f.Close()
+            ElseIf TypeOf f Is ComReport.ComViewer Then
+                _Report = CType(f, ComReport.ComViewer).Report
+                CType(f.Controls.Find("btnPrint", True)(0), Button).PerformClick()
+                f.Close()
             End If
         Next
     End Sub
@@ -283,6 +305,62 @@ Public Class JidouKatsudoITests
         Assert.Same(_Form.C_CL, asked)
         Assert.True(_Kenin.P_校務支援行動の記録)                   ' the linkage file: no seal boxes
         Assert.True(_Kenin.P_C4)
+    End Sub
+
+    <Fact>
+    Public Sub Guidance_print_asks_the_seals_and_prints_the_class()
+        Dim folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Configuration.ConfigurationManager.AppSettings("PrintFolder"))
+        IO.Directory.CreateDirectory(folder)
+        Dim before As String() = IO.Directory.GetFiles(folder, "*行動の記録_*.png")
+        Start(F_JIDOU_KATSUDOI.起動モード.指導要録)
+        ClickCell("FpSpread1", ROW1, COL_K1)
+        _KeninCount = "2"
+        Click(Member(Of Control)("btnPrint"))
+        Dim printed = IO.Directory.GetFiles(folder, "*行動の記録_*.png").Except(before).ToArray()
+        Assert.Single(printed)
+        Assert.Equal(2, CType(_Report, R_Jidou_KatsudoIGaki_SIDO).m_intKeninsu)
+        Assert.Equal("2", G_TC.L_TC_PRINT_DEFAULT.FindData("KeninSido").S01)
+        Assert.Equal("○", CType(_Report.DataSource, DataTable).Rows(0)("Koudou1"))
+        For Each f In printed
+            IO.File.Delete(f)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Excel_write_and_read_back_reloads_the_marks()
+        Start(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
+        ClickCell("FpSpread1", ROW1, COL_K1)
+        _Book = IO.Path.Combine(IO.Path.GetTempPath(), "jki_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "行動の記録一覧表.xlsx"), _Book)
+        Click(Member(Of Control)("btnExcelRW"))                 ' saves, then writes the book
+        Dim xls As New ComControl.ComExcel()
+        xls.OpenBook(_Book, "")
+        Assert.Equal("○", xls.Cell("C5").Value)
+        xls.Cell("C5").Value = ""
+        xls.Cell("D6").Value = "○"
+        xls.Cell("E6").Value = "×"                             ' not a mark
+        xls.CloseBook(True)
+        _ReadBook = True
+        Click(Member(Of Control)("btnExcelRW"))
+        Assert.Equal({"", "", "0"}, Counts("FpSpread1", ROW1, COL_K1, COL_K1 + 1, COL_SUM))
+        Assert.Equal({"○", "", "1"}, Counts("FpSpread1", ROW1 + 1, COL_K1 + 1, COL_K1 + 2, COL_SUM))
+        IO.File.Delete(_Book)
+    End Sub
+
+    <Fact>
+    Public Sub Findings_list_saves_first_and_shows_the_year()
+        clsGlobal.G_Gaki = 9
+        Start(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
+        ClickCell("FpSpread2", ROW1, 5)                         ' item 1 of the year
+        Click(Member(Of Control)("btnSyoken"))
+        Assert.Equal(10, _Findings.Length)
+        Assert.Equal({"中村　悠真", "○", ""}, {_Findings(0).SubItems(1).Text, _Findings(0).SubItems(2).Text, _Findings(0).SubItems(3).Text})
+        G_DB.Connect()
+        Try
+            Assert.Equal("○", G_DB.Fill("SELECT Koudou1 FROM D_JIDO_INFO WHERE JidoId = 'J020101' AND Gaki = 9").Rows(0)(0))
+        Finally
+            G_DB.DisConnect(True)
+        End Try
     End Sub
 
 End Class
