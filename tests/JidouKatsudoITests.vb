@@ -158,6 +158,12 @@ Public Class JidouKatsudoITests
         Return cols.Select(Function(c) Sheet(name).Cells(row, c).Text).ToArray()
     End Function
 
+    ''' <summary>Clicks a control as the user does (its Click event).</summary>
+    Private Shared Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
     Private Function LastRow(ByVal name As String) As Integer
         Return Sheet(name).RowCount - 1
     End Function
@@ -209,12 +215,6 @@ Public Class JidouKatsudoITests
         Assert.Equal("", Sheet("FpSpread1").Cells(ROW1, COL_K1).Text)
         Assert.Equal({"0", "0"}, Counts("FpSpread1", LastRow("FpSpread1"), COL_K1, COL_SUM))
         Assert.Equal(2, _Messages)
-    End Sub
-
-    ''' <summary>Clicks a control as the user does (its Click event).</summary>
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-        Application.DoEvents()
     End Sub
 
     ' Year grid: item i has the columns 4i-2 (term 1), 4i-1, 4i and 4i+1 (the year); the counts 42 to 45.
