@@ -5,7 +5,7 @@
 Public Class JD_SYUSSEKI_BO
     ''' <summary>児童ID</summary>
     Public Property JidoId As String = String.Empty
-    ''' <summary>月</summary>
+    ''' <summary>月（月値: 4月 = 1）</summary>
     Public Property Month As Integer
     ''' <summary>日</summary>
     Public Property Day As Integer
