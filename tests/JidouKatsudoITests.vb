@@ -130,14 +130,14 @@ Public Class JidouKatsudoITests
     End Function
 
     ''' <summary>A new start of the program: the teacher's settings read again, the screen opened.</summary>
-    Private Sub Restart()
+    Private Sub Restart(Optional ByVal mode As F_JIDOU_KATSUDOI.起動モード = F_JIDOU_KATSUDOI.起動モード.児童情報)
         G_DB.Connect()
         Try
             G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
         Finally
             G_DB.DisConnect(True)
         End Try
-        Start(F_JIDOU_KATSUDOI.起動モード.児童情報)
+        Start(mode)
     End Sub
 
     ''' <summary>A left click on the cell of the grid ("FpSpread1" or "FpSpread2").</summary>
@@ -264,9 +264,13 @@ Public Class JidouKatsudoITests
         Dim s = Sheet("FpSpread1")
         Assert.Equal(3 + 9 + 2, s.RowCount)
         Assert.DoesNotContain("J020110", Enumerable.Range(ROW1, 9).Select(Function(r) CStr(s.Cells(r, 1).Tag)))
+        Click(Member(Of Control)("btnClose"))                  ' the choice is kept
+        Restart(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
+        Assert.True(Member(Of CheckBox)("chkTenFlg").Checked)
+        Assert.Equal(3 + 9 + 2, Sheet("FpSpread1").RowCount)
         Member(Of CheckBox)("chkTenFlg").Checked = False
         Application.DoEvents()
-        Assert.Equal("J020110", s.Cells(ROW1 + 9, 1).Tag)
+        Assert.Equal("J020110", Sheet("FpSpread1").Cells(ROW1 + 9, 1).Tag)
     End Sub
 
     <Fact>
