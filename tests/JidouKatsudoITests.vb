@@ -22,6 +22,11 @@ Public Class JidouKatsudoITests
     Private ReadOnly _Timer As New Timer With {.Interval = 30}
     Private _Messages As Integer
     Private _Kenin As ComDialog.ComKenin
+    Private _KeninCount As String              ' set: the seal dialog is answered OK with this count
+    Private _Report As GrapeCity.ActiveReports.SectionReport
+    Private _Book As String                    ' set: the Excel read/write dialog writes (or reads) this book
+    Private _ReadBook As Boolean
+    Private _Findings As ListViewItem()
     Private _Form As F_JIDOU_KATSUDOI
 
     Public Sub New()
@@ -46,7 +51,7 @@ Public Class JidouKatsudoITests
         G_DB.Connect()
         Try
             G_DB.Execute("DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0201%'", True)
-            G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_JIDOU_KATSUDOI', 'F_KoumuSidoL')", True)
+            G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_JIDOU_KATSUDOI', 'F_KoumuSidoL', 'KeninSido')", True)
             G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
             G_SY = New ComSys.SY(G_DB)
         Finally
@@ -63,7 +68,24 @@ Public Class JidouKatsudoITests
                 f.DialogResult = DialogResult.Yes
             ElseIf TypeOf f Is ComDialog.ComKenin Then
                 _Kenin = CType(f, ComDialog.ComKenin)
-                f.DialogResult = DialogResult.Cancel
+                If _KeninCount Is Nothing Then
+                    f.DialogResult = DialogResult.Cancel
+                Else
+                    CType(f.Controls.Find("cmbKenin", True)(0), ComboBox).SelectedValue = _KeninCount
+                    CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                End If
+            ElseIf TypeOf f Is PRJ_ExcelReadWrite.F_ReadWriteSelect Then
+                Dim rw = CType(f, PRJ_ExcelReadWrite.F_ReadWriteSelect)
+                rw.GetType().GetMethod(If(_ReadBook, "ReadBook", "WriteBook"), ANY).Invoke(rw, {_Book})
+                rw.P_Result = _ReadBook
+                f.DialogResult = DialogResult.OK
+            ElseIf TypeOf f Is PRJ_KoumuRenkei.F_KoumuAyumiL Then
+                _Findings = CType(f.Controls.Find("lvwList", True)(0), ListView).Items.Cast(Of ListViewItem)().ToArray()
+                f.Close()
+            ElseIf TypeOf f Is ComReport.ComViewer Then
+                _Report = CType(f, ComReport.ComViewer).Report
+                CType(f.Controls.Find("btnPrint", True)(0), Button).PerformClick()
+                f.Close()
             End If
         Next
     End Sub
@@ -108,14 +130,14 @@ Public Class JidouKatsudoITests
     End Function
 
     ''' <summary>A new start of the program: the teacher's settings read again, the screen opened.</summary>
-    Private Sub Restart()
+    Private Sub Restart(Optional ByVal mode As F_JIDOU_KATSUDOI.起動モード = F_JIDOU_KATSUDOI.起動モード.児童情報)
         G_DB.Connect()
         Try
             G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
         Finally
             G_DB.DisConnect(True)
         End Try
-        Start(F_JIDOU_KATSUDOI.起動モード.児童情報)
+        Start(mode)
     End Sub
 
     ''' <summary>A left click on the cell of the grid ("FpSpread1" or "FpSpread2").</summary>
@@ -135,6 +157,12 @@ Public Class JidouKatsudoITests
     Private Function Counts(ByVal name As String, ByVal row As Integer, ByVal ParamArray cols() As Integer) As String()
         Return cols.Select(Function(c) Sheet(name).Cells(row, c).Text).ToArray()
     End Function
+
+    ''' <summary>Clicks a control as the user does (its Click event).</summary>
+    Private Shared Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
 
     Private Function LastRow(ByVal name As String) As Integer
         Return Sheet(name).RowCount - 1
@@ -189,12 +217,6 @@ Public Class JidouKatsudoITests
         Assert.Equal(2, _Messages)
     End Sub
 
-    ''' <summary>Clicks a control as the user does (its Click event).</summary>
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-        Application.DoEvents()
-    End Sub
-
     ' Year grid: item i has the columns 4i-2 (term 1), 4i-1, 4i and 4i+1 (the year); the counts 42 to 45.
     <Fact>
     Public Sub Year_view_shows_terms_one_to_three_and_the_year()
@@ -242,9 +264,13 @@ Public Class JidouKatsudoITests
         Dim s = Sheet("FpSpread1")
         Assert.Equal(3 + 9 + 2, s.RowCount)
         Assert.DoesNotContain("J020110", Enumerable.Range(ROW1, 9).Select(Function(r) CStr(s.Cells(r, 1).Tag)))
+        Click(Member(Of Control)("btnClose"))                  ' the choice is kept
+        Restart(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
+        Assert.True(Member(Of CheckBox)("chkTenFlg").Checked)
+        Assert.Equal(3 + 9 + 2, Sheet("FpSpread1").RowCount)
         Member(Of CheckBox)("chkTenFlg").Checked = False
         Application.DoEvents()
-        Assert.Equal("J020110", s.Cells(ROW1 + 9, 1).Tag)
+        Assert.Equal("J020110", Sheet("FpSpread1").Cells(ROW1 + 9, 1).Tag)
     End Sub
 
     <Fact>
@@ -283,6 +309,62 @@ Public Class JidouKatsudoITests
         Assert.Same(_Form.C_CL, asked)
         Assert.True(_Kenin.P_校務支援行動の記録)                   ' the linkage file: no seal boxes
         Assert.True(_Kenin.P_C4)
+    End Sub
+
+    <Fact>
+    Public Sub Guidance_print_asks_the_seals_and_prints_the_class()
+        Dim folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Configuration.ConfigurationManager.AppSettings("PrintFolder"))
+        IO.Directory.CreateDirectory(folder)
+        Dim before As String() = IO.Directory.GetFiles(folder, "*行動の記録_*.png")
+        Start(F_JIDOU_KATSUDOI.起動モード.指導要録)
+        ClickCell("FpSpread1", ROW1, COL_K1)
+        _KeninCount = "2"
+        Click(Member(Of Control)("btnPrint"))
+        Dim printed = IO.Directory.GetFiles(folder, "*行動の記録_*.png").Except(before).ToArray()
+        Assert.Single(printed)
+        Assert.Equal(2, CType(_Report, R_Jidou_KatsudoIGaki_SIDO).m_intKeninsu)
+        Assert.Equal("2", G_TC.L_TC_PRINT_DEFAULT.FindData("KeninSido").S01)
+        Assert.Equal("○", CType(_Report.DataSource, DataTable).Rows(0)("Koudou1"))
+        For Each f In printed
+            IO.File.Delete(f)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Excel_write_and_read_back_reloads_the_marks()
+        Start(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
+        ClickCell("FpSpread1", ROW1, COL_K1)
+        _Book = IO.Path.Combine(IO.Path.GetTempPath(), "jki_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "行動の記録一覧表.xlsx"), _Book)
+        Click(Member(Of Control)("btnExcelRW"))                 ' saves, then writes the book
+        Dim xls As New ComControl.ComExcel()
+        xls.OpenBook(_Book, "")
+        Assert.Equal("○", xls.Cell("C5").Value)
+        xls.Cell("C5").Value = ""
+        xls.Cell("D6").Value = "○"
+        xls.Cell("E6").Value = "×"                             ' not a mark
+        xls.CloseBook(True)
+        _ReadBook = True
+        Click(Member(Of Control)("btnExcelRW"))
+        Assert.Equal({"", "", "0"}, Counts("FpSpread1", ROW1, COL_K1, COL_K1 + 1, COL_SUM))
+        Assert.Equal({"○", "", "1"}, Counts("FpSpread1", ROW1 + 1, COL_K1 + 1, COL_K1 + 2, COL_SUM))
+        IO.File.Delete(_Book)
+    End Sub
+
+    <Fact>
+    Public Sub Findings_list_saves_first_and_shows_the_year()
+        clsGlobal.G_Gaki = 9
+        Start(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
+        ClickCell("FpSpread2", ROW1, 5)                         ' item 1 of the year
+        Click(Member(Of Control)("btnSyoken"))
+        Assert.Equal(10, _Findings.Length)
+        Assert.Equal({"中村　悠真", "○", ""}, {_Findings(0).SubItems(1).Text, _Findings(0).SubItems(2).Text, _Findings(0).SubItems(3).Text})
+        G_DB.Connect()
+        Try
+            Assert.Equal("○", G_DB.Fill("SELECT Koudou1 FROM D_JIDO_INFO WHERE JidoId = 'J020101' AND Gaki = 9").Rows(0)(0))
+        Finally
+            G_DB.DisConnect(True)
+        End Try
     End Sub
 
 End Class
