@@ -31,6 +31,7 @@ INSERT INTO M_SYUUAN_JUNKYO_ZENKO (Nendo, Nen, SubjectCd, JunkyoCd) VALUES
     (2026, 1, 1, 'K1'), (2026, 1, 3, 'S1'), (2026, 1, 5, 'L1'), (2026, 5, 12, 'G5');
 INSERT INTO M_NENKANSHIDOU_JUNKYO (Nendo, Nen, SubjectCd, JunkyoCd) VALUES
     (2026, 1, 1, 'N1');
+
 -- h-class: teacher T001's classes of school year 2026, C0101 (grade 1, 組 1) and C0201 (grade 2,
 -- 組 1), ten pupils each. J010110 transferred into C0101 on 2026-05-11 (days before are
 -- 転入前); J020110 left C0201 after 2026-04-24 (TenFlg 1, days after are 転出後). Three terms

@@ -78,6 +78,7 @@ CREATE TABLE M_SYUUAN_JUNKYO (
 CREATE TABLE M_SYUUAN_JUNKYO_ZENKO (LIKE M_SYUUAN_JUNKYO INCLUDING DEFAULTS);
 
 CREATE TABLE M_NENKANSHIDOU_JUNKYO (LIKE M_SYUUAN_JUNKYO INCLUDING DEFAULTS);
+
 -- h-class: classes, pupils, their per-term/per-month records and attendance, and the class's
 -- term periods and school calendar (ComClass.CL and its lists, ComTeacher.TCN).
 CREATE TABLE M_CLASS (
