@@ -54,7 +54,7 @@ Partial Public Class F_SYUKETSU_D
 
                 ControlSyuseki_D(G_Gaki, KaiinId)
 
-                Dim Syuseki_D As ComClass.JD_SYUSSEKI_D = L_JD_SYUSSEKI_D.FindData(KaiinId, G_Gaki, _Month, _Day)
+                Dim Syuseki_D As ComClass.JD_SYUSSEKI_D = C_CL.L_JD_SYUSSEKI_D.FindData(KaiinId, G_Gaki, _Month, _Day)
 
                 ' Columns 2 to 8 are the seven marks, in the same order as these properties. When
                 ' no record exists for the date, the row is blanked rather than left with what was
@@ -98,7 +98,7 @@ Partial Public Class F_SYUKETSU_D
 
                 ControlSyuseki_D(G_Gaki, KaiinId)
 
-                Dim Syuseki_D As ComClass.JD_SYUSSEKI_D = L_JD_SYUSSEKI_D.FindData(KaiinId, G_Gaki, _Month, _Day)
+                Dim Syuseki_D As ComClass.JD_SYUSSEKI_D = C_CL.L_JD_SYUSSEKI_D.FindData(KaiinId, G_Gaki, _Month, _Day)
 
                 If String.IsNullOrEmpty(Syuseki_D.JidoId) = False Then
                     .Cells(.ActiveRowIndex, 2).Value = Syuseki_D.SyusekiKigo
@@ -251,7 +251,7 @@ Partial Public Class F_SYUKETSU_D
 
                 ControlSyuseki_D(G_Gaki, KaiinId)
 
-                Dim Syuseki_D As ComClass.JD_SYUSSEKI_D = L_JD_SYUSSEKI_D.FindData(KaiinId, G_Gaki, _Month, _Day)
+                Dim Syuseki_D As ComClass.JD_SYUSSEKI_D = C_CL.L_JD_SYUSSEKI_D.FindData(KaiinId, G_Gaki, _Month, _Day)
 
                 If String.IsNullOrEmpty(Syuseki_D.JidoId) = False Then
                     .Cells(e.PasteRow, 2).Value = Syuseki_D.SyusekiKigo
@@ -295,7 +295,7 @@ Partial Public Class F_SYUKETSU_D
 
         CreateComboBox()
 
-        Dim TcPrintDefault As ComTeacher.TC_PRINT_DEFAULT = L_TC_PRINT_DEFAULT.FindData(TC_PRINT_DEFAULT_NAME)
+        Dim TcPrintDefault As ComTeacher.TC_PRINT_DEFAULT = G_TC.L_TC_PRINT_DEFAULT.FindData(TC_PRINT_DEFAULT_NAME)
         With TcPrintDefault
             ' The saved default picks the cursor option. Values other than "1" or "2" leave the
             ' radio buttons as they are.
@@ -343,7 +343,7 @@ Partial Public Class F_SYUKETSU_D
                 ' treated as checked.
                 If MeiboNo >= 1 Then
                     ' 児童検索
-                    Dim CL As ComClass.JD_BASE = L_JD_BASE.FindDataMeiboNo(MeiboNo)
+                    Dim CL As ComClass.JD_BASE = C_CL.L_JD_BASE.FindDataMeiboNo(MeiboNo)
                     If String.IsNullOrEmpty(CL.JidoId) = False Then
                         With FpSpread.ActiveSheet
                             .Cells(Row, 0).Value = gfncEmptyCnvInt(CL.MeiboNo.ToString)
@@ -352,7 +352,7 @@ Partial Public Class F_SYUKETSU_D
                             If Not (String.IsNullOrEmpty(_Month)) _
                                 AndAlso Not (String.IsNullOrEmpty(_Day)) Then
 
-                                Dim JD_SYUSSEKI_D As ComClass.JD_SYUSSEKI_D = L_JD_SYUSSEKI_D.FindData(CL.JidoId, G_Gaki, _Month, _Day)
+                                Dim JD_SYUSSEKI_D As ComClass.JD_SYUSSEKI_D = C_CL.L_JD_SYUSSEKI_D.FindData(CL.JidoId, G_Gaki, _Month, _Day)
                                 ' Marks are written only when a record exists. A child with none
                                 ' keeps whatever DetailCellSetInfo left in the row.
                                 If String.IsNullOrEmpty(JD_SYUSSEKI_D.JidoId) = False Then

@@ -39,10 +39,6 @@ Partial Public Class F_SYUKETSU_D
     '===========================================================================
     '  画面定数
     '===========================================================================
-    Public Enum 起動モード
-        出席管理        '出席情報からの起動
-        児童情報        '児童基本と同じ呼び出し
-    End Enum
     Public WriteOnly Property ExecMode() As 起動モード
         Set(ByVal Value As 起動モード)
             _ExecMode = Value
@@ -52,6 +48,11 @@ Partial Public Class F_SYUKETSU_D
     ''' If ExecMode is never set, the screen runs in 児童情報 mode. The property is write-only.
     ''' </summary>
     Private _ExecMode As 起動モード = 起動モード.児童情報
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Dim _Month As String = String.Empty
     Dim _Day As String = String.Empty
 

@@ -16,7 +16,6 @@ Partial Public Class F_SYUKETSU_M
     End Property
 
     Private _Month As String = String.Empty
-    Private _LoadFlag As Boolean
 
 #Region "スプレッド関連列定数定義"
     '------------------------------------------------
@@ -151,7 +150,7 @@ Partial Public Class F_SYUKETSU_M
             For Idx = ROW_Title2 + 1 To MySpreadObj.ActiveSheet.RowCount - 1
                 sJidoId = MySpreadObj.ActiveSheet.Cells(Idx, COL_JidoNm).Tag.ToString()
                 MeiboNo = Me.GetMeiboNo(MySpreadObj, Idx)
-                MotoCL = L_JD_BASE.FindDataMeiboNo(MeiboNo)
+                MotoCL = C_CL.L_JD_BASE.FindDataMeiboNo(MeiboNo)
                 ' Rows with no pupil ID in the name cell's Tag, and pupils whose TenFlg is
                 ' non-zero, keep their class days.
                 If Not String.IsNullOrEmpty(sJidoId) AndAlso MotoCL.TenFlg = 0 Then
@@ -174,12 +173,12 @@ Partial Public Class F_SYUKETSU_M
                 ' Rows without a roster number above zero have no pupil to look up.
                 If MeiboNo < 1 Then Continue For
 
-                MotoCL = L_JD_BASE.FindDataMeiboNo(MeiboNo)
+                MotoCL = C_CL.L_JD_BASE.FindDataMeiboNo(MeiboNo)
                 If String.IsNullOrEmpty(MotoCL.JidoId) Then Continue For
 
                 ' Only required days and days attended are copied back. They are the columns the
                 ' recalculation changes, and the other counts stay as typed.
-                ClassDB = L_JD_SYUSSEKI_M.FindData(MotoCL.JidoId, G_Gaki, CInt(_Month))
+                ClassDB = C_CL.L_JD_SYUSSEKI_M.FindData(MotoCL.JidoId, G_Gaki, CInt(_Month))
                 ' 展開フラグは除く
                 If Not String.IsNullOrEmpty(ClassDB.JidoId) AndAlso MotoCL.TenFlg = 0 Then
                     MySpreadObj.ActiveSheet.Cells(rowNo, COL_YouSyuseki).Value = clsUtil.gfncZeroMinusEmptyCnvInt(ClassDB.YouSyuseki)
@@ -293,7 +292,7 @@ Partial Public Class F_SYUKETSU_M
         Me.ControlSyuseki_M(G_Gaki, sJidoId)
 
         ' クラスから最新データを検索
-        DispData = L_JD_SYUSSEKI_M.FindData(sJidoId, G_Gaki, CInt(_Month))
+        DispData = C_CL.L_JD_SYUSSEKI_M.FindData(sJidoId, G_Gaki, CInt(_Month))
 
         ' 存在する時のみ表示を入れ替える
         If Not String.IsNullOrEmpty(DispData.JidoId) Then
@@ -331,7 +330,7 @@ Partial Public Class F_SYUKETSU_M
         Me.ControlSyuseki_M(G_Gaki, sJidoId)
 
         ' クラスから最新データを検索
-        DispData = L_JD_SYUSSEKI_M.FindData(sJidoId, G_Gaki, CInt(_Month))
+        DispData = C_CL.L_JD_SYUSSEKI_M.FindData(sJidoId, G_Gaki, CInt(_Month))
 
         ' 存在する時のみ表示を入れ替える
         If Not String.IsNullOrEmpty(DispData.JidoId) Then

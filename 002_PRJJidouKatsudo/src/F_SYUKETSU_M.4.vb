@@ -223,6 +223,39 @@ Partial Public Class F_SYUKETSU_M
     End Sub
 
     ''' <summary>
+    ''' 明細セル書式の設定: 25 pupil rows in grid 1 and 20 in grid 2 (GetMeiboNo numbers grid 2 from
+    ''' 26), emptied, with an empty Tag on every cell (ProcSearch and the handlers read the name
+    ''' cell's Tag). The counts can be typed once a month is chosen; 要出席 and 出席 are derived, so
+    ''' they stay locked.
+    ''' </summary>
+    Private Sub DetailCellSetInfo()
+        Dim MonthSet As Boolean = Not String.IsNullOrEmpty(_Month)
+
+        For i As Integer = 1 To 2
+            Dim FpSpread As ComSpread.ComSpread = GetFpSpread(i)
+            FpSpread.ActiveSheet.RowCount = ROW_Title2 + 1 + If(i = 1, 25, 20)
+            FpSpread.ActiveSheet.Cells(ROW_Title2 + 1, 0, FpSpread.ActiveSheet.RowCount - 1, FpSpread.ActiveSheet.ColumnCount - 1).Value = String.Empty
+            FpSpread.ActiveSheet.Cells(ROW_Title2 + 1, 0, FpSpread.ActiveSheet.RowCount - 1, FpSpread.ActiveSheet.ColumnCount - 1).Tag = String.Empty
+
+            For r As Integer = ROW_Title2 + 1 To FpSpread.ActiveSheet.RowCount - 1
+                For c As Integer = 0 To FpSpread.ActiveSheet.ColumnCount - 1
+                    Select Case c
+                        Case COL_MeiboNo
+                            FpSpread.CustomCellSetText(r, c, CellHorizontalAlignment.Right, CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, False, False, "ＭＳ ゴシック", 11.25!, FontStyle.Regular, ImeMode.Disable, True, False)
+                        Case COL_JidoNm
+                            FpSpread.CustomCellSetText(r, c, CellHorizontalAlignment.Left, CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, False, False, "ＭＳ ゴシック", 11.25!, FontStyle.Regular, ImeMode.Hiragana, True, False)
+                        Case COL_YouSyuseki, COL_Syuseki
+                            FpSpread.CustomCellSetNumber(r, c, CellHorizontalAlignment.Right, CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, False, 0, 999, 0, "ＭＳ ゴシック", 11.25!, FontStyle.Regular, ImeMode.Disable, True, False)
+                        Case Else
+                            FpSpread.CustomCellSetNumber(r, c, CellHorizontalAlignment.Right, CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, False, 0, 999, 0, "ＭＳ ゴシック", 11.25!, FontStyle.Regular, ImeMode.Disable, Not MonthSet, MonthSet)
+                    End Select
+                Next
+                FpSpread.ActiveSheet.Rows(r).Height = 18
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
     ''' スプレッド識別コードを基に対象のスプレッドオブジェクトを返す
     ''' </summary>
     ''' <param name="intCnt">スプレッドのID</param>

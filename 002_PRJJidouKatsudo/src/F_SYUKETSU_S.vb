@@ -938,6 +938,37 @@ Public Class F_SYUKETSU_S
         Next
     End Sub
 
+    ''' <summary>
+    ''' 明細部分のセル属性の設定: 25 pupil rows in grid 1 and 20 in grid 2 (GetMeiboNo numbers grid 2
+    ''' from 26), emptied, with an empty Tag on every cell (the handlers read the name cell's Tag).
+    ''' 要出席日数 and 出席日数 are derived, so they stay locked.
+    ''' </summary>
+    Private Sub DetailCellSetInfo()
+        Dim Actspd As ComSpread.ComSpread
+        For intCnt As Integer = 1 To 2
+            Actspd = GetFpSpread(intCnt)
+            Actspd.ActiveSheet.RowCount = ROW_Title2 + 1 + If(intCnt = 1, 25, 20)
+            Actspd.ActiveSheet.Cells(ROW_Title2 + 1, 0, Actspd.ActiveSheet.RowCount - 1, Actspd.ActiveSheet.ColumnCount - 1).Value = String.Empty
+            Actspd.ActiveSheet.Cells(ROW_Title2 + 1, 0, Actspd.ActiveSheet.RowCount - 1, Actspd.ActiveSheet.ColumnCount - 1).Tag = String.Empty
+
+            For intRow As Integer = ROW_Title2 + 1 To Actspd.ActiveSheet.RowCount - 1
+                For intCol As Integer = 0 To Actspd.ActiveSheet.ColumnCount - 1
+                    Select Case intCol
+                        Case COL_MeiboNo
+                            Actspd.CustomCellSetText(intRow, intCol, FarPoint.Win.Spread.CellHorizontalAlignment.Right, FarPoint.Win.Spread.CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, False, False, "ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Windows.Forms.ImeMode.Disable, True, False)
+                        Case COL_JidoNm
+                            Actspd.CustomCellSetText(intRow, intCol, FarPoint.Win.Spread.CellHorizontalAlignment.Left, FarPoint.Win.Spread.CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, False, False, "ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Windows.Forms.ImeMode.Hiragana, True, False)
+                        Case COL_YouSyuseki, COL_Syuseki
+                            Actspd.CustomCellSetNumber(intRow, intCol, FarPoint.Win.Spread.CellHorizontalAlignment.Right, FarPoint.Win.Spread.CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, False, 0, 999, 0, "ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Windows.Forms.ImeMode.Disable, True, False)
+                        Case Else
+                            Actspd.CustomCellSetNumber(intRow, intCol, FarPoint.Win.Spread.CellHorizontalAlignment.Right, FarPoint.Win.Spread.CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, False, 0, 999, 0, "ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Windows.Forms.ImeMode.Disable, False, True)
+                    End Select
+                Next
+                Actspd.ActiveSheet.Rows(intRow).Height = 18
+            Next
+        Next
+    End Sub
+
     ''' <summary>スプレッドシートの取得</summary>
     ''' <param name="intCnt">カウンタ</param>
     ''' <returns>ComSpread.ComSpread</returns>
