@@ -16,6 +16,9 @@ Partial Public Class F_SYUKETSU_D
 
     '色の退避
 
+    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     '=========================================================================================
     '機能      :印刷処理を行う
     '返り値    :なし
@@ -539,6 +542,7 @@ Partial Public Class F_SYUKETSU_D
             End If
         End Try
     End Sub
+#End If
 
     '==========================================================================
     '機能      :各データ削除処理

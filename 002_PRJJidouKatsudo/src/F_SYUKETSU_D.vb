@@ -309,6 +309,9 @@ Partial Public Class F_SYUKETSU_D
 
 #Region "オーバーライド"
 
+    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     '******************************************************************************
     '   Print
     '******************************************************************************
@@ -336,6 +339,7 @@ Partial Public Class F_SYUKETSU_D
         ProcExcel()
 
     End Sub
+#End If
 
     Protected Overrides Function OnCloseButton() As Boolean
         ' The close returns whatever ProcExecute returns.

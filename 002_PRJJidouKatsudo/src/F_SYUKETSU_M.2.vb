@@ -241,6 +241,9 @@ Partial Public Class F_SYUKETSU_M
         Me.FpSpread1.Focus()
     End Sub
 
+    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     ''' <summary>
     ''' 印刷ボタンイベント
     ''' </summary>
@@ -263,6 +266,7 @@ Partial Public Class F_SYUKETSU_M
         ' Runs after the save above so the export holds the finished input.
         Me.ProcExcel()
     End Sub
+#End If
 
     ''' <summary>
     ''' 閉じる

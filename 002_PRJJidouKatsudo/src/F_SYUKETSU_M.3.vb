@@ -215,6 +215,9 @@ Partial Public Class F_SYUKETSU_M
     End Sub
 #End Region
 
+    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
 #Region " 印刷処理 "
     ''' <summary>
     ''' 印刷or Excel処理を行います
@@ -632,5 +635,6 @@ Partial Public Class F_SYUKETSU_M
         End If
     End Sub
 #End Region
+#End If
 
 End Class
