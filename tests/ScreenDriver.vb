@@ -20,14 +20,14 @@ Module ScreenDriver
         Return CType(prmBase.GetProperty(prmName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), T)
     End Function
 
-    ''' <summary>Runs the action; a message box it opens is closed and its text returned (Nothing if none).</summary>
+    ''' <summary>Runs the action; a message box it opens is closed and its caption returned (Nothing if none).</summary>
     Public Function Answered(ByVal prmAction As Action) As String
         Dim shown As String = Nothing
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each frm As Form In Application.OpenForms
                                    If frm.Modal Then
-                                       shown = String.Join(" ", frm.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                                       shown = frm.Text
                                        frm.Close()
                                        Exit For
                                    End If

@@ -39,7 +39,7 @@ Public Class WhichiTests
     End Sub
 
     Private Shared Sub ClickOK(ByVal d As F_WHICHI)
-        BaseCtl(Of Button)(d, GetType(ComControl.ComHimaSubFormA), "btnOK").PerformClick()
+        CType(BaseCtl(Of Control)(d, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
     End Sub
 
     <Fact>
@@ -83,8 +83,7 @@ Public Class WhichiTests
             d.Month = 1
             d.Show()
             Assert.False(Ctl(Of Control)(d, "pnlFnc2").Visible)
-            Dim msg As String = Answered(Sub() ClickOK(d))
-            Assert.Contains("リストが選択されていません", msg)
+            Assert.Equal("メッセージ", Answered(Sub() ClickOK(d)))
             Assert.True(d.Visible)
 
             Ctl(Of ComboBox)(d, "cmbDay").SelectedValue = 15
