@@ -131,7 +131,7 @@ Partial Public Class F_SYUKETSU_M
         ' Zero is rejected with a message rather than treated as blank, because blanking is
         ' already done by the clear button.
         If CInt(txtJnichi.Text) = 0 Then
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.txt入力範囲不正1)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.txt入力範囲不正1)
             Exit Sub
         End If
 
@@ -199,7 +199,7 @@ Partial Public Class F_SYUKETSU_M
     Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnClear.Click
         If String.IsNullOrEmpty(_Month) Then Exit Sub
 
-        If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.Y0020, "全児童の入力データ") = DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Y0020, "全児童の入力データ") = DialogResult.No Then
             Exit Sub
         End If
 
