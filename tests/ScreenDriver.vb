@@ -11,7 +11,7 @@ Module ScreenDriver
     End Function
 
     ''' <summary>Calls the handler (or other private method) of the form's own class.</summary>
-    Public Function Handle(ByVal f As Form, ByVal prmMethod As String, ByVal ParamArray prmArgs() As Object) As Object
+    Public Function CallHandler(ByVal f As Form, ByVal prmMethod As String, ByVal ParamArray prmArgs() As Object) As Object
         Return f.GetType().GetMethod(prmMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, prmArgs)
     End Function
 
