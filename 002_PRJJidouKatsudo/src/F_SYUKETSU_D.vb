@@ -39,10 +39,6 @@ Partial Public Class F_SYUKETSU_D
     '===========================================================================
     '  画面定数
     '===========================================================================
-    Public Enum 起動モード
-        出席管理        '出席情報からの起動
-        児童情報        '児童基本と同じ呼び出し
-    End Enum
     Public WriteOnly Property ExecMode() As 起動モード
         Set(ByVal Value As 起動モード)
             _ExecMode = Value
@@ -52,6 +48,11 @@ Partial Public Class F_SYUKETSU_D
     ''' If ExecMode is never set, the screen runs in 児童情報 mode. The property is write-only.
     ''' </summary>
     Private _ExecMode As 起動モード = 起動モード.児童情報
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Dim _Month As String = String.Empty
     Dim _Day As String = String.Empty
 
@@ -308,6 +309,9 @@ Partial Public Class F_SYUKETSU_D
 
 #Region "オーバーライド"
 
+    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     '******************************************************************************
     '   Print
     '******************************************************************************
@@ -335,6 +339,7 @@ Partial Public Class F_SYUKETSU_D
         ProcExcel()
 
     End Sub
+#End If
 
     Protected Overrides Function OnCloseButton() As Boolean
         ' The close returns whatever ProcExecute returns.
