@@ -17,6 +17,7 @@ Partial Public Class F_SYUKETSU_SUM
     Public Enum 起動モード
         児童情報
         通知表
+        指導要録
         行事予定作成
     End Enum
     ''' <summary>
@@ -386,7 +387,9 @@ Partial Public Class F_SYUKETSU_SUM
         Me.SetJD_INFO()
 
         ' 印刷
+#If SUM_PRINT Then
         Me.ProcPrint()
+#End If
 
     End Sub
 
@@ -404,7 +407,9 @@ Partial Public Class F_SYUKETSU_SUM
         Me.SetJD_INFO()
 
         ' EXCELファイル出力
+#If SUM_PRINT Then
         Me.ProcExcel()
+#End If
 
     End Sub
 

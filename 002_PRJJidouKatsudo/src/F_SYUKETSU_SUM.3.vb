@@ -18,27 +18,10 @@ Partial Public Class F_SYUKETSU_SUM : Inherits ComControl.ComHimaFormC
     '行列色
 
     'TC_PRINT_DEFAULT用
-    Private ReadOnly TC_PRINT_DEFAULT_G_NAME As String
-    Private ReadOnly TC_PRINT_DEFAULT_N_NAME As String
 
 #End Region
 
 #Region "プロパティー"
-
-    Public WriteOnly Property ExecMode() As 起動モード
-        Set(ByVal Value As 起動モード)
-            _ExecMode = Value
-        End Set
-    End Property
-
-    Public Property PreviewMove() As Boolean
-        Get
-            PreviewMove = _PreviewMove
-        End Get
-        Set(ByVal Value As Boolean)
-            _PreviewMove = Value
-        End Set
-    End Property
 
 
 #End Region

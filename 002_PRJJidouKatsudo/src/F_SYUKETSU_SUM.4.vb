@@ -20,12 +20,9 @@ Partial Public Class F_SYUKETSU_SUM
 
 #End Region
 
-    Private ReadOnly TC_PRINT_DEFAULT_G_NAME As String
-    Private ReadOnly TC_PRINT_DEFAULT_N_NAME As String
-    Private ReadOnly TC_PRINT_PAPER_G_NAME As String
-
 #End Region
 
+#If SUM_PRINT Then
     Private Sub ProcPrint()
         Dim ret As DialogResult
         Dim Temp_C As GrapeCity.ActiveReports.SectionReport = Nothing
@@ -522,6 +519,7 @@ Partial Public Class F_SYUKETSU_SUM
             ShowMessage(Me, メッセージID.MSG034)
         End Using
     End Sub
+#End If
 
     Private Function ProcExecute() As Boolean
         'データセット

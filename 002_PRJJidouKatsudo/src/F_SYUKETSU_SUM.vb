@@ -83,10 +83,6 @@ Partial Public Class F_SYUKETSU_SUM
     '色設定
 
     '印刷設定 プリセット名
-    Private ReadOnly TC_PRINT_DEFAULT_G_NAME As String
-    Private ReadOnly TC_PRINT_DEFAULT_N_NAME As String
-    Private ReadOnly TC_PRINT_PAPER_G_NAME As String
-    Private ReadOnly TC_PRINT_PAPER_N_NAME As String
 
 #End Region
 

@@ -2,7 +2,7 @@ Imports ComShare.GL.clsGlobal
 Imports ComDB
 
 Partial Public Class F_SYUKETSU_SUM
-    Inherits ComControl.ComMelvoraFormC
+    Inherits ComControl.ComHimaFormC
 
 #Region "変数"
 
@@ -307,7 +307,7 @@ Partial Public Class F_SYUKETSU_SUM
 
         For i As Integer = 1 To 3
 
-            Dim pnlAct As ComControl.ComMelvoraSubPanel = Nothing
+            Dim pnlAct As ComControl.ComHimaSubPanel = Nothing
             Dim lblAct As Label = Nothing
 
             Select Case i
