@@ -203,7 +203,23 @@ Public Class SyuketsuSumTests
     End Sub
 
     <Fact>
-    Public Sub The_switch_shows_the_remarks_and_keeps_what_was_typed()
+    Public Sub In_report_card_mode_the_remark_shows_in_the_preview_while_it_is_on()
+        Open("C0101", 1, 1, 1)
+        Dim chk As CheckBox = CType(Member(_Form, "chkImagePreviewSbk"), CheckBox)
+        Dim preview As Form = CType(Member(_Form, "_ImagePreview"), Form)
+        chk.Checked = True
+        SelectRow(ROW1)
+        Dim sp As Object = Member(_Form, "FpSpreadBko")
+        _Form.GetType().GetMethod("FpSpreadBko_Enter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(_Form, {sp, EventArgs.Empty})
+        Assert.True(preview.Visible)
+        Assert.NotNull(CType(preview, PRJ_Preview.F_ImagePreview).Image)
+        chk.Checked = False
+        _Form.GetType().GetMethod("FpSpreadBko_Enter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(_Form, {sp, EventArgs.Empty})
+        Assert.False(preview.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub The_switch_and_a_term_change_keep_what_was_typed()
         Open("C0101", 1, 0)
         Click(_Form, "rdbDisp2")
         Assert.False(CType(Member(_Form, "FpSpread"), Control).Visible)
@@ -217,6 +233,14 @@ Public Class SyuketsuSumTests
         Click(_Form, "rdbDisp1")
         Assert.True(CType(Member(_Form, "FpSpread"), Control).Visible)
         Assert.Equal("よく発言する。", Biko(1, "J010101"))
+        ' A term change keeps what was typed with the term it was typed in.
+        Click(_Form, "rdbDisp2")
+        Spread("FpSpreadBko").Cells(ROW1 + 1, COL_B_BIKO).Text = "欠席が減った。"
+        CType(Member(_Form, "cmbGaki"), ComboBox).SelectedValue = 9
+        Application.DoEvents()
+        Assert.Equal("欠席が減った。", Biko(1, "J010102"))
+        Assert.Equal("", CStr(Spread("FpSpreadBko").Cells(ROW1 + 1, COL_B_BIKO).Value))
+        Assert.True(CType(Member(_Form, "btnGakiPasteNen"), Control).Visible)
     End Sub
 
     <Fact>
