@@ -8,14 +8,42 @@ Partial Public Class F_SYUKETSU_BO
     Inherits ComControl.ComHimaFormC
 
 #Region "内部変数"
+    ' The start sets these before the form is shown; _Month is a public field already.
+    Public WriteOnly Property ExecMode As 起動モード
+        Set(ByVal value As 起動モード)
+            _ExecMode = value
+        End Set
+    End Property
 
+    Public WriteOnly Property MenuExec As Boolean
+        Set(ByVal value As Boolean)
+            _MenuExec = value
+        End Set
+    End Property
+
+    Public WriteOnly Property DispMode As 表示モード
+        Set(ByVal value As 表示モード)
+            _DispMode = value
+        End Set
+    End Property
+
+    Public WriteOnly Property Preview As Boolean
+        Set(ByVal value As Boolean)
+            _Preview = value
+        End Set
+    End Property
 #End Region
 
 #Region "F_TenkeyBoオブジェクト設定処理"
     Private WithEvents _TenkeyBo As F_TenkeyBo
+
+    ' The keypad can close itself, so the reference is dropped with it.
+    Private Sub _TenkeyBo_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles _TenkeyBo.FormClosed
+        _TenkeyBo = Nothing
+    End Sub
 #End Region
 
-    Private Sub btnNext_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNext.Click
         ' Month 3 is the last month reachable by stepping forward; 12 wraps to 1, so the sequence
         ' runs past December into January through March.
         If _Month = 3 Then
@@ -69,7 +97,87 @@ Partial Public Class F_SYUKETSU_BO
         End Try
     End Sub
 
-    Private Sub btnKigoSet_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnBack_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBack.Click
+        ' Month 4 is the first month; 1 steps back to 12.
+        If _Month = 4 Then
+            Return
+        End If
+        If _Month = 1 Then
+            ChangeMonth(12, False)
+        Else
+            ChangeMonth(_Month - 1, False)
+        End If
+    End Sub
+
+    Private Sub btnToday_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnToday.Click
+        ' The month order search puts the cursor on today's column.
+        ChangeMonth(Date.Today.Month, True)
+    End Sub
+
+    Private Sub cmbMonth_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbMonth.SelectedIndexChanged
+        If _LoadFlag Then Exit Sub
+        ChangeMonth(CInt(cmbMonth.SelectedValue), False)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the month shown, moves to another one and shows it, as btnNext does.
+    ''' </summary>
+    Private Sub ChangeMonth(ByVal month As Integer, ByVal monthOrder As Boolean)
+        ProcExecute()
+        Try
+            _LoadFlag = True
+            cmbMonth.SelectedValue = month
+            subChkMonth()
+            If ExecGyoujiyotei() Then
+                ComShare.MS.clsMsg.ShowMessage(Me, CType(520, ComShare.MS.clsMsg.メッセージID), StrConv(_Month.ToString(), VbStrConv.Wide))
+                CloseTenkey()
+                Me.Hide()
+                Dim gaki As Integer = ComShare.GL.clsGlobal.G_Gaki
+                Using frm As New PRJ_Gyoujiyotei.F_Gyoujiyotei()
+                    frm.IsSubDialog = True
+                    frm.execMode = 2
+                    frm.InitMonth = _Month
+                    frm.C_TCN = C_TCN
+                    frm.C_CL = C_CL
+                    frm.ShowDialog(Me)
+                End Using
+                ComShare.GL.clsGlobal.G_Gaki = gaki
+                Me.Show()
+                _ClassReload = True
+            End If
+            If ExecCreateJD_SYUSSEKI_D() Then
+                CreateJD_SYUSSEKI_D()
+                CalcSyusekiVal()
+                CalcSyusekiDValToBo()
+            End If
+            ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), monthOrder)
+            Me.Cursor = Cursors.Default
+        Finally
+            _LoadFlag = False
+        End Try
+    End Sub
+
+    Private Sub rdbDisp_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rdbDisp1.CheckedChanged, rdbDisp2.CheckedChanged
+        If _LoadFlag Then Exit Sub
+        ' Each switch raises the event on both buttons; only the one that changes the mode acts.
+        Dim mode As 表示モード = If(rdbDisp2.Checked, 表示モード.備考, 表示モード.出欠)
+        If mode = _DispMode Then Exit Sub
+        ' The view being left is stored in memory before the other one is built from it.
+        If _DispMode = 表示モード.出欠 Then
+            SetJD_SYUSSEKI_D(-1)
+            CalcSyusekiDBoToVal(CStr(_MonthVal))
+            CalcSyusekiMVal(CStr(_MonthVal))
+        Else
+            SetJD_INFO_M()
+        End If
+        Me.AllClearUndoRedo()
+        CloseTenkey()
+        _DispMode = mode
+        ControlDisp()
+        ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
+    End Sub
+
+    Private Sub btnKigoSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKigoSet.Click
         Dim result As DialogResult = DialogResult.Cancel
         Using frm As New F_SyuketsuBoInputSet()
             result = frm.ShowDialog(GetForm())
@@ -87,7 +195,7 @@ Partial Public Class F_SYUKETSU_BO
         End If
     End Sub
 
-    Private Sub btnClear_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnClear_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClear.Click
         If ComShare.MS.clsMsg.ShowMessage(Me, CType(287, ComShare.MS.clsMsg.メッセージID)) = DialogResult.No Then
             Return
         End If
@@ -99,7 +207,7 @@ Partial Public Class F_SYUKETSU_BO
         Next
     End Sub
 
-    Private Sub btnGakiSyukei_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnGakiSyukei_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGakiSyukei.Click
         ProcExecute()
         CloseTenkey()
         Me.Hide()
@@ -144,7 +252,7 @@ Partial Public Class F_SYUKETSU_BO
         ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
     End Sub
 
-    Private Sub btnEventPlan_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnEventPlan_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEventPlan.Click
         ProcExecute()
         CloseTenkey()
         Me.Hide()
@@ -166,7 +274,7 @@ Partial Public Class F_SYUKETSU_BO
         ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
     End Sub
 
-    Private Sub btnGakkiSet_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnGakkiSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGakkiSet.Click
         ProcExecute()
         CloseTenkey()
         Me.Hide()
@@ -203,16 +311,16 @@ Partial Public Class F_SYUKETSU_BO
     ''' Leaving a cell writes its value back through SetSyusekiBoValue. Validating also converts the
     ''' entry with SetKigo first.
     ''' </summary>
-    Private Sub FpSpreadSyu_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs)
+    Private Sub FpSpreadSyu_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles FpSpreadSyu.LeaveCell
         SetSyusekiBoValue(FpSpreadSyu.ActiveSheet.ActiveRowIndex, FpSpreadSyu.ActiveSheet.ActiveColumnIndex)
     End Sub
 
-    Private Sub FpSpreadSyu_Validating(ByVal sender As Object, ByVal e As CancelEventArgs)
+    Private Sub FpSpreadSyu_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles FpSpreadSyu.Validating
         SetKigo(FpSpreadSyu_Sheet1.ActiveRowIndex, FpSpreadSyu_Sheet1.ActiveColumnIndex)
         SetSyusekiBoValue(FpSpreadSyu.ActiveSheet.ActiveRowIndex, FpSpreadSyu.ActiveSheet.ActiveColumnIndex)
     End Sub
 
-    Private Sub FpSpreadSyu_CustomEditingControlClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FpSpreadSyu_CustomEditingControlClick(ByVal sender As Object, ByVal e As EventArgs) Handles FpSpreadSyu.CustomEditingControlClick
         Dim col As Integer
         Dim row As Integer = FpSpreadSyu.ActiveSheet.ActiveRowIndex
         col = FpSpreadSyu.ActiveSheet.ActiveColumnIndex
@@ -242,7 +350,7 @@ Partial Public Class F_SYUKETSU_BO
     ''' <summary>
     ''' FpSpreadSyu and FpSpreadR scroll together vertically. Senders are matched by control name.
     ''' </summary>
-    Private Sub FpSpread_TopChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.TopChangeEventArgs)
+    Private Sub FpSpread_TopChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.TopChangeEventArgs) Handles FpSpreadSyu.TopChange, FpSpreadR.TopChange
         Dim spreadName As String = CType(sender, ComSpread.ComSpread).Name
         If spreadName = FpSpreadSyu.Name Then
             FpSpreadR.SetViewportTopRow(0, e.NewTop)
@@ -254,7 +362,7 @@ Partial Public Class F_SYUKETSU_BO
     ''' <summary>
     ''' FpSpreadSyu and FpSpreadD scroll together horizontally.
     ''' </summary>
-    Private Sub FpSpread_LeftChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeftChangeEventArgs)
+    Private Sub FpSpread_LeftChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeftChangeEventArgs) Handles FpSpreadSyu.LeftChange, FpSpreadD.LeftChange
         Dim spreadName As String = CType(sender, ComSpread.ComSpread).Name
         If spreadName = FpSpreadSyu.Name Then
             FpSpreadD.SetViewportLeftColumn(0, e.NewLeft)

@@ -17,7 +17,7 @@ Partial Public Class F_SYUKETSU_BO
     ''' <summary>
     ''' 表示モード列挙体
     ''' </summary>
-    Private Enum 表示モード
+    Public Enum 表示モード
         出欠 = 0
         備考 = 1
     End Enum

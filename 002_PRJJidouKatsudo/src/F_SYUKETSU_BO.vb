@@ -132,53 +132,53 @@ Partial Public Class F_SYUKETSU_BO
 
 #Region "スプレッドシート用定数定義"
     'システム 出欠一覧
-    Private ReadOnly ROW_Title1 As Integer     'システム：正課併用
-    Private ReadOnly ROW_Title2 As Integer     'システム：課外
+    Private ReadOnly ROW_Title1 As Integer = 0     'システム：正課併用
+    Private ReadOnly ROW_Title2 As Integer = 1     'システム：課外
     'ヘッダー
-    Private ReadOnly COL_MeiboNo As Integer    '名簿番号
-    Private ReadOnly COL_JidoNm As Integer     '児童名
+    Private ReadOnly COL_MeiboNo As Integer = 0    '名簿番号
+    Private ReadOnly COL_JidoNm As Integer = 1     '児童名
     '日付
-    Private ReadOnly ROW_D_Teishi As Integer      '入力欄を広く時の停止
-    Private ReadOnly ROW_D_Kibiki As Integer      '入力欄を広く時の忌引
-    Private ReadOnly ROW_D_Byouki As Integer      '入力欄を広く時の病気
-    Private ReadOnly ROW_D_Jiko As Integer      '入力欄を広く時の事故
-    Private ReadOnly ROW_D_Chikoku As Integer      '入力欄を広く時の遅刻
-    Private ReadOnly ROW_D_Soutai As Integer      '入力欄を広く時の早退
+    Private ReadOnly ROW_D_Teishi As Integer = 0      '入力欄を広く時の停止
+    Private ReadOnly ROW_D_Kibiki As Integer = 1      '入力欄を広く時の忌引
+    Private ReadOnly ROW_D_Byouki As Integer = 2      '入力欄を広く時の病気
+    Private ReadOnly ROW_D_Jiko As Integer = 3      '入力欄を広く時の事故
+    Private ReadOnly ROW_D_Chikoku As Integer = 4      '入力欄を広く時の遅刻
+    Private ReadOnly ROW_D_Soutai As Integer = 5      '入力欄を広く時の早退
     '出欠
-    Private ReadOnly COL_R_Jnichi As Integer   '授業日数
-    Private ReadOnly COL_R_Teishi As Integer      '停止
-    Private ReadOnly COL_R_Kibiki As Integer      '忌引
-    Private ReadOnly COL_R_YouSyuseki As Integer        '要出席日数
-    Private ReadOnly COL_R_Kesseki As Integer      '欠席
-    Private ReadOnly COL_R_Byouki As Integer      '病気
-    Private ReadOnly COL_R_Jiko As Integer      '事故
-    Private ReadOnly COL_R_Syuseki As Integer   '出席
-    Private ReadOnly COL_R_Chikoku As Integer      '遅刻
-    Private ReadOnly COL_R_Soutai As Integer      '早退
+    Private ReadOnly COL_R_Jnichi As Integer = 0   '授業日数
+    Private ReadOnly COL_R_Teishi As Integer = 1      '停止
+    Private ReadOnly COL_R_Kibiki As Integer = 2      '忌引
+    Private ReadOnly COL_R_YouSyuseki As Integer = 3        '要出席日数
+    Private ReadOnly COL_R_Kesseki As Integer = 4      '欠席
+    Private ReadOnly COL_R_Byouki As Integer = 5      '病気
+    Private ReadOnly COL_R_Jiko As Integer = 6      '事故
+    Private ReadOnly COL_R_Syuseki As Integer = 7   '出席
+    Private ReadOnly COL_R_Chikoku As Integer = 8      '遅刻
+    Private ReadOnly COL_R_Soutai As Integer = 9      '早退
     '印刷
-    Private ReadOnly COL_B_Jnichi As Integer   '授業日数
-    Private ReadOnly COL_B_Teishi As Integer      '停止
-    Private ReadOnly COL_B_Kibiki As Integer      '忌引
-    Private ReadOnly COL_B_YouSyuseki As Integer        '要出席日数
-    Private ReadOnly COL_B_Kesseki As Integer      '欠席
-    Private ReadOnly COL_B_Byouki As Integer      '病気
-    Private ReadOnly COL_B_Jiko As Integer      '事故
-    Private ReadOnly COL_B_Syuseki As Integer   '出席
-    Private ReadOnly COL_B_Chikoku As Integer      '遅刻
-    Private ReadOnly COL_B_Soutai As Integer      '早退
-    Private ReadOnly COL_B_Biko As Integer      '備考
+    Private ReadOnly COL_B_Jnichi As Integer = 2   '授業日数
+    Private ReadOnly COL_B_Teishi As Integer = 3      '停止
+    Private ReadOnly COL_B_Kibiki As Integer = 4      '忌引
+    Private ReadOnly COL_B_YouSyuseki As Integer = 5        '要出席日数
+    Private ReadOnly COL_B_Kesseki As Integer = 6      '欠席
+    Private ReadOnly COL_B_Byouki As Integer = 7      '病気
+    Private ReadOnly COL_B_Jiko As Integer = 8      '事故
+    Private ReadOnly COL_B_Syuseki As Integer = 9   '出席
+    Private ReadOnly COL_B_Chikoku As Integer = 10      '遅刻
+    Private ReadOnly COL_B_Soutai As Integer = 11      '早退
+    Private ReadOnly COL_B_Biko As Integer = 12      '備考
 
 
     'カラー
-    Private ReadOnly CLR_Header As System.Drawing.Color
-    Private ReadOnly CLR_AlternatingRows As System.Drawing.Color
-    Private ReadOnly CLR_TenFlg As System.Drawing.Color
-    Private ReadOnly CLR_KyujitsuFlg As System.Drawing.Color
+    Private ReadOnly CLR_Header As System.Drawing.Color = System.Drawing.Color.Lavender
+    Private ReadOnly CLR_AlternatingRows As System.Drawing.Color = System.Drawing.Color.FromArgb(247, 247, 240)
+    Private ReadOnly CLR_TenFlg As System.Drawing.Color = System.Drawing.Color.FromArgb(225, 225, 225)
+    Private ReadOnly CLR_KyujitsuFlg As System.Drawing.Color = System.Drawing.Color.FromArgb(200, 200, 200)
 
     '帳票
-    Private ReadOnly TC_PRINT_INPUT_NAME As String
-    Private ReadOnly TC_PRINT_DEFAULT_NAME As String
-    Private ReadOnly TC_PRINT_PAPER_NAME As String
+    Private ReadOnly TC_PRINT_INPUT_NAME As String = "F_SyuketsuBoInputSet"
+    Private ReadOnly TC_PRINT_DEFAULT_NAME As String = "F_SYUKETSU_BO"
+    Private ReadOnly TC_PRINT_PAPER_NAME As String = "F_SYUKETSU_BO_PAPER"
 
 #End Region
 

@@ -233,7 +233,7 @@ Public Class F_TenkeyBo
         Me.Close()
     End Sub
 
-    Private Sub FpSpread_ActiveCellChanged(ByVal sender As Object, ByVal e As ComSpread.CustomCellEventArgs)
+    Private Sub FpSpread_ActiveCellChanged(ByVal sender As Object, ByVal e As ComSpread.CustomCellEventArgs) Handles _OyaFpSpread.ActiveCellChanged
 
         Try
             _LoadFlg = True
