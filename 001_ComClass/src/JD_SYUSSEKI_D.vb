@@ -8,7 +8,7 @@ Public Class JD_SYUSSEKI_D
     Public Property JidoId As String = String.Empty
     ''' <summary>学期</summary>
     Public Property Gaki As Integer
-    ''' <summary>月</summary>
+    ''' <summary>月（月値: 4月 = 1）</summary>
     Public Property Month As Integer
     ''' <summary>日</summary>
     Public Property Day As Integer

@@ -51,16 +51,16 @@ Namespace ComTeacher
             Return _Kyujitsu.Contains(prmYMD)
         End Function
 
-        ''' <summary>Calendar month the term starts in (9: the year), 0 when it has no period.</summary>
+        ''' <summary>Month value (April = 1) the term starts in (9: the year), 0 when it has no period.</summary>
         Public Function StartMonth(ByVal prmGaki As Integer) As Integer
             Dim m As List(Of Integer) = MonthDictionary(prmGaki)
-            Return If(m.Count = 0, 0, m(0))
+            Return If(m.Count = 0, 0, ComShare.clsUtil.GetMonthVal(m(0)))
         End Function
 
-        ''' <summary>Calendar month the term ends in (9: the year), 0 when it has no period.</summary>
+        ''' <summary>Month value (April = 1) the term ends in (9: the year), 0 when it has no period.</summary>
         Public Function EndMonth(ByVal prmGaki As Integer) As Integer
             Dim m As List(Of Integer) = MonthDictionary(prmGaki)
-            Return If(m.Count = 0, 0, m(m.Count - 1))
+            Return If(m.Count = 0, 0, ComShare.clsUtil.GetMonthVal(m(m.Count - 1)))
         End Function
 
         ''' <summary>Calendar months of the term (9: the year), in order.</summary>
