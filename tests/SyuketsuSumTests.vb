@@ -9,7 +9,7 @@ Imports Xunit
 ''' 出席簿 学期・年間集計 (F_SYUKETSU_SUM) opened as the register opens it (its C_CL and C_TCN handed
 ''' in, the launch mode by number), shown under Xvfb on the sample database: teacher T001, class
 ''' C0101 (daily rows for April), C0201 for a transferred pupil. Dialogs are answered from a timer:
-''' message boxes with Yes, the paste options as the test says.
+''' message boxes with Yes, the paste options as the test says (OK, or closed).
 ''' </summary>
 <Collection("Forms")>
 Public Class SyuketsuSumTests
@@ -21,6 +21,7 @@ Public Class SyuketsuSumTests
 
     Private ReadOnly _Timer As New Timer With {.Interval = 30}
     Private _PasteAll As Boolean
+    Private _PasteCancel As Boolean
     Private _Form As F_SYUKETSU_SUM
 
     Public Sub New()
@@ -67,7 +68,7 @@ Public Class SyuketsuSumTests
                 f.DialogResult = DialogResult.Yes
             ElseIf TypeOf f Is PRJ_Sido.F_PasteOption Then
                 CType(Member(f, "rdbZenin"), RadioButton).Checked = _PasteAll
-                Click(f, "btnOK")
+                Click(f, If(_PasteCancel, "btnClose", "btnOK"))
             End If
         Next
     End Sub
@@ -263,6 +264,10 @@ Public Class SyuketsuSumTests
         Open("C0101", 9, 0, 1)
         Assert.True(CType(Member(_Form, "btnGakiPasteNen"), Control).Visible)
         SelectRow(ROW1)
+        _PasteCancel = True
+        Click(_Form, "btnGakiPasteNen")
+        Assert.Equal("", Biko(9, "J010101"))
+        _PasteCancel = False
         Click(_Form, "btnGakiPasteNen")
         Assert.Equal("元気に登校している。", Biko(9, "J010101"))
         Assert.Equal("", Biko(9, "J010102"))
