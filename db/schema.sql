@@ -189,3 +189,13 @@ CREATE TABLE D_JIDO_TSYOKEN (
     TSyoken text NOT NULL DEFAULT '',
     PRIMARY KEY (JidoId, Gaki)
 );
+
+-- h-jkd: 特別活動の観点 (TKanten) and 行動の備考 (KoudouBiko) of F_JIDOU_KATSUDO, one per pupil and
+-- term (9: the year).
+CREATE TABLE D_JIDO_KATSUDO (
+    JidoId     varchar(10) NOT NULL REFERENCES M_JIDO,
+    Gaki       integer NOT NULL,
+    TKanten    text NOT NULL DEFAULT '',
+    KoudouBiko text NOT NULL DEFAULT '',
+    PRIMARY KEY (JidoId, Gaki)
+);
