@@ -107,3 +107,10 @@ INSERT INTO D_SYUSSEKI_S (JidoId, Gaki, Jnichi, Teishi, Kibiki, YouSyuseki, Byou
 SELECT JidoId, 1, 70, 0, 1, 69, CASE WHEN MeiboNo = 2 THEN 2 ELSE 0 END, 0,
        CASE WHEN MeiboNo = 2 THEN 67 ELSE 69 END, 1, 0
 FROM M_JIDO WHERE ClassId = 'C0201' AND TenFlg = 0;
+
+-- h-jkd: J010103's term-1 activities with the teacher's names and ○, and its viewpoint and
+-- behaviour remark (F_JIDOU_KATSUDO).
+INSERT INTO D_JIDO_INFO (JidoId, Gaki, Koudou3, Koudou6, Gkatsu, GkatsuM, Jkatsu, Ckatsu, CkatsuM, Gyoji, GyojiM) VALUES
+    ('J010103', 1, '○', '○', '生き物係', '○', '放送委員会', '科学クラブ', '○', '運動会', '○');
+INSERT INTO D_JIDO_KATSUDO (JidoId, Gaki, TKanten, KoudouBiko) VALUES
+    ('J010103', 1, '生き物係として毎朝の世話を欠かさなかった。', '友達に進んで声をかけている。');

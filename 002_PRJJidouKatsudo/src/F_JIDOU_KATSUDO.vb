@@ -62,6 +62,9 @@ Partial Public Class F_JIDOU_KATSUDO
             l.Visible = (_ExecMode <> 起動モード.児童情報)
             l.ForeColor = If(_ExecMode = 起動モード.通知表, Color.Red, Color.Blue)
         Next
+        For Each l As Label In {Label15, Label14, Label10, Label9, Label8}
+            l.Visible = (_ExecMode <> 起動モード.児童情報)
+        Next
         cmbSyuseki.Items.AddRange(New Object() {"学期", "月"})
         cmbSyuseki.SelectedIndex = 0
         ControlGaki()
