@@ -30,6 +30,8 @@ Public Class AyumiSougouTests
     Private Dialog As Action(Of Form)
     ''' <summary>The file the timer gives the save dialog.</summary>
     Private SaveAs As String
+    Private _Report As GrapeCity.ActiveReports.SectionReport
+    Private _ReportData As DataTable
 
     Public Sub New()
         clsGlobal.G_TeacherId = "T001"
@@ -77,6 +79,10 @@ Public Class AyumiSougouTests
                 f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text.EndsWith(".xlsx")).Text = SaveAs
                 SaveAs = Nothing
                 f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+            ElseIf TypeOf f Is ComReport.ComViewer Then                     ' the preview: what it shows, then closed
+                _Report = CType(f, ComReport.ComViewer).Report
+                _ReportData = CType(_Report.DataSource, DataTable).Copy()
+                f.Close()
             ElseIf TypeOf f Is ComDialog.ComKenin Then                       ' two seal boxes
                 f.Controls.OfType(Of ComboBox)().First().SelectedValue = "2"
                 f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
@@ -380,6 +386,19 @@ Public Class AyumiSougouTests
                 Assert.Equal(4, ws.Drawings.Count)
             End If
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Print_shows_the_terms_list_with_the_findings_in_report_card_mode()
+        Start(F_AYUMI_SOUGOU.起動モード.通知表)
+        ChooseName(ROW1, COL_J, "図書委員会")
+        Member(Of TabControl)("TabControl1").SelectedIndex = 1
+        TypeFindings(ROW1, "よく頑張りました。")
+        Click(Member(Of Control)("btnPrint"))
+        Assert.IsType(Of R_AyumiSougou)(_Report)
+        Assert.Equal(10, _ReportData.Rows.Count)
+        Assert.Equal({"中村　悠真", "図書委員会", "よく頑張りました。"},
+                     {CStr(_ReportData.Rows(0)("JidoNm")), CStr(_ReportData.Rows(0)("Jkatsu")), CStr(_ReportData.Rows(0)("TSyoken"))})
     End Sub
 
 End Class

@@ -453,6 +453,7 @@ Partial Public Class F_AYUMI_SOUGOU
             Case 起動モード.通知表
                 Dim kenin As ComTeacher.TC_PRINT_DEFAULT = DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData("Kenin")
                 If String.IsNullOrEmpty(kenin.S01) Then
+                    kenin.TeacherId = G_TeacherId
                     kenin.Title = "Kenin"
                     kenin.S01 = "0"
                     DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(kenin)

@@ -33,6 +33,7 @@ Public Class R_AyumiSougou
         Next
         Detail.Controls.Add(txtSyoken)
         Sections.AddRange({header, Detail})
+        PageSettings.Orientation = PageOrientation.Landscape
     End Sub
 
     Private Shared Sub Cell(ByVal s As AR.Section, ByVal text As String, ByVal field As String, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single)
