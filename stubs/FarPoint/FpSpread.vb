@@ -719,7 +719,26 @@ Namespace FarPoint.Win.Spread
             Return x
         End Function
 
-        Private Function RowY(sh As SheetView, r As Integer) As Integer
+        ''' <summary>Rows kept at the bottom (FrozenTrailingRowCount).</summary>
+        Private Shared Function TrailCount(sh As SheetView) As Integer
+            Return Math.Max(0, Math.Min(sh.FrozenTrailingRowCount, sh.RowCount - sh.FrozenRowCount))
+        End Function
+
+        ''' <summary>Where the trailing rows start: after the last scrolling row, or at the bottom when the rows do not fit.</summary>
+        Private Function TrailTop(sh As SheetView) As Integer
+            Dim tr As Integer = TrailCount(sh), h As Integer = 0
+            For i As Integer = sh.RowCount - tr To sh.RowCount - 1 : h += sh.RowHeight(i) : Next
+            Dim natural As Integer = If(tr = 0, GridArea.Bottom, RowY(sh, sh.RowCount - tr, False))
+            Return Math.Min(natural, GridArea.Bottom - h)
+        End Function
+
+        Private Function RowY(sh As SheetView, r As Integer, Optional trailing As Boolean = True) As Integer
+            Dim tr As Integer = TrailCount(sh)
+            If trailing AndAlso tr > 0 AndAlso r >= sh.RowCount - tr Then
+                Dim ty As Integer = TrailTop(sh)
+                For i As Integer = sh.RowCount - tr To r - 1 : ty += sh.RowHeight(i) : Next
+                Return ty
+            End If
             Dim y As Integer = GridArea.Y
             Dim fr As Integer = Math.Min(sh.FrozenRowCount, sh.RowCount)
             If r < fr Then
@@ -752,7 +771,10 @@ Namespace FarPoint.Win.Spread
                 Dim x As Integer = ColX(sh, c)
                 If p.X >= x AndAlso p.X < x + sh.ColumnWidth(c) Then col = c : Exit For
             Next
-            For Each r In VisibleIndexes(sh.FrozenRowCount, _topRow, sh.RowCount)
+            Dim tr As Integer = TrailCount(sh)
+            Dim rows = Enumerable.Range(0, Math.Min(sh.FrozenRowCount, sh.RowCount)).Concat(Enumerable.Range(sh.RowCount - tr, tr)).
+                           Concat(Enumerable.Range(_topRow, Math.Max(0, sh.RowCount - tr - _topRow)))
+            For Each r In rows
                 Dim y As Integer = RowY(sh, r)
                 If p.Y >= y AndAlso p.Y < y + sh.RowHeight(r) Then row = r : Exit For
             Next
@@ -767,7 +789,7 @@ Namespace FarPoint.Win.Spread
         Private Sub SetTop(row As Integer)
             Dim sh As SheetView = ActiveSheet
             If sh Is Nothing Then Return
-            row = Math.Max(sh.FrozenRowCount, Math.Min(row, sh.RowCount - 1))
+            row = Math.Max(sh.FrozenRowCount, Math.Min(row, sh.RowCount - TrailCount(sh) - 1))
             If row = _topRow OrElse row < 0 Then Return
             Dim old As Integer = _topRow
             _topRow = row
@@ -791,9 +813,9 @@ Namespace FarPoint.Win.Spread
         Private Sub EnsureVisible(r As Integer, c As Integer)
             Dim sh As SheetView = ActiveSheet
             Dim area As Rectangle = GridArea()
-            If r >= sh.FrozenRowCount Then
+            If r >= sh.FrozenRowCount AndAlso r < sh.RowCount - TrailCount(sh) Then
                 If r < _topRow Then SetTop(r)
-                While RowY(sh, r) + sh.RowHeight(r) > area.Bottom AndAlso _topRow < r
+                While RowY(sh, r) + sh.RowHeight(r) > TrailTop(sh) AndAlso _topRow < r
                     SetTop(_topRow + 1)
                 End While
             End If
@@ -817,7 +839,7 @@ Namespace FarPoint.Win.Spread
                             (VerticalScrollBarPolicy = ScrollBarPolicy.AsNeeded AndAlso h > ClientSize.Height - 2)
             _hbar.Visible = HorizontalScrollBarPolicy = ScrollBarPolicy.Always OrElse
                             (HorizontalScrollBarPolicy = ScrollBarPolicy.AsNeeded AndAlso w > ClientSize.Width - 2)
-            _vbar.Minimum = sh.FrozenRowCount : _vbar.Maximum = Math.Max(sh.FrozenRowCount, sh.RowCount - 1)
+            _vbar.Minimum = sh.FrozenRowCount : _vbar.Maximum = Math.Max(sh.FrozenRowCount, sh.RowCount - TrailCount(sh) - 1)
             _vbar.LargeChange = 5 : _vbar.SmallChange = 1
             _hbar.Minimum = sh.FrozenColumnCount : _hbar.Maximum = Math.Max(sh.FrozenColumnCount, sh.ColumnCount - 1)
             _hbar.LargeChange = 3 : _hbar.SmallChange = 1
@@ -862,12 +884,16 @@ Namespace FarPoint.Win.Spread
                 Dim fy As Integer = area.Y, fx As Integer = area.X
                 For i As Integer = 0 To fr - 1 : fy += sh.RowHeight(i) : Next
                 For i As Integer = 0 To fc - 1 : fx += sh.ColumnWidth(i) : Next
-                Dim scrollRows = Enumerable.Range(_topRow, Math.Max(0, sh.RowCount - _topRow))
+                Dim tr As Integer = TrailCount(sh), ty As Integer = TrailTop(sh)
+                Dim scrollRows = Enumerable.Range(_topRow, Math.Max(0, sh.RowCount - tr - _topRow))
+                Dim trailRows = Enumerable.Range(sh.RowCount - tr, tr)
                 Dim scrollCols = Enumerable.Range(_leftCol, Math.Max(0, sh.ColumnCount - _leftCol))
                 Dim frozenRows = Enumerable.Range(0, fr), frozenCols = Enumerable.Range(0, fc)
-                PaintRegion(g, sh, spans, scrollRows, scrollCols, Rectangle.FromLTRB(fx, fy, area.Right, area.Bottom))
+                PaintRegion(g, sh, spans, scrollRows, scrollCols, Rectangle.FromLTRB(fx, fy, area.Right, ty))
                 PaintRegion(g, sh, spans, frozenRows, scrollCols, Rectangle.FromLTRB(fx, area.Y, area.Right, fy))
-                PaintRegion(g, sh, spans, scrollRows, frozenCols, Rectangle.FromLTRB(area.X, fy, fx, area.Bottom))
+                PaintRegion(g, sh, spans, scrollRows, frozenCols, Rectangle.FromLTRB(area.X, fy, fx, ty))
+                PaintRegion(g, sh, spans, trailRows, scrollCols, Rectangle.FromLTRB(fx, ty, area.Right, area.Bottom))
+                PaintRegion(g, sh, spans, trailRows, frozenCols, Rectangle.FromLTRB(area.X, ty, fx, area.Bottom))
                 PaintRegion(g, sh, spans, frozenRows, frozenCols, Rectangle.FromLTRB(area.X, area.Y, fx, fy))
                 If ContainsFocus AndAlso sh.RowCount > 0 AndAlso sh.ColumnCount > 0 Then
                     Dim rc As Rectangle = SpanRect(sh, sh.ActiveRow, sh.ActiveCol)
