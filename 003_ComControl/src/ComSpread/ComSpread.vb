@@ -99,6 +99,8 @@ Namespace ComSpread
         Private _editOld As Object
         Private _hooked As Control
         Private ReadOnly _savedBackColor As New Dictionary(Of Long, Color)
+        Private ReadOnly _hilighted As New Dictionary(Of Long, Color)
+        Private Shared ReadOnly HilightColor As Color = Color.FromArgb(255, 204, 128)
 
         Public Event CustomEditingControlKeyDown As KeyEventHandler
         Public Event CustomEditingControlKeyPress As KeyPressEventHandler
@@ -155,6 +157,7 @@ Namespace ComSpread
             Next
             AddHandler EditModeOn, AddressOf OnEditStarted
             AddHandler Change, AddressOf OnEdited
+            AddHandler EnterCell, Sub(s, e) HilightHeader(e.Row, e.Column)
         End Sub
 
         ''' <summary>This grid or its pair, whichever had the focus last.</summary>
@@ -262,8 +265,31 @@ Namespace ComSpread
             If setFocus Then Focus()
         End Sub
 
+        ''' <summary>Colours the first HilightColumns cells of the active row and the first HilightRows
+        ''' cells of its column, so the pupil and the item being entered stand out.</summary>
+        Private Sub HilightHeader(row As Integer, col As Integer)
+            DehilightHeader()
+            If row < HilightRows OrElse col < HilightColumns Then Return
+            For c As Integer = 0 To HilightColumns - 1 : Hilight(row, c) : Next
+            For r As Integer = 0 To HilightRows - 1 : Hilight(r, col) : Next
+        End Sub
+
+        Private Sub Hilight(row As Integer, col As Integer)
+            Dim k As Long = CLng(row) * 100000L + col
+            Dim original As Color
+            If Not _savedBackColor.TryGetValue(k, original) Then original = ActiveSheet.Cells(row, col).BackColor
+            _hilighted(k) = original
+            ActiveSheet.Cells(row, col).BackColor = HilightColor
+        End Sub
+
+        ''' <summary>Gives the highlighted header cells their colours back.</summary>
         Public Sub DehilightHeader()
-            Invalidate()
+            Dim sh As SheetView = ActiveSheet
+            For Each kv In _hilighted
+                Dim r As Integer = CInt(kv.Key \ 100000L), c As Integer = CInt(kv.Key Mod 100000L)
+                If r < sh.RowCount AndAlso c < sh.ColumnCount Then sh.Cells(r, c).BackColor = kv.Value
+            Next
+            _hilighted.Clear()
         End Sub
 
 #End Region
@@ -323,6 +349,7 @@ Namespace ComSpread
         Public Sub CustomSaveBackColorAll()
             Dim sh As SheetView = ActiveSheet
             _savedBackColor.Clear()
+            _hilighted.Clear()
             For r As Integer = 0 To sh.RowCount - 1
                 For c As Integer = 0 To sh.ColumnCount - 1
                     _savedBackColor(CLng(r) * 100000L + c) = sh.Cells(r, c).BackColor
