@@ -25,8 +25,8 @@ Namespace ComControl
                                     picSubject6, picSubject7, picSubject8, picSubject9 As New PictureBox()
         Private WithEvents btnSyoken As New ComHimaButton()
 
-        ''' <summary>True while the screen loads or refills its selectors; change handlers skip then.</summary>
-        Protected _LoadFlag As Boolean
+        ''' <summary>True from construction until the screen has loaded, and while it refills its selectors; change handlers skip then.</summary>
+        Protected _LoadFlag As Boolean = True
 
         Private _キャンセルボタン As Boolean
         Private _所見一覧出力ボタン As Boolean
