@@ -209,7 +209,8 @@ Namespace ComControl
 
         ''' <summary>Places the 所見一覧 button in the frame row.</summary>
         Public Sub MoveSyokenButton(ByVal p As Point)
-            btnSyoken.Location = p
+            ' A screen's OnSizeChanged may call this from the base constructor, before the button exists.
+            If btnSyoken IsNot Nothing Then btnSyoken.Location = p
         End Sub
 
         ''' <summary>Clears the undo/redo history of every grid on the screen.</summary>
