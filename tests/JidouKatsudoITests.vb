@@ -296,17 +296,19 @@ Public Class JidouKatsudoITests
     End Sub
 
     <Fact>
-    Public Sub Linkage_Excel_goes_on_only_when_the_host_agrees()
+    Public Sub Linkage_Excel_stops_when_the_host_cancels()
         Start(F_JIDOU_KATSUDOI.起動モード.校務支援連携_指導要録)
-        Click(Member(Of Control)("btnExcel"))
-        Assert.Null(_Kenin)                                      ' no host: nothing is written
         Dim asked As ComClass.CL = Nothing
+        Dim cancel As Boolean = True
         AddHandler _Form.校務支援連携指導要録, Sub(tcn, cl, tenFlg, e)
                                                  asked = cl
-                                                 e.Cancel = True
+                                                 e.Cancel = cancel
                                              End Sub
         Click(Member(Of Control)("btnExcel"))
         Assert.Same(_Form.C_CL, asked)
+        Assert.Null(_Kenin)                                      ' the host cancelled: nothing is written
+        cancel = False
+        Click(Member(Of Control)("btnExcel"))
         Assert.True(_Kenin.P_校務支援行動の記録)                   ' the linkage file: no seal boxes
         Assert.True(_Kenin.P_C4)
     End Sub

@@ -125,21 +125,15 @@ Partial Public Class F_JIDOU_KATSUDOI
 
             '校務支援連携用Excel作成処理チェック(不整合が有れば登録しないかの確認メッセージが表示される)
             Dim e As New System.ComponentModel.CancelEventArgs()
-            ' Start from False so that only an explicit True from a handler lets the export go
-            ' ahead.
             e.Cancel = False
             RaiseEvent 校務支援連携指導要録(C_TCN, C_CL, chkTenFlg.Checked, e)
 
-            ' The check is reversed from the usual CancelEventArgs use. If the handler leaves
-            ' Cancel False, the export stops here. The Excel file is produced only when a handler
-            ' sets Cancel to True, and that path passes errFlg True. If no handler is attached,
-            ' Cancel stays False and nothing is exported.
-            If e.Cancel = False Then
+            ' A handler that sets Cancel stops the export.
+            If e.Cancel Then
                 Exit Sub
             End If
 
-            ' In linkage mode this is reached only after a handler set Cancel, so ProcExcel always
-            ' gets True here.
+            ' In linkage mode ProcExcel always gets True here.
             errFlg = True
         End If
 
