@@ -27,22 +27,20 @@ Module mdlMain
         End Try
 
         Application.EnableVisualStyles()
-        If args.Length = 0 Then
-            Application.Run(CreateScreen("F_SYUKETSU_BO", Nothing, True))
-        Else
-            Application.Run(CreateScreen(args(0), If(args.Length > 1, args(1), Nothing), False))
+        Dim screen As String = If(args.Length > 0, args(0), "F_SYUKETSU_BO")
+        Dim frm As Object = CreateScreen(screen, If(args.Length > 1, args(1), Nothing))
+        If screen = "F_SYUKETSU_BO" Then
+            frm._Month = Date.Today.Month           ' the register opens on this month
+            frm.MenuExec = (args.Length = 0)        ' with no screen named it is the menu's screen
         End If
+        Application.Run(CType(frm, Form))
     End Sub
 
-    ''' <summary>
-    ''' The screen of the class name, its ExecMode set to the 起動モード member named, and MenuExec
-    ''' set when it is the menu's screen.
-    ''' </summary>
-    Public Function CreateScreen(ByVal screen As String, ByVal mode As String, ByVal menu As Boolean) As Form
+    ''' <summary>The screen of the class name, its ExecMode set to the 起動モード member named.</summary>
+    Public Function CreateScreen(ByVal screen As String, ByVal mode As String) As Form
         Dim t As Type = GetType(mdlMain).Assembly.GetType("PRJ_JidouKatsudo." & screen, True)
         Dim frm As Form = CType(Activator.CreateInstance(t), Form)
         If mode IsNot Nothing Then t.GetProperty("ExecMode").SetValue(frm, [Enum].Parse(t.GetNestedType("起動モード"), mode))
-        If menu Then t.GetProperty("MenuExec").SetValue(frm, True)
         Return frm
     End Function
 
