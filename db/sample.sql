@@ -37,6 +37,7 @@ INSERT INTO M_NENKANSHIDOU_JUNKYO (Nendo, Nen, SubjectCd, JunkyoCd) VALUES
 -- 転入前); J020110 left C0201 after 2026-04-24 (TenFlg 1, days after are 転出後). Three terms
 -- (Apr-Jul, Sep-Dec, Jan-Mar), a calendar of weekends and holidays, April's attendance book, a
 -- few remarks and ratings, and C0201's April and term-1 figures as entered by month and term.
+-- Months are month values (April = 1, March = 12).
 INSERT INTO M_CLASS (ClassId, Nendo, TeacherId, Nen, Kumi) VALUES
     ('C0101', 2026, 'T001', 1, '1'),
     ('C0201', 2026, 'T001', 2, '1');
@@ -80,7 +81,7 @@ c AS (
            (Bo IN ('6', '9'))::int AS Ch, (Bo IN ('7', '9'))::int AS So FROM v)
 INSERT INTO D_SYUSSEKI_D (JidoId, Gaki, Month, Day, Jnichi, Teishi, Kibiki, YouSyuseki, Byouki, Jiko, Syuseki,
     Chikoku, Soutai, SyusekiKigo, TeishiKigo, KibikiKigo, ByoukiKigo, JikoKigo, ChikokuKigo, SoutaiKigo, BoValue, TenNyuSyu)
-SELECT JidoId, 1, 4, Day, Jn, Te, Ki, Jn - Te - Ki, By, Ji, Jn - Te - Ki - By - Ji, Ch, So,
+SELECT JidoId, 1, 1, Day, Jn, Te, Ki, Jn - Te - Ki, By, Ji, Jn - Te - Ki - By - Ji, Ch, So,
        CASE WHEN Bo IN ('1', '6', '7', '9') THEN '○' ELSE '' END,
        CASE WHEN Te = 1 THEN '○' ELSE '' END, CASE WHEN Ki = 1 THEN '○' ELSE '' END,
        CASE WHEN By = 1 THEN '○' ELSE '' END, CASE WHEN Ji = 1 THEN '○' ELSE '' END,
@@ -89,17 +90,17 @@ SELECT JidoId, 1, 4, Day, Jn, Te, Ki, Jn - Te - Ki, By, Ji, Jn - Te - Ki - By - 
 FROM c;
 -- 転入前 days of May for J010110, and every later day of J020110, ahead of their daily rows.
 INSERT INTO D_SYUSSEKI_BO (JidoId, Month, Day, TenNyuSyu, SansyoFlg)
-SELECT 'J010110', 5, d, 1, 0 FROM generate_series(1, 10) d
+SELECT 'J010110', 2, d, 1, 0 FROM generate_series(1, 10) d
 UNION ALL
-SELECT 'J020110', m, d, 1, 0 FROM generate_series(1, 12) m, generate_series(1, 31) d WHERE m NOT IN (4);
+SELECT 'J020110', m, d, 1, 0 FROM generate_series(2, 12) m, generate_series(1, 31) d;
 INSERT INTO D_JIDO_INFO (JidoId, Gaki, Koudou1, Koudou2, Koudou5, Gkatsu, GkatsuM, Biko) VALUES
     ('J010101', 1, '○', '○', '', '01', '係活動に熱心に取り組んだ。', '元気に登校している。'),
     ('J010102', 1, '', '○', '○', '02', '', '体調を崩しがち。');
 INSERT INTO D_JIDO_INFO_M (JidoId, Month, Biko) VALUES
-    ('J010102', 4, '8日・9日 発熱のため欠席'),
-    ('J010104', 4, '17日 忌引');
+    ('J010102', 1, '8日・9日 発熱のため欠席'),
+    ('J010104', 1, '17日 忌引');
 INSERT INTO D_SYUSSEKI_M (JidoId, Gaki, Month, Jnichi, Teishi, Kibiki, YouSyuseki, Byouki, Jiko, Syuseki, Chikoku, Soutai)
-SELECT JidoId, 1, 4, 18, 0, 0, 18, CASE WHEN MeiboNo = 2 THEN 1 ELSE 0 END, 0,
+SELECT JidoId, 1, 1, 18, 0, 0, 18, CASE WHEN MeiboNo = 2 THEN 1 ELSE 0 END, 0,
        CASE WHEN MeiboNo = 2 THEN 17 ELSE 18 END, 0, 0
 FROM M_JIDO WHERE ClassId = 'C0201' AND TenFlg = 0;
 INSERT INTO D_SYUSSEKI_S (JidoId, Gaki, Jnichi, Teishi, Kibiki, YouSyuseki, Byouki, Jiko, Syuseki, Chikoku, Soutai)
