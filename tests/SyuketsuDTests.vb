@@ -87,4 +87,28 @@ Public Class SyuketsuDTests
             Assert.Equal("", Sheet(f).Cells(4, Jiko).Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Z_marks_and_moves_on_typing_is_swallowed_and_a_paste_takes_only_maru()
+        Using f = Open()
+            Dim sp = Ctl(Of ComSpread.ComSpread)(f, "FpSpread1")
+            sp.ActiveSheet.SetActiveCell(2, Chikoku)
+            Dim z As New KeyEventArgs(Keys.Z)
+            CallHandler(f, "FpSpread_CustomEditingControlKeyDown", sp, z)
+            Assert.Equal("○", Sheet(f).Cells(2, Chikoku).Text)
+            Assert.True(z.SuppressKeyPress)
+            Assert.Equal(Chikoku + 1, Sheet(f).ActiveColumnIndex)       ' 右→, the screen's default
+
+            Dim typed As New KeyPressEventArgs("a"c)
+            CallHandler(f, "FpSpread_CustomEditingControlKeyPress", sp, typed)
+            Assert.True(typed.Handled)
+
+            Dim cross As New ComSpread.PasteItemCheckEventArgs With {.PasteValue = "×", .PasteCol = Byouki}
+            CallHandler(f, "FpSpread_PasteItemCheck2", sp, cross)
+            Assert.True(cross.Cancel)
+            Dim maru As New ComSpread.PasteItemCheckEventArgs With {.PasteValue = "○", .PasteCol = Byouki}
+            CallHandler(f, "FpSpread_PasteItemCheck2", sp, maru)
+            Assert.False(maru.Cancel)
+        End Using
+    End Sub
 End Class
