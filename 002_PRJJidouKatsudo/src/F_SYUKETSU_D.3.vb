@@ -17,8 +17,8 @@ Partial Public Class F_SYUKETSU_D
     '色の退避
 
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SYUKETSU_PRINT constant, once those do.
-#If SYUKETSU_PRINT Then
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     '=========================================================================================
     '機能      :印刷処理を行う
     '返り値    :なし

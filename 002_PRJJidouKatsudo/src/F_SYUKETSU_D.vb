@@ -310,8 +310,8 @@ Partial Public Class F_SYUKETSU_D
 #Region "オーバーライド"
 
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SYUKETSU_PRINT constant, once those do.
-#If SYUKETSU_PRINT Then
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     '******************************************************************************
     '   Print
     '******************************************************************************

@@ -242,8 +242,8 @@ Partial Public Class F_SYUKETSU_M
     End Sub
 
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SYUKETSU_PRINT constant, once those do.
-#If SYUKETSU_PRINT Then
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     ''' <summary>
     ''' 印刷ボタンイベント
     ''' </summary>

@@ -216,8 +216,8 @@ Partial Public Class F_SYUKETSU_M
 #End Region
 
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SYUKETSU_PRINT constant, once those do.
-#If SYUKETSU_PRINT Then
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
 #Region " 印刷処理 "
     ''' <summary>
     ''' 印刷or Excel処理を行います

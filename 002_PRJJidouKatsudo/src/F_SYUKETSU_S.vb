@@ -246,8 +246,8 @@ Public Class F_SYUKETSU_S
 
     End Sub
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SYUKETSU_PRINT constant, once those do.
-#If SYUKETSU_PRINT Then
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     ''' <summary>印刷メニューボタン押下処理</summary>
     ''' <remarks></remarks>
     Protected Overrides Sub OnPrintButton()
@@ -516,8 +516,8 @@ Public Class F_SYUKETSU_S
     End Sub
 
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SYUKETSU_PRINT constant, once those do.
-#If SYUKETSU_PRINT Then
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     ''' <summary>印刷処理</summary>
     ''' <remarks></remarks>
     Private Sub ProcPrint()
