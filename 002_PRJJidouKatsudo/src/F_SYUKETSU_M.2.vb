@@ -16,7 +16,6 @@ Partial Public Class F_SYUKETSU_M
     End Property
 
     Private _Month As String = String.Empty
-    Private _LoadFlag As Boolean
 
 #Region "スプレッド関連列定数定義"
     '------------------------------------------------
@@ -132,7 +131,7 @@ Partial Public Class F_SYUKETSU_M
         ' Zero is rejected with a message rather than treated as blank, because blanking is
         ' already done by the clear button.
         If CInt(txtJnichi.Text) = 0 Then
-            MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.txt入力範囲不正1)
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.txt入力範囲不正1)
             Exit Sub
         End If
 
@@ -151,7 +150,7 @@ Partial Public Class F_SYUKETSU_M
             For Idx = ROW_Title2 + 1 To MySpreadObj.ActiveSheet.RowCount - 1
                 sJidoId = MySpreadObj.ActiveSheet.Cells(Idx, COL_JidoNm).Tag.ToString()
                 MeiboNo = Me.GetMeiboNo(MySpreadObj, Idx)
-                MotoCL = L_JD_BASE.FindDataMeiboNo(MeiboNo)
+                MotoCL = C_CL.L_JD_BASE.FindDataMeiboNo(MeiboNo)
                 ' Rows with no pupil ID in the name cell's Tag, and pupils whose TenFlg is
                 ' non-zero, keep their class days.
                 If Not String.IsNullOrEmpty(sJidoId) AndAlso MotoCL.TenFlg = 0 Then
@@ -174,12 +173,12 @@ Partial Public Class F_SYUKETSU_M
                 ' Rows without a roster number above zero have no pupil to look up.
                 If MeiboNo < 1 Then Continue For
 
-                MotoCL = L_JD_BASE.FindDataMeiboNo(MeiboNo)
+                MotoCL = C_CL.L_JD_BASE.FindDataMeiboNo(MeiboNo)
                 If String.IsNullOrEmpty(MotoCL.JidoId) Then Continue For
 
                 ' Only required days and days attended are copied back. They are the columns the
                 ' recalculation changes, and the other counts stay as typed.
-                ClassDB = L_JD_SYUSSEKI_M.FindData(MotoCL.JidoId, G_Gaki, CInt(_Month))
+                ClassDB = C_CL.L_JD_SYUSSEKI_M.FindData(MotoCL.JidoId, G_Gaki, CInt(_Month))
                 ' 展開フラグは除く
                 If Not String.IsNullOrEmpty(ClassDB.JidoId) AndAlso MotoCL.TenFlg = 0 Then
                     MySpreadObj.ActiveSheet.Cells(rowNo, COL_YouSyuseki).Value = clsUtil.gfncZeroMinusEmptyCnvInt(ClassDB.YouSyuseki)
@@ -200,7 +199,7 @@ Partial Public Class F_SYUKETSU_M
     Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnClear.Click
         If String.IsNullOrEmpty(_Month) Then Exit Sub
 
-        If MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.Y0020, "全児童の入力データ") = DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.Y0020, "全児童の入力データ") = DialogResult.No Then
             Exit Sub
         End If
 
@@ -242,6 +241,9 @@ Partial Public Class F_SYUKETSU_M
         Me.FpSpread1.Focus()
     End Sub
 
+    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
+    ' the SyuketsuPrint constant, once those do.
+#If SyuketsuPrint Then
     ''' <summary>
     ''' 印刷ボタンイベント
     ''' </summary>
@@ -264,6 +266,7 @@ Partial Public Class F_SYUKETSU_M
         ' Runs after the save above so the export holds the finished input.
         Me.ProcExcel()
     End Sub
+#End If
 
     ''' <summary>
     ''' 閉じる
@@ -293,7 +296,7 @@ Partial Public Class F_SYUKETSU_M
         Me.ControlSyuseki_M(G_Gaki, sJidoId)
 
         ' クラスから最新データを検索
-        DispData = L_JD_SYUSSEKI_M.FindData(sJidoId, G_Gaki, CInt(_Month))
+        DispData = C_CL.L_JD_SYUSSEKI_M.FindData(sJidoId, G_Gaki, CInt(_Month))
 
         ' 存在する時のみ表示を入れ替える
         If Not String.IsNullOrEmpty(DispData.JidoId) Then
@@ -331,7 +334,7 @@ Partial Public Class F_SYUKETSU_M
         Me.ControlSyuseki_M(G_Gaki, sJidoId)
 
         ' クラスから最新データを検索
-        DispData = L_JD_SYUSSEKI_M.FindData(sJidoId, G_Gaki, CInt(_Month))
+        DispData = C_CL.L_JD_SYUSSEKI_M.FindData(sJidoId, G_Gaki, CInt(_Month))
 
         ' 存在する時のみ表示を入れ替える
         If Not String.IsNullOrEmpty(DispData.JidoId) Then
