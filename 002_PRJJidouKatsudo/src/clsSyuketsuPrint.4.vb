@@ -32,12 +32,6 @@ Partial Public Class clsSyuketsuPrint
 
 #Region "年間出力用"
 
-    Public Property frmObj As System.Windows.Forms.Form
-
-    Public Property C_TC As ComTeacher.TC
-    Public Property C_TCN As ComTeacher.TCN
-    Public Property C_CL As ComClass.CL
-    Public Property _TC_PRINT_DEFAULT As ComTeacher.TC_PRINT_DEFAULT
 
     ''' <summary>
     ''' Builds the yearly workbook. dt1 fills the day-count sheet with one row per pupil, and dt2

@@ -306,7 +306,7 @@ Partial Public Class clsSyuketsuPrint
             ProcExcelKenin(SaveFile, KojinInfo)
         End If
 
-        ComShare.MS.clsMsg.ShowMessage(Me.frmObj, MS.clsMsg.メッセージID.処理終了メッセージ)
+        ComShare.MS.clsMsg.ShowMessage(Me.frmObj, ComShare.MS.clsMsg.メッセージID.処理終了メッセージ)
     End Sub
 
 #End Region

@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports ComClass
 Imports ComSpread
-Imports MS = ComShare.MS.clsMsg
 
 Partial Public Class clsSyuketsuPrint
 
@@ -182,7 +181,7 @@ Partial Public Class clsSyuketsuPrint
             ProcExcelKenin(SaveFilePath, tcPrintKenin)
         End If
 
-        MS.ShowMessage(Me.frmObj, MS.メッセージID.ExcelOut)
+        ComShare.MS.clsMsg.ShowMessage(Me.frmObj, ComShare.MS.clsMsg.メッセージID.ExcelOut)
 
     End Sub
 
@@ -212,8 +211,7 @@ Partial Public Class clsSyuketsuPrint
             ' tell which process this call started.
             arPreProcess = ComShare.clsExcel.GetProcessIdList()    'Excelプロセス確認
 
-            Dim t As Type = System.Runtime.InteropServices.Marshal.GetTypeFromCLSID(New System.Guid("00024500-0000-0000-C000-000000000046"))
-            xlApp = CType(System.Activator.CreateInstance(t), Excel.Application)
+            xlApp = New Excel.Application()
 
             arProcess = ComShare.clsExcel.GetProcessIdList() 'Excelプロセス確認
 
@@ -278,8 +276,8 @@ Partial Public Class clsSyuketsuPrint
                 Finally
                     ' Each shape is released on every pass so that no COM reference keeps the
                     ' Excel process alive after Quit.
-                    If (shpe IsNot Nothing) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(shpe)
-                    If (shpe2 IsNot Nothing) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(shpe2)
+                    If (shpe IsNot Nothing) AndAlso System.Runtime.InteropServices.Marshal.IsComObject(shpe) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(shpe)
+                    If (shpe2 IsNot Nothing) AndAlso System.Runtime.InteropServices.Marshal.IsComObject(shpe2) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(shpe2)
                 End Try
                 keninXex = keninXex - Me.KENIN_WIDTH_EX
 
@@ -296,19 +294,19 @@ Partial Public Class clsSyuketsuPrint
             Throw ex
 
         Finally
-            If (xlCells IsNot Nothing) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlCells)
-            If (xlSheet IsNot Nothing) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
-            If (xlSheets IsNot Nothing) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheets)
+            If (xlCells IsNot Nothing) AndAlso System.Runtime.InteropServices.Marshal.IsComObject(xlCells) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlCells)
+            If (xlSheet IsNot Nothing) AndAlso System.Runtime.InteropServices.Marshal.IsComObject(xlSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet)
+            If (xlSheets IsNot Nothing) AndAlso System.Runtime.InteropServices.Marshal.IsComObject(xlSheets) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheets)
             If (xlBook IsNot Nothing) Then 'オープンしたブックを閉じる
                 ' Close(False) keeps only what Save stored. If an error comes before Save, the
                 ' boxes never reach the file.
                 xlBook.Close(False)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
             End If
-            If (xlBooks IsNot Nothing) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBooks)
+            If (xlBooks IsNot Nothing) AndAlso System.Runtime.InteropServices.Marshal.IsComObject(xlBooks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBooks)
             If xlApp IsNot Nothing Then
                 xlApp.Quit() 'Excelを終了
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
             End If
             ComShare.clsExcel.EndProcess(arPreProcess, arProcess)
 
