@@ -12,6 +12,8 @@ Public Class R_SyuketsuBo_N
 
     Public Sub New()
         MyBase.New("")
+        ' SetGakki brings the term system (TC_INFO.Gakisei); the columns name the terms
+        lblGakki.Visible = False
     End Sub
 
     Public WriteOnly Property PrintSheetNm As String
