@@ -17,6 +17,7 @@ Public Class PrintTests
     Private ReadOnly _Timer As New Timer With {.Interval = 30}
     Private ReadOnly _Folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings("PrintFolder"))
     Private _Book As String
+    Private _Report As GrapeCity.ActiveReports.SectionReport
 
     Public Sub New()
         G_TeacherId = "T001"
@@ -79,7 +80,10 @@ Public Class PrintTests
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If Not f.Visible OrElse Not f.Modal Then Continue For
-            If TypeOf f Is ComReport.ComViewer Then
+            If TypeOf f Is F_WHICHI Then
+                CType(BaseCtl(Of Control)(f, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
+            ElseIf TypeOf f Is ComReport.ComViewer Then
+                _Report = CType(f, ComReport.ComViewer).Report
                 All(f).OfType(Of Button)().First(Function(b) b.Name = "btnPrint").PerformClick()
                 f.Close()
             ElseIf TypeOf f Is ComControl.ComPrintSettei Then
@@ -239,6 +243,19 @@ Public Class PrintTests
         Assert.Equal(1, Preview(n, p.GetPrintDataNenkan()))
         Dim b As New R_SyuketsuBo_BIKO With {.SetNen = 2, .SetKumi = "1", .SetGakki = "【1学期】", ._TC_PRINT_DEFAULT = t, .PrintSheetNm = "出席簿", .PrintClassNm = p.GetClassName(t)}
         Assert.Equal(1, Preview(b, p.GetPrintDataBiko(F_WHICHI.印刷モード.学期別, 1)))
+    End Sub
+
+    <Fact>
+    Public Sub Monthly_screen_prints_the_month_it_shows()
+        Prt("C0201", F_SYUKETSU_BIKO.起動モード.児童情報, F_WHICHI.起動モード.月別)
+        Using f As New F_SYUKETSU_M With {.ExecMode = F_SYUKETSU_M.起動モード.児童情報}
+            f.Show()
+            Ctl(Of ComboBox)(f, "cmbMonth").SelectedValue = 1      ' April
+            CallHandler(f, "OnPrintButton")
+        End Using
+        Dim dt = CType(_Report.DataSource, DataTable)
+        Assert.IsType(Of R_Syusseki_S)(_Report)
+        Assert.Equal({"西田　葵", "18", "1", "17"}, {"JidoNmL", "JnichiL", "KessekiL", "SyusekiL"}.Select(Function(c) dt.Rows(1)(c).ToString()))
     End Sub
 
     <Fact>
