@@ -25,8 +25,8 @@ Namespace ComControl
                                     picSubject6, picSubject7, picSubject8, picSubject9 As New PictureBox()
         Private WithEvents btnSyoken As New ComHimaButton()
 
-        ''' <summary>True while the screen loads or refills its selectors; change handlers skip then.</summary>
-        Protected _LoadFlag As Boolean
+        ''' <summary>True from construction until the screen has loaded, and while it refills its selectors; change handlers skip then.</summary>
+        Protected _LoadFlag As Boolean = True
 
         Private _キャンセルボタン As Boolean
         Private _所見一覧出力ボタン As Boolean
@@ -209,7 +209,8 @@ Namespace ComControl
 
         ''' <summary>Places the 所見一覧 button in the frame row.</summary>
         Public Sub MoveSyokenButton(ByVal p As Point)
-            btnSyoken.Location = p
+            ' A screen's OnSizeChanged may call this from the base constructor, before the button exists.
+            If btnSyoken IsNot Nothing Then btnSyoken.Location = p
         End Sub
 
         ''' <summary>Clears the undo/redo history of every grid on the screen.</summary>
