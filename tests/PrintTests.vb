@@ -18,6 +18,7 @@ Public Class PrintTests
     Private ReadOnly _Folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings("PrintFolder"))
     Private _Book As String
     Private _Report As GrapeCity.ActiveReports.SectionReport
+    Private _Counts As Boolean                  ' the register's settings dialog: counts (True) or remarks
 
     Public Sub New()
         G_TeacherId = "T001"
@@ -31,7 +32,7 @@ Public Class PrintTests
         _Timer.Stop()
         Dim db As New ComLib.DB.clsDB()
         db.Connect()
-        db.Execute("DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title IN ('Kenin', 'KeninSido', 'PrintTests')", True, "T001")
+        db.Execute("DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title IN ('Kenin', 'KeninSido', 'PrintTests', 'F_SYUKETSU_SUM_N', 'F_SYUKETSU_SUM_G')", True, "T001")
         db.DisConnect(True)
     End Sub
 
@@ -80,7 +81,12 @@ Public Class PrintTests
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If Not f.Visible OrElse Not f.Modal Then Continue For
-            If TypeOf f Is F_WHICHI Then
+            If TypeOf f Is F_WHICHI_BO Then
+                Ctl(Of CheckBox)(f, "chkSyuketsu").Checked = _Counts
+                Ctl(Of CheckBox)(f, "chkKenin").Checked = True
+                Ctl(Of NumericUpDown)(f, "numKenin").Value = 2
+                CType(BaseCtl(Of Control)(f, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
+            ElseIf TypeOf f Is F_WHICHI Then
                 CType(BaseCtl(Of Control)(f, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
             ElseIf TypeOf f Is ComReport.ComViewer Then
                 _Report = CType(f, ComReport.ComViewer).Report
@@ -256,6 +262,33 @@ Public Class PrintTests
         Dim dt = CType(_Report.DataSource, DataTable)
         Assert.IsType(Of R_Syusseki_S)(_Report)
         Assert.Equal({"西田　葵", "18", "1", "17"}, {"JidoNmL", "JnichiL", "KessekiL", "SyusekiL"}.Select(Function(c) dt.Rows(1)(c).ToString()))
+    End Sub
+
+    <Fact>
+    Public Sub Totals_screen_prints_the_year_counts_and_the_term_remarks()
+        Dim p = Prt("C0101", F_SYUKETSU_BIKO.起動モード.児童情報, F_WHICHI.起動モード.日別)
+        Dim print = Sub(gaki As Integer)
+                        G_Gaki = gaki
+                        Using f As New F_SYUKETSU_SUM With {.ExecMode = F_SYUKETSU_SUM.起動モード.児童情報, .C_TCN = p.C_TCN, .C_CL = p.C_CL}
+                            f.Show()
+                            CallHandler(f, "OnPrintButton")
+                        End Using
+                    End Sub
+        _Counts = True
+        print(9)
+        Dim dt = CType(_Report.DataSource, DataTable)
+        Assert.IsType(Of R_SyuketsuBo_N_KEN)(_Report)
+        Assert.Equal({"石井　花子", "18", "2", "16"}, {"JidoNm", "Jnichi9", "Kesseki9", "Syuseki9"}.Select(Function(c) dt.Rows(1)(c).ToString()))
+        _Counts = False
+        print(1)
+        dt = CType(_Report.DataSource, DataTable)
+        Assert.IsType(Of R_SyuketsuBo_BIKO_KEN)(_Report)
+        Assert.Equal({"石井　花子", "体調を崩しがち。"}, {dt.Rows(1)("JidoNm"), dt.Rows(1)("Biko")})
+        ' a term's counts print from the screen's print sheet
+        Dim before As Integer = Directory.GetFiles(_Folder, "*_NewSheet_*.png").Length
+        _Counts = True
+        print(1)
+        Assert.Equal(2, Directory.GetFiles(_Folder, "*_NewSheet_*.png").Length - before)
     End Sub
 
     <Fact>
