@@ -24,12 +24,16 @@ Public Class PrintTests
         G_TeacherId = "T001"
         G_Nendo = 2026
         G_Gaki = 1
+        Directory.CreateDirectory(_Folder)
         AddHandler _Timer.Tick, AddressOf Answer
         _Timer.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _Timer.Stop()
+        For Each f As String In Directory.GetFiles(_Folder, "*PrintTests*").Concat(Directory.GetFiles(Path.GetTempPath(), "PrintTests*.xlsx"))
+            File.Delete(f)
+        Next
         Dim db As New ComLib.DB.clsDB()
         db.Connect()
         db.Execute("DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title IN ('Kenin', 'KeninSido', 'PrintTests', 'F_SYUKETSU_SUM_N', 'F_SYUKETSU_SUM_G')", True, "T001")
