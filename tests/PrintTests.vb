@@ -4,6 +4,7 @@ Imports ComShare.GL.clsGlobal
 Imports OfficeOpenXml
 Imports PRJ_JidouKatsudo
 Imports Xunit
+Imports AR = GrapeCity.ActiveReports.SectionReportModel
 
 ''' <summary>
 ''' The attendance printouts over the sample database (teacher T001, 2026, term 1; C0101 has April's
@@ -182,7 +183,10 @@ Public Class PrintTests
         Dim p = Prt("C0201", F_SYUKETSU_BIKO.起動モード.指導要録, F_WHICHI.起動モード.学期別)
         Dim dt = p.GetPrintDataNenkan()
         Assert.Equal({"70", "2", "0", "70", "2"}, {"Jnichi1", "Kesseki1", "Jnichi2", "Jnichi9", "Kesseki9"}.Select(Function(c) dt.Rows(1)(c).ToString()))
-        Assert.Equal(1, Preview(New R_Syusseki_N_AYUMI With {.SetNen = 2, .SetKumi = "1", .SetGakki = "年間", .m_intKeninsu = 1, .SetKenin1 = "校長"}, dt))
+        Dim r As New R_Syusseki_N_AYUMI With {.SetNen = 2, .SetKumi = "1", .SetGakki = "年間", .m_intKeninsu = 1, .SetKenin1 = "校長"}
+        Assert.Equal(1, Preview(r, dt))
+        ' the last line is 吉田, who has left: grey
+        Assert.Equal(Color.Gray, r.Sections.OfType(Of AR.Detail)().Single().Controls.OfType(Of AR.TextBox)().First(Function(t) t.DataField = "JidoNm").ForeColor)
 
         Dim ws = Excel(Sub() p.ProcExcelNenkan(dt, p.GetPrintDataBiko(F_WHICHI.印刷モード.年間, 1)))
         Assert.Equal({"西田　葵", "70", "2"}, {ws.Cells("B7").Text, ws.Cells("C7").Text, ws.Cells("G7").Text})

@@ -7,7 +7,8 @@ Imports AR = GrapeCity.ActiveReports.SectionReportModel
 ''' (SetGakki) and, when m_intKeninsu is above 0, that many seal boxes captioned SetKenin1..5; then
 ''' one line per row of the data table handed in, a column per field (clsSyuketsuPrint's
 ''' GetPrintData* tables: MeiboNo, JidoNm, counts, marks, remarks; L/R for the two halves, 1-3/9
-''' for the terms and the year), headed by the field's name. TenFlg* columns are not printed.
+''' for the terms and the year), headed by the field's name. A pupil whose TenFlg (TenFlgL, TenFlgR
+''' for the halves) is "True" has left and prints grey; the TenFlg* columns themselves are not printed.
 ''' </summary>
 Public Class R_Syusseki_Base
     Inherits SectionReport
@@ -18,7 +19,7 @@ Public Class R_Syusseki_Base
     Protected ReadOnly lblClass As New AR.Label With {.Top = 0.4F, .Width = 2.6F, .Height = 0.25F, .Font = New Font("MS Gothic", 11)}
     Protected ReadOnly lblGakki As New AR.Label With {.Left = 2.7F, .Top = 0.4F, .Width = 3, .Height = 0.25F, .Font = New Font("MS Gothic", 11)}
     Private ReadOnly Header As New AR.PageHeader With {.Height = 1.5F}
-    Private ReadOnly Detail As New AR.Detail With {.Height = 0.22F}
+    Private WithEvents Detail As New AR.Detail With {.Height = 0.22F}
     Private ReadOnly _Kenin(4) As String
     Private _Nen As Byte
     Private _Kumi As String = ""
@@ -136,6 +137,18 @@ Public Class R_Syusseki_Base
             Cell(Header, If(Captions.ContainsKey(name), Captions(name), name) & vbLf & suffix, "", left, 0.8F, w, 0.7F, size)
             Cell(Detail, "", c.ColumnName, left, 0, w, Detail.Height, size)
             left += w
+        Next
+        For Each c As DataColumn In CType(DataSource, DataTable).Columns
+            If c.ColumnName.StartsWith("TenFlg") Then Detail.Controls.Add(New AR.TextBox With {.DataField = c.ColumnName, .Visible = False})
+        Next
+    End Sub
+
+    ''' <summary>Greys the fields of a pupil who has left (TenFlg of the same half "True").</summary>
+    Private Sub Detail_Format(ByVal sender As Object, ByVal e As EventArgs) Handles Detail.Format
+        Dim boxes = Detail.Controls.OfType(Of AR.TextBox)().ToList()
+        For Each t As AR.TextBox In boxes.Where(Function(x) x.Visible)
+            Dim flag = boxes.FirstOrDefault(Function(x) Not x.Visible AndAlso x.DataField.Substring(6) = If("LR".Contains(t.DataField.Last()), t.DataField.Last().ToString(), ""))
+            t.ForeColor = If(flag IsNot Nothing AndAlso flag.Text = "True", Color.Gray, Color.Black)
         Next
     End Sub
 
