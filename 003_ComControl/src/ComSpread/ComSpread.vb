@@ -258,7 +258,7 @@ Namespace ComSpread
             Dim sh As SheetView = ActiveSheet
             If sh Is Nothing OrElse sh.RowCount = 0 OrElse sh.ColumnCount = 0 Then Return
             Dim first As Point = NextCell(sh, 移動方向.右, 0, -1)
-            If first.X < 0 Then first = New Point(0, 0)
+            If first.X < 0 Then first = New Point(Math.Min(sh.FrozenColumnCount, sh.ColumnCount - 1), Math.Min(sh.FrozenRowCount, sh.RowCount - 1))
             SetViewportTopRow(0, sh.FrozenRowCount)
             SetViewportLeftColumn(0, sh.FrozenColumnCount)
             sh.SetActiveCell(first.Y, first.X)
