@@ -48,7 +48,7 @@ Namespace ComTeacher
         ''' Fills a combo with the months of a term (9: the year): the value is the month value
         ''' (April = 1), the text the calendar month ("4月").
         ''' </summary>
-        Public Sub SetMonthCombo(ByVal prmCombo As ComboBox, ByVal prmGaki As Integer)
+        Public Sub SetMonthCombo(ByVal prmCombo As ComboBox, ByVal prmGaki As String)
             Dim dt As DataTable = clsUtil.NewComboTable(GetType(Integer))
             For m As Integer = D_TC_INFO.StartMonth(prmGaki) To D_TC_INFO.EndMonth(prmGaki)
                 If m > 0 Then dt.Rows.Add(m, clsUtil.GetMonth(m).ToString() & "月")
