@@ -14,7 +14,6 @@ Partial Public Class F_AYUMI_SOUGOU
     End Enum
 
     Private Const MARU As String = "○"
-    Private Const TAB_TOKKATSU As Integer = 0
     Private Const TAB_SYOKEN As Integer = 1
 
     ''' <summary>総合所見 of the class's pupils, by term and pupil (D_JIDO_TSYOKEN).</summary>
@@ -602,7 +601,6 @@ Partial Public Class F_AYUMI_SOUGOU
         _ImagePreview.Hide()
         SetJD_INFO()
         Using frm As New F_AyumiCmbList
-            frm.exlkumi = C_CL.D_CL_INFO.Nen & "年" & C_CL.D_CL_INFO.Kumi & "組"
             If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         End Using
         Try
