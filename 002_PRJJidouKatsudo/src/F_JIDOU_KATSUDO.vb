@@ -553,7 +553,7 @@ Partial Public Class F_JIDOU_KATSUDO
     ''' <summary>A name not in the list is refused (the previous one comes back); the name is stored.</summary>
     Private Sub cmbKatsu_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles cmbGkatsu.Leave, cmbJkatsu.Leave, cmbCkatsu.Leave, cmbGyoji.Leave
         Dim cmb As ComboBox = CType(sender, ComboBox)
-        If Not cmb.Items.Contains(cmb.Text) Then cmb.SelectedItem = _CmbValue
+        If Not cmb.Items.Contains(cmb.Text) Then cmb.Text = _CmbValue
         SetJD_INFO()
     End Sub
 
