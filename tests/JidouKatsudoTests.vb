@@ -326,13 +326,14 @@ Public Class JidouKatsudoTests
     End Sub
 
     ''' <summary>
-    ''' 全員の出欠 and 全員の入力 (特別活動) open the class screens over the same class and term; what
-    ''' is saved there shows on return. (F_SYUKETSU_SUM and F_JIDOU_KATSUDOI, behind 全員の備考 and
-    ''' 全員の入力 on the 行動 tab, cannot be constructed yet on their branches.)
+    ''' 全員の出欠, 全員の備考 and 全員の入力 (特別活動, 行動) open the class screens over the same class
+    ''' and term; what is saved there shows on return.
     ''' </summary>
     <Fact>
     Public Sub The_all_pupil_buttons_open_the_class_screens()
-        _Answers(GetType(F_SYUKETSU_M)) = Sub(d) d.Close()
+        For Each t As Type In {GetType(F_SYUKETSU_M), GetType(F_SYUKETSU_SUM), GetType(F_JIDOU_KATSUDOI)}
+            _Answers(t) = Sub(d) d.Close()
+        Next
         _Answers(GetType(F_AYUMI_SOUGOU)) = Sub(d)
                                                 Dim sh = CType(Member(d, "FpSpread1"), ComSpread.ComSpread).ActiveSheet
                                                 sh.Cells(5, 2).Value = "図書係"            ' row of J010103
@@ -342,8 +343,11 @@ Public Class JidouKatsudoTests
         Using f = Start()
             Ctl(Of ListBox)(f, "lstJido").SelectedIndex = 2
             Click(f, "btnAllSyuseki")
+            Click(f, "btnAllBiko")
             Click(f, "btnAllInput")
-            Assert.Equal({"F_SYUKETSU_M", "F_AYUMI_SOUGOU"}, _Opened.ToArray())
+            Ctl(Of TabControl)(f, "TabControl1").SelectedIndex = 2
+            Click(f, "btnAllInput")
+            Assert.Equal({"F_SYUKETSU_M", "F_SYUKETSU_SUM", "F_AYUMI_SOUGOU", "F_JIDOU_KATSUDOI"}, _Opened.ToArray())
             Assert.Equal("J010103", Member(f, "_JidoId"))
             Assert.Equal("図書係", Txt(f, "cmbGkatsu"))
         End Using
