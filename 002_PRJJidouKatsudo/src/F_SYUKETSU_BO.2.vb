@@ -207,6 +207,9 @@ Partial Public Class F_SYUKETSU_BO
         Next
     End Sub
 
+#If SYUKETSU_SUM Then
+    ' Left out of the build until F_SYUKETSU_SUM (another issue) compiles; the vbproj then
+    ' defines SYUKETSU_SUM.
     Private Sub btnGakiSyukei_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGakiSyukei.Click
         ProcExecute()
         CloseTenkey()
@@ -251,6 +254,7 @@ Partial Public Class F_SYUKETSU_BO
         CalcSyusekiDValToBo()
         ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
     End Sub
+#End If
 
     Private Sub btnEventPlan_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEventPlan.Click
         ProcExecute()
