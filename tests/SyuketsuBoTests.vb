@@ -71,8 +71,10 @@ Public Class SyuketsuBoTests
                 _Messages += 1
                 f.DialogResult = DialogResult.Yes
             ElseIf _Answers.TryGetValue(f.GetType(), act) Then
+                ' Run after the tick: the timer does not tick again while its handler runs, and an
+                ' answer may open a message box of its own.
                 _Answers.Remove(f.GetType())
-                act(f)
+                f.BeginInvoke(act, f)
             ElseIf TypeOf f Is PRJ_Gyoujiyotei.F_Gyoujiyotei Then
                 Click(f, "btnOK")
             End If
@@ -217,7 +219,7 @@ Public Class SyuketsuBoTests
                                       Click(f, "btnOK")
                                   End Sub)
         Click(Keypad(), "btnTenNyuSyu")
-        Assert.Equal({"1", "8", "8", "", "8"}, {8, 9, 10, 12, 25}.Select(Function(d) Tag(row, d)))
+        Assert.Equal({"", "8", "8", "", "8"}, {8, 9, 10, 12, 25}.Select(Function(d) Tag(row, d)))
         Assert.Equal(6, Totals(row)(0))                              ' 1st to 8th only
         OnDialog(Of F_BO_OPTION2)(Sub(f)
                                       CType(Member(f, "rdbOption2"), RadioButton).Checked = True
@@ -293,6 +295,7 @@ Public Class SyuketsuBoTests
     End Sub
 
     ' Term 2 is cut to the 18th, then the 16th is made a holiday; both are put back afterwards.
+    ' A day that leaves the school days keeps its row until the next save drops it (BO.5).
     <Fact>
     Public Sub Term_settings_and_the_event_schedule_change_the_days()
         Start(12)
@@ -304,14 +307,17 @@ Public Class SyuketsuBoTests
             Click(_Form, "btnGakkiSet")
             Assert.Equal("20261218", DbValue("SELECT Period2T FROM M_TC_PERIOD WHERE ClassId = 'C0101'"))
             Assert.True(Spread("FpSpreadSyu").Cells(MEIBO1, COL_DAY0 + 21).Locked)
-            Assert.Equal(14, Totals(MEIBO1)(0))
             OnDialog(Of PRJ_Gyoujiyotei.F_Gyoujiyotei)(Sub(f)
                                                            CType(Member(f, "lstDay"), CheckedListBox).SetItemChecked(15, True)
                                                            Click(f, "btnOK")
                                                        End Sub)
             Click(_Form, "btnEventPlan")
             Assert.True(Spread("FpSpreadSyu").Cells(MEIBO1, COL_DAY0 + 16).Locked)
-            Assert.Equal(13, Totals(MEIBO1)(0))
+            ' The days after the 18th went at the save before the dialog; the 16th's mark goes at the next.
+            Assert.Equal(14, Totals(MEIBO1)(0))
+            Click(_Form, "btnClose")
+            Assert.Equal(18L, CLng(DbValue("SELECT count(*) FROM D_SYUSSEKI_D WHERE JidoId = 'J010101' AND Month = @p0", _Form._MonthVal)))
+            Assert.Equal("", DbValue("SELECT BoValue FROM D_SYUSSEKI_D WHERE JidoId = 'J010101' AND Month = @p0 AND Day = 16", _Form._MonthVal))
         Finally
             G_DB.Connect()
             G_DB.Execute("UPDATE M_TC_PERIOD SET Period2T = '20261225' WHERE ClassId = 'C0101'", True)

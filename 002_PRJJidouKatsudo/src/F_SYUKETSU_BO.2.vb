@@ -103,26 +103,25 @@ Partial Public Class F_SYUKETSU_BO
             Return
         End If
         If _Month = 1 Then
-            ChangeMonth(12, False)
+            ChangeMonth(12)
         Else
-            ChangeMonth(_Month - 1, False)
+            ChangeMonth(_Month - 1)
         End If
     End Sub
 
     Private Sub btnToday_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnToday.Click
-        ' The month order search puts the cursor on today's column.
-        ChangeMonth(Date.Today.Month, True)
+        ChangeMonth(Date.Today.Month)
     End Sub
 
     Private Sub cmbMonth_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbMonth.SelectedIndexChanged
         If _LoadFlag Then Exit Sub
-        ChangeMonth(CInt(cmbMonth.SelectedValue), False)
+        ChangeMonth(CInt(cmbMonth.SelectedValue))
     End Sub
 
     ''' <summary>
     ''' Saves the month shown, moves to another one and shows it, as btnNext does.
     ''' </summary>
-    Private Sub ChangeMonth(ByVal month As Integer, ByVal monthOrder As Boolean)
+    Private Sub ChangeMonth(ByVal month As Integer)
         ProcExecute()
         Try
             _LoadFlag = True
@@ -150,7 +149,7 @@ Partial Public Class F_SYUKETSU_BO
                 CalcSyusekiVal()
                 CalcSyusekiDValToBo()
             End If
-            ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), monthOrder)
+            ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
             Me.Cursor = Cursors.Default
         Finally
             _LoadFlag = False
@@ -174,6 +173,9 @@ Partial Public Class F_SYUKETSU_BO
         CloseTenkey()
         _DispMode = mode
         ControlDisp()
+        ' The grid shown takes the focus before the rebuild, so the hidden one is validated while
+        ' its active cell is still a pupil's day.
+        If _DispMode = 表示モード.出欠 Then FpSpreadSyu.Focus() Else FpSpreadBko.Focus()
         ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
     End Sub
 
