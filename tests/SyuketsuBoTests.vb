@@ -120,10 +120,10 @@ Public Class SyuketsuBoTests
         Return _Form
     End Function
 
-    ''' <summary>Puts the cursor on the pupil's day.</summary>
+    ''' <summary>Puts the cursor on the pupil's day, as the user moves it.</summary>
     Private Sub Goto_(ByVal row As Integer, ByVal day As Integer)
         Dim sp As ComSpread.ComSpread = CType(Member(_Form, "FpSpreadSyu"), ComSpread.ComSpread)
-        sp.ActiveSheet.SetActiveCell(row, COL_DAY0 + day)
+        sp.CustomSetActiveCell(row, COL_DAY0 + day, True)
         Application.DoEvents()
     End Sub
 
@@ -192,16 +192,25 @@ Public Class SyuketsuBoTests
         CallByNameNonPublic(_Form, "FpSpreadSyu_CustomEditingControlClick", Nothing, EventArgs.Empty)
         Dim kp As F_TenkeyBo = Keypad()
         Assert.NotNull(kp)
-        For Each b In {"btnTeishi", "btnKibiki", "btnByouki", "btnJiko", "btnChikoku", "btnSoutai", "btnChiSou"}
-            Click(kp, b)
+        ' Each button writes its code; the day's counts follow (停止 忌引 病気 事故 遅刻 早退).
+        Dim keys = {Tuple.Create("btnTeishi", "2", 0), Tuple.Create("btnKibiki", "3", 1), Tuple.Create("btnByouki", "4", 2),
+                    Tuple.Create("btnJiko", "5", 3), Tuple.Create("btnChikoku", "6", 4), Tuple.Create("btnSoutai", "7", 5)}
+        For Each k In keys
+            Click(kp, k.Item1)
+            Assert.Equal(k.Item2, Tag(MEIBO1, 8))
+            Assert.Equal(1, DayCounts(8)(k.Item3))
         Next
-        ' The last mark stands: 遅早 (9) counts as both late and early.
+        ' 遅早 (9) counts as both late and early.
+        Click(kp, "btnChiSou")
         Assert.Equal("9", Tag(MEIBO1, 8))
         Assert.Equal({19, 0, 0, 19, 0, 0, 0, 19, 1, 1}, Totals(MEIBO1))
         Assert.Equal({0, 0, 0, 0, 1, 1}, DayCounts(8))
         Click(kp, "btnSyuseki")
         Assert.Equal("1", Tag(MEIBO1, 8))
         Assert.Equal({0, 0, 0, 0, 0, 0}, DayCounts(8))
+        ' The keypad follows the cursor to another pupil.
+        Goto_(MEIBO1 + 1, 9)
+        Assert.Equal("J010102", CType(Member(kp, "cmbJidoId"), ComboBox).SelectedValue)
         ' Closing the keypad drops the screen's reference to it.
         Click(kp, "btnClose")
         Assert.Null(Keypad())
