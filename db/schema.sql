@@ -81,6 +81,7 @@ CREATE TABLE M_NENKANSHIDOU_JUNKYO (LIKE M_SYUUAN_JUNKYO INCLUDING DEFAULTS);
 
 -- h-class: classes, pupils, their per-term/per-month records and attendance, and the class's
 -- term periods and school calendar (ComClass.CL and its lists, ComTeacher.TCN).
+-- Month columns hold month values (April = 1, March = 12; ComShare.clsUtil.GetMonthVal).
 CREATE TABLE M_CLASS (
     ClassId   varchar(10) PRIMARY KEY,
     Nendo     integer NOT NULL,

@@ -5,7 +5,7 @@
 Public Class JD_INFO_M
     ''' <summary>児童ID</summary>
     Public Property JidoId As String = String.Empty
-    ''' <summary>月</summary>
+    ''' <summary>月（月値: 4月 = 1）</summary>
     Public Property Month As Integer
     ''' <summary>備考</summary>
     Public Property Biko As String = String.Empty
