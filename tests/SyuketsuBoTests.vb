@@ -335,6 +335,32 @@ Public Class SyuketsuBoTests
         End Try
     End Sub
 
+    ' With no periods the screen asks for them first (message 519, then the term settings):
+    ' closing that dialog closes the screen, OK saves the three terms it proposes and goes on.
+    <Fact>
+    Public Sub A_start_without_periods_asks_for_them_first()
+        G_DB.Connect()
+        G_DB.Execute("DELETE FROM M_TC_PERIOD WHERE ClassId = 'C0101'", True)
+        G_DB.DisConnect(True)
+        Try
+            OnDialog(Of PRJ_Syuuan.F_Gakki)(Sub(f) Click(f, "btnClose"))
+            Start(12)
+            Assert.False(_Form.Visible)
+            Assert.Null(DbValue("SELECT Period2T FROM M_TC_PERIOD WHERE ClassId = 'C0101'"))
+            _Form.Dispose()
+            OnDialog(Of PRJ_Syuuan.F_Gakki)(Sub(f) Click(f, "btnOK"))
+            Start(12)
+            Assert.Equal("20261225", DbValue("SELECT Period2T FROM M_TC_PERIOD WHERE ClassId = 'C0101'"))
+            Assert.Equal({19, 0, 0, 19, 0, 0, 0, 19, 0, 0}, Totals(MEIBO1))
+        Finally
+            G_DB.Connect()
+            G_DB.Execute("DELETE FROM M_TC_PERIOD WHERE ClassId = 'C0101'", True)
+            G_DB.Execute("INSERT INTO M_TC_PERIOD (ClassId, Gakisei, Period1F, Period1T, Period2F, Period2T, Period3F, Period3T) " &
+                         "VALUES ('C0101', 1, '20260406', '20260720', '20260901', '20261225', '20270108', '20270325')", True)
+            G_DB.DisConnect(True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Closing_saves_and_a_new_start_shows_the_marks()
         Start(12)
