@@ -240,7 +240,7 @@ Public Class SyuketsuBoTests
     End Sub
 
     <Fact>
-    Public Sub The_whole_class_is_marked_and_a_remark_is_kept()
+    Public Sub The_whole_class_is_marked_and_a_remark_is_kept_and_cleared()
         Start(12)
         Goto_(MEIBO1, 10)
         CallByNameNonPublic(_Form, "FpSpreadSyu_CustomEditingControlClick", Nothing, EventArgs.Empty)
@@ -258,6 +258,11 @@ Public Class SyuketsuBoTests
         Application.DoEvents()
         Assert.Equal("10日 学級閉鎖", Spread("FpSpreadBko").Cells(MEIBO1, 12).Text)
         Assert.Null(Keypad())
+        ' The clear button empties the remarks once the question is answered Yes.
+        _Messages = 0
+        Click(_Form, "btnClear")
+        Assert.Equal(1, _Messages)
+        Assert.Equal("", Spread("FpSpreadBko").Cells(MEIBO1, 12).Text)
     End Sub
 
     <Fact>
