@@ -11,7 +11,6 @@ Imports Xunit
 ''' starts from December with no rows, remarks or saved symbols; dialogs are answered from a timer
 ''' (message boxes with OK/Yes, the event schedule with OK, unless a test answers them itself).
 ''' </summary>
-<Collection("Forms")>
 Public Class SyuketsuBoTests
     Implements IDisposable
 
