@@ -162,13 +162,7 @@ Partial Public Class F_SYUKETSU_BO
         Dim mode As 表示モード = If(rdbDisp2.Checked, 表示モード.備考, 表示モード.出欠)
         If mode = _DispMode Then Exit Sub
         ' The view being left is stored in memory before the other one is built from it.
-        If _DispMode = 表示モード.出欠 Then
-            SetJD_SYUSSEKI_D(-1)
-            CalcSyusekiDBoToVal(CStr(_MonthVal))
-            CalcSyusekiMVal(CStr(_MonthVal))
-        Else
-            SetJD_INFO_M()
-        End If
+        StoreView()
         Me.AllClearUndoRedo()
         CloseTenkey()
         _DispMode = mode
@@ -178,6 +172,32 @@ Partial Public Class F_SYUKETSU_BO
         If _DispMode = 表示モード.出欠 Then FpSpreadSyu.Focus() Else FpSpreadBko.Focus()
         ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
     End Sub
+
+    ''' <summary>
+    ''' Stores the view shown (the marks and their counts, or the remarks) in C_CL.
+    ''' </summary>
+    Private Sub StoreView()
+        If _DispMode = 表示モード.出欠 Then
+            SetJD_SYUSSEKI_D(-1)
+            CalcSyusekiDBoToVal(CStr(_MonthVal))
+            CalcSyusekiMVal(CStr(_MonthVal))
+        Else
+            SetJD_INFO_M()
+        End If
+    End Sub
+
+#If SYUKETSU_PRINT Then
+    ' The printout and the Excel book are made from C_CL, so the view shown is stored first.
+    Protected Overrides Sub OnPrintButton()
+        StoreView()
+        ProcPrint()
+    End Sub
+
+    Protected Overrides Sub OnExcelButton()
+        StoreView()
+        ProcExcel()
+    End Sub
+#End If
 
     Private Sub btnKigoSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKigoSet.Click
         Dim result As DialogResult = DialogResult.Cancel
