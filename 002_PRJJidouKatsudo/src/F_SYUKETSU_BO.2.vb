@@ -103,26 +103,25 @@ Partial Public Class F_SYUKETSU_BO
             Return
         End If
         If _Month = 1 Then
-            ChangeMonth(12, False)
+            ChangeMonth(12)
         Else
-            ChangeMonth(_Month - 1, False)
+            ChangeMonth(_Month - 1)
         End If
     End Sub
 
     Private Sub btnToday_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnToday.Click
-        ' The month order search puts the cursor on today's column.
-        ChangeMonth(Date.Today.Month, True)
+        ChangeMonth(Date.Today.Month)
     End Sub
 
     Private Sub cmbMonth_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbMonth.SelectedIndexChanged
         If _LoadFlag Then Exit Sub
-        ChangeMonth(CInt(cmbMonth.SelectedValue), False)
+        ChangeMonth(CInt(cmbMonth.SelectedValue))
     End Sub
 
     ''' <summary>
     ''' Saves the month shown, moves to another one and shows it, as btnNext does.
     ''' </summary>
-    Private Sub ChangeMonth(ByVal month As Integer, ByVal monthOrder As Boolean)
+    Private Sub ChangeMonth(ByVal month As Integer)
         ProcExecute()
         Try
             _LoadFlag = True
@@ -150,7 +149,7 @@ Partial Public Class F_SYUKETSU_BO
                 CalcSyusekiVal()
                 CalcSyusekiDValToBo()
             End If
-            ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), monthOrder)
+            ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
             Me.Cursor = Cursors.Default
         Finally
             _LoadFlag = False
@@ -163,6 +162,21 @@ Partial Public Class F_SYUKETSU_BO
         Dim mode As 表示モード = If(rdbDisp2.Checked, 表示モード.備考, 表示モード.出欠)
         If mode = _DispMode Then Exit Sub
         ' The view being left is stored in memory before the other one is built from it.
+        StoreView()
+        Me.AllClearUndoRedo()
+        CloseTenkey()
+        _DispMode = mode
+        ControlDisp()
+        ' The grid shown takes the focus before the rebuild, so the hidden one is validated while
+        ' its active cell is still a pupil's day.
+        If _DispMode = 表示モード.出欠 Then FpSpreadSyu.Focus() Else FpSpreadBko.Focus()
+        ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Stores the view shown (the marks and their counts, or the remarks) in C_CL.
+    ''' </summary>
+    Private Sub StoreView()
         If _DispMode = 表示モード.出欠 Then
             SetJD_SYUSSEKI_D(-1)
             CalcSyusekiDBoToVal(CStr(_MonthVal))
@@ -170,12 +184,20 @@ Partial Public Class F_SYUKETSU_BO
         Else
             SetJD_INFO_M()
         End If
-        Me.AllClearUndoRedo()
-        CloseTenkey()
-        _DispMode = mode
-        ControlDisp()
-        ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
     End Sub
+
+#If SYUKETSU_PRINT Then
+    ' The printout and the Excel book are made from C_CL, so the view shown is stored first.
+    Protected Overrides Sub OnPrintButton()
+        StoreView()
+        ProcPrint()
+    End Sub
+
+    Protected Overrides Sub OnExcelButton()
+        StoreView()
+        ProcExcel()
+    End Sub
+#End If
 
     Private Sub btnKigoSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKigoSet.Click
         Dim result As DialogResult = DialogResult.Cancel
@@ -207,6 +229,9 @@ Partial Public Class F_SYUKETSU_BO
         Next
     End Sub
 
+#If SYUKETSU_SUM Then
+    ' Left out of the build until F_SYUKETSU_SUM (another issue) compiles; the vbproj then
+    ' defines SYUKETSU_SUM.
     Private Sub btnGakiSyukei_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGakiSyukei.Click
         ProcExecute()
         CloseTenkey()
@@ -251,6 +276,7 @@ Partial Public Class F_SYUKETSU_BO
         CalcSyusekiDValToBo()
         ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
     End Sub
+#End If
 
     Private Sub btnEventPlan_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEventPlan.Click
         ProcExecute()
