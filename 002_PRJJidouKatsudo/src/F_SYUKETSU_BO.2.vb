@@ -186,7 +186,6 @@ Partial Public Class F_SYUKETSU_BO
         End If
     End Sub
 
-#If SYUKETSU_PRINT Then
     ' The printout and the Excel book are made from C_CL, so the view shown is stored first.
     Protected Overrides Sub OnPrintButton()
         StoreView()
@@ -197,7 +196,6 @@ Partial Public Class F_SYUKETSU_BO
         StoreView()
         ProcExcel()
     End Sub
-#End If
 
     Private Sub btnKigoSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKigoSet.Click
         Dim result As DialogResult = DialogResult.Cancel
@@ -229,7 +227,6 @@ Partial Public Class F_SYUKETSU_BO
         Next
     End Sub
 
-#If SYUKETSU_SUM Then
     ' Left out of the build until F_SYUKETSU_SUM (another issue) compiles; the vbproj then
     ' defines SYUKETSU_SUM.
     Private Sub btnGakiSyukei_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGakiSyukei.Click
@@ -276,7 +273,6 @@ Partial Public Class F_SYUKETSU_BO
         CalcSyusekiDValToBo()
         ProcSearch(CType(4, ComControl.ComHimaFormB.画面表示理由), Nothing)
     End Sub
-#End If
 
     Private Sub btnEventPlan_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEventPlan.Click
         ProcExecute()

@@ -322,7 +322,6 @@ Partial Public Class F_SYUKETSU_BO
     End Sub
 #End Region
 
-#If SYUKETSU_PRINT Then
     ' Left out of the build until F_WHICHI_BO, clsSyuketsuPrint and the R_SyuketsuBo_* reports
     ' (other issues) compile; the vbproj then defines SYUKETSU_PRINT.
 #Region "印刷処理"
@@ -507,7 +506,6 @@ Partial Public Class F_SYUKETSU_BO
         End Using
     End Sub
 #End Region
-#End If
 
 #Region "登録処理"
     Private Overloads Function ProcExecute() As Boolean

@@ -18,7 +18,6 @@ Partial Public Class F_SYUKETSU_D
 
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
     ' the SyuketsuPrint constant, once those do.
-#If SyuketsuPrint Then
     '=========================================================================================
     '機能      :印刷処理を行う
     '返り値    :なし
@@ -542,7 +541,6 @@ Partial Public Class F_SYUKETSU_D
             End If
         End Try
     End Sub
-#End If
 
     '==========================================================================
     '機能      :各データ削除処理

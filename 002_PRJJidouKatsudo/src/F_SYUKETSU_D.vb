@@ -311,7 +311,6 @@ Partial Public Class F_SYUKETSU_D
 
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
     ' the SyuketsuPrint constant, once those do.
-#If SyuketsuPrint Then
     '******************************************************************************
     '   Print
     '******************************************************************************
@@ -339,7 +338,6 @@ Partial Public Class F_SYUKETSU_D
         ProcExcel()
 
     End Sub
-#End If
 
     Protected Overrides Function OnCloseButton() As Boolean
         ' The close returns whatever ProcExecute returns.

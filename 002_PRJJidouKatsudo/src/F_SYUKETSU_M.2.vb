@@ -243,7 +243,6 @@ Partial Public Class F_SYUKETSU_M
 
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
     ' the SyuketsuPrint constant, once those do.
-#If SyuketsuPrint Then
     ''' <summary>
     ''' 印刷ボタンイベント
     ''' </summary>
@@ -266,7 +265,6 @@ Partial Public Class F_SYUKETSU_M
         ' Runs after the save above so the export holds the finished input.
         Me.ProcExcel()
     End Sub
-#End If
 
     ''' <summary>
     ''' 閉じる

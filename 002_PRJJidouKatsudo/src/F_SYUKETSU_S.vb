@@ -247,7 +247,6 @@ Public Class F_SYUKETSU_S
     End Sub
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
     ' the SyuketsuPrint constant, once those do.
-#If SyuketsuPrint Then
     ''' <summary>印刷メニューボタン押下処理</summary>
     ''' <remarks></remarks>
     Protected Overrides Sub OnPrintButton()
@@ -263,7 +262,6 @@ Public Class F_SYUKETSU_S
         Call SetJD_SYUSSEKI_S(Nothing, -1)
         ProcExcel()
     End Sub
-#End If
     ''' <summary>閉じるボタン押下処理</summary>
     ''' <remarks></remarks>
     Protected Overrides Function OnCloseButton() As Boolean
@@ -517,7 +515,6 @@ Public Class F_SYUKETSU_S
 
     ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
     ' the SyuketsuPrint constant, once those do.
-#If SyuketsuPrint Then
     ''' <summary>印刷処理</summary>
     ''' <remarks></remarks>
     Private Sub ProcPrint()
@@ -787,7 +784,6 @@ Public Class F_SYUKETSU_S
             End Try
         End If
     End Sub
-#End If
 
     ''' <summary>
     ''' 実行処理

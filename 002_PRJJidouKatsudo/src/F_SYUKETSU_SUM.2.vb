@@ -387,9 +387,7 @@ Partial Public Class F_SYUKETSU_SUM
         Me.SetJD_INFO()
 
         ' 印刷
-#If SUM_PRINT Then
         Me.ProcPrint()
-#End If
 
     End Sub
 
@@ -407,9 +405,7 @@ Partial Public Class F_SYUKETSU_SUM
         Me.SetJD_INFO()
 
         ' EXCELファイル出力
-#If SUM_PRINT Then
         Me.ProcExcel()
-#End If
 
     End Sub
 

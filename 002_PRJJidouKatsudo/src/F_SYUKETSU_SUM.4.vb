@@ -22,7 +22,6 @@ Partial Public Class F_SYUKETSU_SUM
 
 #End Region
 
-#If SUM_PRINT Then
     Private Sub ProcPrint()
         Dim ret As DialogResult
         Dim Temp_C As GrapeCity.ActiveReports.SectionReport = Nothing
@@ -519,7 +518,6 @@ Partial Public Class F_SYUKETSU_SUM
             ShowMessage(Me, メッセージID.MSG034)
         End Using
     End Sub
-#End If
 
     Private Function ProcExecute() As Boolean
         'データセット
