@@ -8,7 +8,7 @@ Imports Xunit
 ''' <summary>
 ''' The Excel books no other test opens, written through the screens' own buttons on the sample
 ''' database (teacher T001, 2026): 行動の記録一覧表 and its 【年間】 (class C0201), the register's year
-''' book (C0101), the activity names list. A timer answers the dialogs: the seal dialogs two seals,
+''' book (C0101), the activity names list; and the daily screen's year list. A timer answers the dialogs: the seal dialogs two seals,
 ''' the save dialog a temporary book, message boxes Yes.
 ''' </summary>
 <Collection("Forms")>
@@ -44,7 +44,11 @@ Public Class ExcelJobsTests
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If Not f.Visible OrElse Not f.Modal Then Continue For
-            If TypeOf f Is F_WHICHI_BO Then
+            If TypeOf f Is F_WHICHI Then                          ' the year; OK once the tick is over (its checks may ask)
+                Ctl(Of RadioButton)(f, "rdoNenkan").Checked = True
+                Dim ok = CType(BaseCtl(Of Control)(f, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button)
+                f.BeginInvoke(New Action(AddressOf ok.PerformClick))
+            ElseIf TypeOf f Is F_WHICHI_BO Then
                 Ctl(Of CheckBox)(f, "chkKenin").Checked = True
                 Ctl(Of NumericUpDown)(f, "numKenin").Value = 2
                 CType(BaseCtl(Of Control)(f, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
@@ -113,6 +117,13 @@ Public Class ExcelJobsTests
         Assert.Equal("出席簿　【年　間】", ws.Cells("A2").Text)       ' under a row for the seals
         Assert.Equal({"石井　花子", "18", "2", "16", "1"}, {"B", "C", "G", "H", "I"}.Select(Function(c) ws.Cells(c & "7").Text))
         Assert.Equal(4, ws.Drawings.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Daily_screen_writes_the_year_list()
+        G_ClassId = "C0101"
+        Dim ws = Excel(New F_SYUKETSU_D, Sub(f) CallHandler(f, "OnExcelButton"))
+        Assert.Equal({"【年間】", "石井　花子", "18", "2", "16"}, {"C1", "B6", "C6", "G6", "H6"}.Select(Function(c) ws.Cells(c).Text))
     End Sub
 
     <Fact>

@@ -527,6 +527,8 @@ Partial Public Class F_SYUKETSU_D
                         Exit Sub
                     End If
 
+                    ' The year book reads its column settings from the saved print defaults, as on F_SYUKETSU_M.
+                    prt._TC_PRINT_DEFAULT = G_TC.L_TC_PRINT_DEFAULT.FindData(TC_PRINT_DEFAULT_NAME)
                     prt.ProcExcelNenkan(dt, dtBiko)
 
             End Select
