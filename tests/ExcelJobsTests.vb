@@ -8,8 +8,9 @@ Imports Xunit
 ''' <summary>
 ''' The Excel books no other test opens, written through the screens' own buttons on the sample
 ''' database (teacher T001, 2026): 行動の記録一覧表 and its 【年間】 (class C0201), the register's year
-''' book (C0101), the activity names list; and the daily screen's year list. A timer answers the dialogs: the seal dialogs two seals,
-''' the save dialog a temporary book, message boxes Yes.
+''' book (C0101), the activity names list; and the daily screen's year list. A timer answers the
+''' dialogs: the output dialog the year, the seal dialogs two seals, the save dialog a temporary
+''' book, message boxes Yes.
 ''' </summary>
 <Collection("Forms")>
 Public Class ExcelJobsTests
