@@ -227,8 +227,6 @@ Partial Public Class F_SYUKETSU_BO
         Next
     End Sub
 
-    ' Left out of the build until F_SYUKETSU_SUM (another issue) compiles; the vbproj then
-    ' defines SYUKETSU_SUM.
     Private Sub btnGakiSyukei_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnGakiSyukei.Click
         ProcExecute()
         CloseTenkey()

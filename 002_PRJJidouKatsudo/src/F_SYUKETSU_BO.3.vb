@@ -322,8 +322,6 @@ Partial Public Class F_SYUKETSU_BO
     End Sub
 #End Region
 
-    ' Left out of the build until F_WHICHI_BO, clsSyuketsuPrint and the R_SyuketsuBo_* reports
-    ' (other issues) compile; the vbproj then defines SYUKETSU_PRINT.
 #Region "印刷処理"
     Private Sub ProcPrint()
 

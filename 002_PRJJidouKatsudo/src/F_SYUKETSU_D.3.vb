@@ -16,8 +16,6 @@ Partial Public Class F_SYUKETSU_D
 
     '色の退避
 
-    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SyuketsuPrint constant, once those do.
     '=========================================================================================
     '機能      :印刷処理を行う
     '返り値    :なし

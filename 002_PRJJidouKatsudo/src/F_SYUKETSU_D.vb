@@ -309,8 +309,6 @@ Partial Public Class F_SYUKETSU_D
 
 #Region "オーバーライド"
 
-    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SyuketsuPrint constant, once those do.
     '******************************************************************************
     '   Print
     '******************************************************************************

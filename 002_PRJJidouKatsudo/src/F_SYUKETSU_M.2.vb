@@ -241,8 +241,6 @@ Partial Public Class F_SYUKETSU_M
         Me.FpSpread1.Focus()
     End Sub
 
-    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SyuketsuPrint constant, once those do.
     ''' <summary>
     ''' 印刷ボタンイベント
     ''' </summary>

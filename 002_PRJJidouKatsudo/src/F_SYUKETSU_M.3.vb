@@ -215,8 +215,6 @@ Partial Public Class F_SYUKETSU_M
     End Sub
 #End Region
 
-    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SyuketsuPrint constant, once those do.
 #Region " 印刷処理 "
     ''' <summary>
     ''' 印刷or Excel処理を行います

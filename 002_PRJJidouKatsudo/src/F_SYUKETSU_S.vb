@@ -245,8 +245,6 @@ Public Class F_SYUKETSU_S
         FpSpread1.Focus()
 
     End Sub
-    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SyuketsuPrint constant, once those do.
     ''' <summary>印刷メニューボタン押下処理</summary>
     ''' <remarks></remarks>
     Protected Overrides Sub OnPrintButton()
@@ -513,8 +511,6 @@ Public Class F_SYUKETSU_S
 
     End Sub
 
-    ' Printing and Excel go through clsSyuketsuPrint and the R_Syusseki_* reports; they build with
-    ' the SyuketsuPrint constant, once those do.
     ''' <summary>印刷処理</summary>
     ''' <remarks></remarks>
     Private Sub ProcPrint()
