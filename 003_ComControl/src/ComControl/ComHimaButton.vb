@@ -53,6 +53,11 @@ Namespace ComControl
 
         Private Sub ShowText()
             _Button.Text = If(_Caption <> "", _Caption, If(_ImageName.StartsWith("B_"), _ImageName.Substring(2), _ImageName))
+            ' The plain coloured faces "B_blue" / "B_green" carry a caption in the form's (white) ForeColor.
+            Select Case _ImageName
+                Case "B_blue" : _Button.BackColor = Color.SteelBlue
+                Case "B_green" : _Button.BackColor = Color.SeaGreen
+            End Select
         End Sub
 
         Private Sub _Button_Click(sender As Object, e As EventArgs) Handles _Button.Click
