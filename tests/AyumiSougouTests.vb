@@ -34,10 +34,7 @@ Public Class AyumiSougouTests
     Private _ReportData As DataTable
 
     Public Sub New()
-        clsGlobal.G_TeacherId = "T001"
-        clsGlobal.G_Nendo = 2026
-        clsGlobal.G_ClassId = "C0201"
-        clsGlobal.G_Gaki = 1
+        SignIn("C0201", 1)
         G_DB = New clsDB()
         CleanUp()
         AddHandler _Timer.Tick, AddressOf Answer
@@ -61,11 +58,10 @@ Public Class AyumiSougouTests
             G_DB.Execute("INSERT INTO M_TC_KOMOKU (TeacherId, RenNo, Gkatsu, Jkatsu, Ckatsu, Gyoji) VALUES " &
                          "('T001', 1, '学級委員', '運営委員会', '科学クラブ', '運動会'), ('T001', 2, '図書係', '図書委員会', 'スポーツクラブ', '学習発表会'), " &
                          "('T001', 3, '生き物係', '放送委員会', '音楽クラブ', '遠足'), ('T001', 4, '保健係', '', '', '')", True)
-            G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
-            G_SY = New ComSys.SY(G_DB)
         Finally
             G_DB.DisConnect(True)
         End Try
+        LoadTeacher()
     End Sub
 
 #Region "Helpers"
@@ -147,12 +143,6 @@ Public Class AyumiSougouTests
             G_DB.DisConnect(True)
         End Try
         Start(mode)
-    End Sub
-
-    ''' <summary>Clicks a control as the user does (its Click event).</summary>
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-        Application.DoEvents()
     End Sub
 
     ''' <summary>A left click on the cell of the grid ("FpSpread1" or "FpSpread2").</summary>

@@ -66,12 +66,7 @@ Public Class BaseFormTests
     End Class
 
     Public Sub New()
-        Dim db As New ComLib.DB.clsDB()
-        ComDB.DBGlobal.G_DB = db
-        db.Connect()
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(db, "T001", 2026)
-        ComDB.DBGlobal.G_SY = New ComSys.SY(db)
-        db.DisConnect(True)
+        LoadTeacher()
         G_TeacherId = "T001"
         G_ClassId = "C0201"
         G_Gaki = 1

@@ -20,12 +20,8 @@ Public Class ExcelJobsTests
     Private _Book As String
 
     Public Sub New()
-        G_TeacherId = "T001" : G_Nendo = 2026 : G_ClassId = "C0201" : G_Gaki = 1
-        G_DB = New ComLib.DB.clsDB()
-        G_DB.Connect()
-        G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
-        G_SY = New ComSys.SY(G_DB)
-        G_DB.DisConnect(True)
+        SignIn("C0201", 1)
+        LoadTeacher()
         AddHandler _Timer.Tick, AddressOf Answer
         _Timer.Start()
     End Sub
@@ -38,10 +34,6 @@ Public Class ExcelJobsTests
         G_DB.DisConnect(True)
     End Sub
 
-    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
-
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If Not f.Visible OrElse Not f.Modal Then Continue For
@@ -52,7 +44,7 @@ Public Class ExcelJobsTests
             ElseIf TypeOf f Is F_WHICHI_BO Then
                 Ctl(Of CheckBox)(f, "chkKenin").Checked = True
                 Ctl(Of NumericUpDown)(f, "numKenin").Value = 2
-                CType(BaseCtl(Of Control)(f, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
+                ClickOK(f)
             ElseIf TypeOf f Is ComDialog.ComKenin Then
                 Ctl(Of ComboBox)(f, "cmbKenin").SelectedValue = "2"
                 Ctl(Of Button)(f, "btnOK").PerformClick()

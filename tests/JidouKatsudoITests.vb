@@ -30,10 +30,7 @@ Public Class JidouKatsudoITests
     Private _Form As F_JIDOU_KATSUDOI
 
     Public Sub New()
-        clsGlobal.G_TeacherId = "T001"
-        clsGlobal.G_Nendo = 2026
-        clsGlobal.G_ClassId = "C0201"
-        clsGlobal.G_Gaki = 1
+        SignIn("C0201", 1)
         G_DB = New clsDB()
         CleanUp()
         AddHandler _Timer.Tick, AddressOf Answer
@@ -52,11 +49,10 @@ Public Class JidouKatsudoITests
         Try
             G_DB.Execute("DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0201%'", True)
             G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_JIDOU_KATSUDOI', 'F_KoumuSidoL', 'KeninSido')", True)
-            G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
-            G_SY = New ComSys.SY(G_DB)
         Finally
             G_DB.DisConnect(True)
         End Try
+        LoadTeacher()
     End Sub
 
 #Region "Helpers"
@@ -157,12 +153,6 @@ Public Class JidouKatsudoITests
     Private Function Counts(ByVal name As String, ByVal row As Integer, ByVal ParamArray cols() As Integer) As String()
         Return cols.Select(Function(c) Sheet(name).Cells(row, c).Text).ToArray()
     End Function
-
-    ''' <summary>Clicks a control as the user does (its Click event).</summary>
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-        Application.DoEvents()
-    End Sub
 
     Private Function LastRow(ByVal name As String) As Integer
         Return Sheet(name).RowCount - 1

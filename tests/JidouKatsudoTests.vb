@@ -22,18 +22,8 @@ Public Class JidouKatsudoTests
     Private ReadOnly _Answered As New HashSet(Of Form)
 
     Public Sub New()
-        G_TeacherId = "T001"
-        G_Nendo = 2026
-        G_ClassId = "C0101"
-        G_Gaki = 1
-        G_DB = New clsDB()
-        G_DB.Connect()
-        Try
-            G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
-            G_SY = New ComSys.SY(G_DB)
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+        SignIn("C0101", 1)
+        LoadTeacher()
         CleanUp()
         AddHandler _Timer.Tick, AddressOf Answer
         _Timer.Start()
@@ -71,7 +61,6 @@ Public Class JidouKatsudoTests
     End Sub
 
 #Region "Helpers"
-    Private Const ANY As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
@@ -86,26 +75,6 @@ Public Class JidouKatsudoTests
                 f.BeginInvoke(New Action(Sub() _Answers(d.GetType())(d)))
             End If
         Next
-    End Sub
-
-    ''' <summary>A field, property or control of the object or its bases.</summary>
-    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
-        Dim t As Type = o.GetType()
-        Do While t IsNot Nothing
-            Dim p As PropertyInfo = t.GetProperty(name, ANY Or BindingFlags.DeclaredOnly)
-            If p IsNot Nothing Then Return p.GetValue(o)
-            Dim fi As FieldInfo = t.GetField(name, ANY Or BindingFlags.DeclaredOnly)
-            If fi IsNot Nothing Then Return fi.GetValue(o)
-            t = t.BaseType
-        Loop
-        Throw New MissingMemberException(o.GetType().Name, name)
-    End Function
-
-    ''' <summary>Clicks a button of the form the way the user does: its Click event is raised.</summary>
-    Private Shared Sub Click(ByVal frm As Object, ByVal name As String)
-        Dim c As Control = CType(Member(frm, name), Control)
-        GetType(Control).GetMethod("OnClick", ANY).Invoke(c, {EventArgs.Empty})
-        Application.DoEvents()
     End Sub
 
     Private Shared Function Start(Optional ByVal mode As F_JIDOU_KATSUDO.起動モード = F_JIDOU_KATSUDO.起動モード.児童情報) As F_JIDOU_KATSUDO

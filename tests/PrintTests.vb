@@ -79,10 +79,6 @@ Public Class PrintTests
         Return p
     End Function
 
-    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
-
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If Not f.Visible OrElse Not f.Modal Then Continue For
@@ -90,15 +86,15 @@ Public Class PrintTests
                 Ctl(Of CheckBox)(f, "chkSyuketsu").Checked = _Counts
                 Ctl(Of CheckBox)(f, "chkKenin").Checked = True
                 Ctl(Of NumericUpDown)(f, "numKenin").Value = 2
-                CType(BaseCtl(Of Control)(f, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
+                ClickOK(f)
             ElseIf TypeOf f Is F_WHICHI Then
-                CType(BaseCtl(Of Control)(f, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
+                ClickOK(f)
             ElseIf TypeOf f Is ComReport.ComViewer Then
                 _Report = CType(f, ComReport.ComViewer).Report
                 All(f).OfType(Of Button)().First(Function(b) b.Name = "btnPrint").PerformClick()
                 f.Close()
             ElseIf TypeOf f Is ComControl.ComPrintSettei Then
-                CType(BaseCtl(Of Control)(f, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
+                ClickOK(f)
             ElseIf f.GetType().Name = "DialogForm" Then          ' the save dialog
                 All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() = GetType(ComboBox)).Text = _Book
                 All(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
@@ -302,7 +298,7 @@ Public Class PrintTests
     <Fact>
     Public Sub Register_settings_are_saved_and_give_the_terms_of_the_month()
         Dim p = Prt("C0101", F_SYUKETSU_BIKO.起動モード.児童情報, F_WHICHI.起動モード.日別)
-        Dim ok = Sub(d As F_WHICHI_BO) CType(BaseCtl(Of Control)(d, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
+        Dim ok = Sub(d As F_WHICHI_BO) ClickOK(d)
         Using d As New F_WHICHI_BO With {._TC_PRINT_DEFAULT = New ComTeacher.TC_PRINT_DEFAULT, .FormName = "PrintTests", .P_MONTH = "9", .P_TCN = p.C_TCN}
             d.ExecMode1 = F_WHICHI_BO.起動モード.月
             d.Show()

@@ -23,19 +23,10 @@ Public Class SyuketsuBoTests
     Private _Form As F_SYUKETSU_BO
 
     Public Sub New()
-        clsGlobal.G_TeacherId = "T001"
-        clsGlobal.G_Nendo = 2026
-        clsGlobal.G_ClassId = "C0101"
-        clsGlobal.G_Gaki = 2
+        SignIn("C0101", 2)
         G_DB = New clsDB()
         CleanUp()
-        G_DB.Connect()
-        Try
-            G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
-            G_SY = New ComSys.SY(G_DB)
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+        LoadTeacher()
         AddHandler _Timer.Tick, AddressOf Answer
         _Timer.Start()
     End Sub
@@ -82,27 +73,6 @@ Public Class SyuketsuBoTests
 
     Private Sub OnDialog(Of T As Form)(ByVal act As Action(Of T))
         _Answers(GetType(T)) = Sub(f) act(CType(f, T))
-    End Sub
-
-    ''' <summary>A non-public member (field, property or control) of the object or its bases.</summary>
-    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
-        Const ANY As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly
-        Dim t As Type = o.GetType()
-        Do While t IsNot Nothing
-            Dim p As PropertyInfo = t.GetProperty(name, ANY)
-            If p IsNot Nothing Then Return p.GetValue(o)
-            Dim f As FieldInfo = t.GetField(name, ANY)
-            If f IsNot Nothing Then Return f.GetValue(o)
-            t = t.BaseType
-        Loop
-        Throw New MissingMemberException(o.GetType().Name, name)
-    End Function
-
-    ''' <summary>Clicks a control of the form the way the user does: its Click event is raised.</summary>
-    Private Shared Sub Click(ByVal frm As Object, ByVal name As String)
-        Dim c As Control = CType(Member(frm, name), Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-        Application.DoEvents()
     End Sub
 
     Private Function Spread(ByVal name As String) As FarPoint.Win.Spread.SheetView

@@ -15,17 +15,9 @@ Public Class SyuketsuDTests
     Private Const Syuseki As Integer = 2, Byouki As Integer = 5, Jiko As Integer = 6, Chikoku As Integer = 7
 
     Public Sub New()
-        Dim db As New ComLib.DB.clsDB()
-        ComDB.DBGlobal.G_DB = db
-        db.Connect()
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(db, "T001", 2026)
-        ComDB.DBGlobal.G_SY = New ComSys.SY(db)
-        db.DisConnect(True)
+        LoadTeacher()
         CleanUp()
-        G_TeacherId = "T001"
-        G_Nendo = 2026
-        G_ClassId = "C0101"
-        G_Gaki = 1
+        SignIn("C0101", 1)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -48,10 +40,6 @@ Public Class SyuketsuDTests
         Ctl(Of ComboBox)(f, "cmbMonth").SelectedValue = 2
         Ctl(Of ComboBox)(f, "cmbDay").SelectedValue = 12
         Return f
-    End Function
-
-    Private Shared Function Sheet(ByVal f As Form) As FarPoint.Win.Spread.SheetView
-        Return Ctl(Of ComSpread.ComSpread)(f, "FpSpread1").ActiveSheet
     End Function
 
     ''' <summary>A left click on a mark cell of grid 1.</summary>

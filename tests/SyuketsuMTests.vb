@@ -16,12 +16,7 @@ Public Class SyuketsuMTests
     Private Const Byouki As Integer = 6, Jiko As Integer = 7, Syuseki As Integer = 8
 
     Public Sub New()
-        Dim db As New ComLib.DB.clsDB()
-        ComDB.DBGlobal.G_DB = db
-        db.Connect()
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(db, "T001", 2026)
-        ComDB.DBGlobal.G_SY = New ComSys.SY(db)
-        db.DisConnect(True)
+        LoadTeacher()
         CleanUp()
         G_TeacherId = "T001"
         G_Nendo = 2026
@@ -47,10 +42,6 @@ Public Class SyuketsuMTests
         f.ExecMode = F_SYUKETSU_M.起動モード.児童情報
         f.Show()
         Return f
-    End Function
-
-    Private Shared Function Sheet(ByVal f As Form) As FarPoint.Win.Spread.SheetView
-        Return Ctl(Of ComSpread.ComSpread)(f, "FpSpread1").ActiveSheet
     End Function
 
     ''' <summary>Types the counts into a row of grid 1 and leaves the grid, as the screen's user does.</summary>

@@ -16,17 +16,9 @@ Public Class SyuketsuSTests
     Private Const Byouki As Integer = 6, Jiko As Integer = 7, Syuseki As Integer = 8
 
     Public Sub New()
-        Dim db As New ComLib.DB.clsDB()
-        ComDB.DBGlobal.G_DB = db
-        db.Connect()
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(db, "T001", 2026)
-        ComDB.DBGlobal.G_SY = New ComSys.SY(db)
-        db.DisConnect(True)
+        LoadTeacher()
         CleanUp()
-        G_TeacherId = "T001"
-        G_Nendo = 2026
-        G_ClassId = "C0101"
-        G_Gaki = 1
+        SignIn("C0101", 1)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -41,10 +33,6 @@ Public Class SyuketsuSTests
         db.Execute("DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title = @p1", True, "T001", "F_SYUKETSU")
         db.DisConnect(True)
     End Sub
-
-    Private Shared Function Sheet(ByVal f As Form) As FarPoint.Win.Spread.SheetView
-        Return Ctl(Of ComSpread.ComSpread)(f, "FpSpread1").ActiveSheet
-    End Function
 
     <Fact>
     Public Sub Term_counts_are_derived_filled_in_bulk_kept_over_a_term_change_and_saved_on_close()

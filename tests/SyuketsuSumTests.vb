@@ -27,14 +27,7 @@ Public Class SyuketsuSumTests
     Public Sub New()
         clsGlobal.G_TeacherId = "T001"
         clsGlobal.G_Nendo = 2026
-        G_DB = New clsDB()
-        G_DB.Connect()
-        Try
-            G_TC = New ComTeacher.TC(G_DB, "T001", 2026)
-            G_SY = New ComSys.SY(G_DB)
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+        LoadTeacher()
         CleanUp()
         AddHandler _Timer.Tick, AddressOf Answer
         _Timer.Start()
@@ -71,27 +64,6 @@ Public Class SyuketsuSumTests
                 Click(f, If(_PasteCancel, "btnClose", "btnOK"))
             End If
         Next
-    End Sub
-
-    ''' <summary>A non-public member (field, property or control) of the object or its bases.</summary>
-    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
-        Const ANY As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly
-        Dim t As Type = o.GetType()
-        Do While t IsNot Nothing
-            Dim p As PropertyInfo = t.GetProperty(name, ANY)
-            If p IsNot Nothing Then Return p.GetValue(o)
-            Dim f As FieldInfo = t.GetField(name, ANY)
-            If f IsNot Nothing Then Return f.GetValue(o)
-            t = t.BaseType
-        Loop
-        Throw New MissingMemberException(o.GetType().Name, name)
-    End Function
-
-    ''' <summary>Clicks a control of the form the way the user does: its Click event is raised.</summary>
-    Private Shared Sub Click(ByVal frm As Object, ByVal name As String)
-        Dim c As Control = CType(Member(frm, name), Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
-        Application.DoEvents()
     End Sub
 
     Private Function Spread(ByVal name As String) As FarPoint.Win.Spread.SheetView
@@ -211,11 +183,11 @@ Public Class SyuketsuSumTests
         chk.Checked = True
         SelectRow(ROW1)
         Dim sp As Object = Member(_Form, "FpSpreadBko")
-        _Form.GetType().GetMethod("FpSpreadBko_Enter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(_Form, {sp, EventArgs.Empty})
+        CallHandler(_Form, "FpSpreadBko_Enter", sp, EventArgs.Empty)
         Assert.True(preview.Visible)
         Assert.NotNull(CType(preview, PRJ_Preview.F_ImagePreview).Image)
         chk.Checked = False
-        _Form.GetType().GetMethod("FpSpreadBko_Enter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(_Form, {sp, EventArgs.Empty})
+        CallHandler(_Form, "FpSpreadBko_Enter", sp, EventArgs.Empty)
         Assert.False(preview.Visible)
     End Sub
 

@@ -22,24 +22,11 @@ Public Class WhichiTests
         CleanUp()
     End Sub
 
-    Private Shared Sub LoadTeacher()
-        Dim db As New ComLib.DB.clsDB()
-        ComDB.DBGlobal.G_DB = db
-        db.Connect()
-        ComDB.DBGlobal.G_TC = New ComTeacher.TC(db, "T001", 2026)
-        ComDB.DBGlobal.G_SY = New ComSys.SY(db)
-        db.DisConnect(True)
-    End Sub
-
     Private Shared Sub CleanUp()
         Dim db As New ComLib.DB.clsDB()
         db.Connect()
         db.Execute("DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title = @p1", True, "T001", "Kenin")
         db.DisConnect(True)
-    End Sub
-
-    Private Shared Sub ClickOK(ByVal d As F_WHICHI)
-        CType(BaseCtl(Of Control)(d, GetType(ComControl.ComHimaSubFormA), "btnOK").Controls(0), Button).PerformClick()
     End Sub
 
     <Fact>
