@@ -49,18 +49,13 @@ Public Class AyumiSougouTests
 
     ''' <summary>Takes out what the screens save, puts the sample's activity names back, loads the teacher afresh.</summary>
     Private Shared Sub CleanUp()
-        G_DB.Connect()
-        Try
-            G_DB.Execute("DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0201%'", True)
-            G_DB.Execute("DELETE FROM D_JIDO_TSYOKEN WHERE JidoId LIKE 'J0201%'", True)
-            G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_KATSUDO_PASTE', 'Kenin', 'KeninSido')", True)
-            G_DB.Execute("DELETE FROM M_TC_KOMOKU WHERE TeacherId = 'T001'", True)
-            G_DB.Execute("INSERT INTO M_TC_KOMOKU (TeacherId, RenNo, Gkatsu, Jkatsu, Ckatsu, Gyoji) VALUES " &
+        Exec({"DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0201%'",
+              "DELETE FROM D_JIDO_TSYOKEN WHERE JidoId LIKE 'J0201%'",
+              "DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_KATSUDO_PASTE', 'Kenin', 'KeninSido')",
+              "DELETE FROM M_TC_KOMOKU WHERE TeacherId = 'T001'",
+              "INSERT INTO M_TC_KOMOKU (TeacherId, RenNo, Gkatsu, Jkatsu, Ckatsu, Gyoji) VALUES " &
                          "('T001', 1, '学級委員', '運営委員会', '科学クラブ', '運動会'), ('T001', 2, '図書係', '図書委員会', 'スポーツクラブ', '学習発表会'), " &
-                         "('T001', 3, '生き物係', '放送委員会', '音楽クラブ', '遠足'), ('T001', 4, '保健係', '', '', '')", True)
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+                         "('T001', 3, '生き物係', '放送委員会', '音楽クラブ', '遠足'), ('T001', 4, '保健係', '', '', '')"})
         LoadTeacher()
     End Sub
 

@@ -45,13 +45,8 @@ Public Class JidouKatsudoITests
 
     ''' <summary>Takes out what the screen saves, and loads the teacher's settings afresh.</summary>
     Private Shared Sub CleanUp()
-        G_DB.Connect()
-        Try
-            G_DB.Execute("DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0201%'", True)
-            G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_JIDOU_KATSUDOI', 'F_KoumuSidoL', 'KeninSido')", True)
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+        Exec({"DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0201%'",
+              "DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_JIDOU_KATSUDOI', 'F_KoumuSidoL', 'KeninSido')"})
         LoadTeacher()
     End Sub
 

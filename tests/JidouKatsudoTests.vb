@@ -37,27 +37,22 @@ Public Class JidouKatsudoTests
 
     ''' <summary>The sample's records of C0101 (and J010103's activities and viewpoint), the activity names.</summary>
     Private Shared Sub CleanUp()
-        G_DB.Connect()
-        Try
-            G_DB.Execute("DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0101%'", True)
-            G_DB.Execute("INSERT INTO D_JIDO_INFO (JidoId, Gaki, Koudou1, Koudou2, Koudou5, Gkatsu, GkatsuM, Biko) VALUES " &
+        Exec({"DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0101%'",
+              "INSERT INTO D_JIDO_INFO (JidoId, Gaki, Koudou1, Koudou2, Koudou5, Gkatsu, GkatsuM, Biko) VALUES " &
                          "('J010101', 1, '○', '○', '', '01', '係活動に熱心に取り組んだ。', '元気に登校している。'), " &
-                         "('J010102', 1, '', '○', '○', '02', '', '体調を崩しがち。')", True)
-            G_DB.Execute("INSERT INTO D_JIDO_INFO (JidoId, Gaki, Koudou3, Koudou6, Gkatsu, GkatsuM, Jkatsu, Ckatsu, CkatsuM, Gyoji, GyojiM) VALUES " &
-                         "('J010103', 1, '○', '○', '生き物係', '○', '放送委員会', '科学クラブ', '○', '運動会', '○')", True)
-            G_DB.Execute("DELETE FROM D_JIDO_KATSUDO WHERE JidoId LIKE 'J0101%'", True)
-            G_DB.Execute("INSERT INTO D_JIDO_KATSUDO (JidoId, Gaki, TKanten, KoudouBiko) VALUES " &
-                         "('J010103', 1, '生き物係として毎朝の世話を欠かさなかった。', '友達に進んで声をかけている。')", True)
-            G_DB.Execute("DELETE FROM D_JIDO_INFO_M WHERE JidoId LIKE 'J0101%'", True)
-            G_DB.Execute("INSERT INTO D_JIDO_INFO_M (JidoId, Month, Biko) VALUES ('J010102', 1, '8日・9日 発熱のため欠席'), ('J010104', 1, '17日 忌引')", True)
-            G_DB.Execute("DELETE FROM M_TC_KOMOKU WHERE TeacherId = 'T001'", True)
-            G_DB.Execute("INSERT INTO M_TC_KOMOKU (TeacherId, RenNo, Gkatsu, Jkatsu, Ckatsu, Gyoji) VALUES " &
+                         "('J010102', 1, '', '○', '○', '02', '', '体調を崩しがち。')",
+              "INSERT INTO D_JIDO_INFO (JidoId, Gaki, Koudou3, Koudou6, Gkatsu, GkatsuM, Jkatsu, Ckatsu, CkatsuM, Gyoji, GyojiM) VALUES " &
+                         "('J010103', 1, '○', '○', '生き物係', '○', '放送委員会', '科学クラブ', '○', '運動会', '○')",
+              "DELETE FROM D_JIDO_KATSUDO WHERE JidoId LIKE 'J0101%'",
+              "INSERT INTO D_JIDO_KATSUDO (JidoId, Gaki, TKanten, KoudouBiko) VALUES " &
+                         "('J010103', 1, '生き物係として毎朝の世話を欠かさなかった。', '友達に進んで声をかけている。')",
+              "DELETE FROM D_JIDO_INFO_M WHERE JidoId LIKE 'J0101%'",
+              "INSERT INTO D_JIDO_INFO_M (JidoId, Month, Biko) VALUES ('J010102', 1, '8日・9日 発熱のため欠席'), ('J010104', 1, '17日 忌引')",
+              "DELETE FROM M_TC_KOMOKU WHERE TeacherId = 'T001'",
+              "INSERT INTO M_TC_KOMOKU (TeacherId, RenNo, Gkatsu, Jkatsu, Ckatsu, Gyoji) VALUES " &
                          "('T001', 1, '学級委員', '運営委員会', '科学クラブ', '運動会'), ('T001', 2, '図書係', '図書委員会', 'スポーツクラブ', '学習発表会'), " &
-                         "('T001', 3, '生き物係', '放送委員会', '音楽クラブ', '遠足'), ('T001', 4, '保健係', '', '', '')", True)
-            G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = 'T001' AND Title = 'F_KATSUDO_PASTE'", True)
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+                         "('T001', 3, '生き物係', '放送委員会', '音楽クラブ', '遠足'), ('T001', 4, '保健係', '', '', '')",
+              "DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = 'T001' AND Title = 'F_KATSUDO_PASTE'"})
     End Sub
 
 #Region "Helpers"

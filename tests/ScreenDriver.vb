@@ -28,6 +28,18 @@ Module ScreenDriver
         End Try
     End Sub
 
+    ''' <summary>Runs the statements on G_DB, each in a transaction of its own, with the values given.</summary>
+    Public Sub Exec(ByVal prmSqls() As String, ByVal ParamArray prmValues() As Object)
+        G_DB.Connect()
+        Try
+            For Each q As String In prmSqls
+                G_DB.Execute(q, True, prmValues)
+            Next
+        Finally
+            G_DB.DisConnect(True)
+        End Try
+    End Sub
+
     Public Function Ctl(Of T As Control)(ByVal f As Form, ByVal prmName As String) As T
         Return CType(f.Controls.Find(prmName, True)(0), T)
     End Function

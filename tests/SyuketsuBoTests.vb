@@ -39,16 +39,9 @@ Public Class SyuketsuBoTests
 
     ''' <summary>Takes out what the screen saves: the sample has daily rows and remarks for April only.</summary>
     Private Shared Sub CleanUp()
-        G_DB.Connect()
-        Try
-            For Each q As String In {"DELETE FROM D_SYUSSEKI_D WHERE Month <> @p0", "DELETE FROM D_JIDO_INFO_M WHERE Month <> @p0",
-                             "DELETE FROM D_SYUSSEKI_BO WHERE JidoId = 'J010103'",
-                             "DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_SyuketsuBoInputSet', 'F_SYUKETSU_BO')"}
-                G_DB.Execute(q, True, ComShare.clsUtil.GetMonthVal(4))
-            Next
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+        Exec({"DELETE FROM D_SYUSSEKI_D WHERE Month <> @p0", "DELETE FROM D_JIDO_INFO_M WHERE Month <> @p0",
+              "DELETE FROM D_SYUSSEKI_BO WHERE JidoId = 'J010103'",
+              "DELETE FROM M_PRINT_DEFAULT WHERE Title IN ('F_SyuketsuBoInputSet', 'F_SYUKETSU_BO')"}, ComShare.clsUtil.GetMonthVal(4))
     End Sub
 
 #Region "Helpers"

@@ -27,11 +27,8 @@ Public Class SyuketsuSTests
     End Sub
 
     Private Shared Sub CleanUp()
-        Dim db As New ComLib.DB.clsDB()
-        db.Connect()
-        db.Execute("DELETE FROM D_SYUSSEKI_S WHERE JidoId IN (SELECT JidoId FROM M_JIDO WHERE ClassId = 'C0101')", True)
-        db.Execute("DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title = @p1", True, "T001", "F_SYUKETSU")
-        db.DisConnect(True)
+        Exec({"DELETE FROM D_SYUSSEKI_S WHERE JidoId IN (SELECT JidoId FROM M_JIDO WHERE ClassId = 'C0101')",
+              "DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title = @p1"}, "T001", "F_SYUKETSU")
     End Sub
 
     <Fact>

@@ -41,15 +41,10 @@ Public Class SyuketsuSumTests
 
     ''' <summary>Puts back the sample's per-term records of C0101, which closing the screen rewrites.</summary>
     Private Shared Sub CleanUp()
-        G_DB.Connect()
-        Try
-            G_DB.Execute("DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0101%'", True)
-            G_DB.Execute("INSERT INTO D_JIDO_INFO (JidoId, Gaki, Koudou1, Koudou2, Koudou5, Gkatsu, GkatsuM, Biko) VALUES " &
+        Exec({"DELETE FROM D_JIDO_INFO WHERE JidoId LIKE 'J0101%'",
+              "INSERT INTO D_JIDO_INFO (JidoId, Gaki, Koudou1, Koudou2, Koudou5, Gkatsu, GkatsuM, Biko) VALUES " &
                          "('J010101', 1, '○', '○', '', '01', '係活動に熱心に取り組んだ。', '元気に登校している。'), " &
-                         "('J010102', 1, '', '○', '○', '02', '', '体調を崩しがち。')", True)
-        Finally
-            G_DB.DisConnect(True)
-        End Try
+                         "('J010102', 1, '', '○', '○', '02', '', '体調を崩しがち。')"})
     End Sub
 
 #Region "Helpers"
