@@ -29,9 +29,7 @@ Public Class ExcelJobsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         _Timer.Stop()
         File.Delete(_Book)
-        G_DB.Connect()
-        G_DB.Execute("DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title IN ('KeninSido', 'F_SYUKETSU_SUM_N')", True, "T001")
-        G_DB.DisConnect(True)
+        Exec({"DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title IN ('KeninSido', 'F_SYUKETSU_SUM_N')"}, "T001")
     End Sub
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)

@@ -295,10 +295,8 @@ Public Class SyuketsuBoTests
             Assert.Equal(18L, CLng(DbValue("SELECT count(*) FROM D_SYUSSEKI_D WHERE JidoId = 'J010101' AND Month = @p0", _Form._MonthVal)))
             Assert.Equal("", DbValue("SELECT BoValue FROM D_SYUSSEKI_D WHERE JidoId = 'J010101' AND Month = @p0 AND Day = 16", _Form._MonthVal))
         Finally
-            G_DB.Connect()
-            G_DB.Execute("UPDATE M_TC_PERIOD SET Period2T = '20261225' WHERE ClassId = 'C0101'", True)
-            G_DB.Execute("DELETE FROM M_TC_CALENDAR WHERE ClassId = 'C0101' AND Ymd = '20261216'", True)
-            G_DB.DisConnect(True)
+            Exec({"UPDATE M_TC_PERIOD SET Period2T = '20261225' WHERE ClassId = 'C0101'",
+                  "DELETE FROM M_TC_CALENDAR WHERE ClassId = 'C0101' AND Ymd = '20261216'"})
         End Try
     End Sub
 
@@ -306,9 +304,7 @@ Public Class SyuketsuBoTests
     ' closing that dialog closes the screen, OK saves the three terms it proposes and goes on.
     <Fact>
     Public Sub A_start_without_periods_asks_for_them_first()
-        G_DB.Connect()
-        G_DB.Execute("DELETE FROM M_TC_PERIOD WHERE ClassId = 'C0101'", True)
-        G_DB.DisConnect(True)
+        Exec({"DELETE FROM M_TC_PERIOD WHERE ClassId = 'C0101'"})
         Try
             OnDialog(Of PRJ_Syuuan.F_Gakki)(Sub(f) Click(f, "btnClose"))
             Start(12)
