@@ -8,14 +8,10 @@ Imports AR = GrapeCity.ActiveReports.SectionReportModel
 ''' is F_AYUMI_SOUGOU.GetPrintData's (MeiboNo, JidoNm, Gkatsu, GkatsuM, ... GyojiM, TSyoken).
 ''' </summary>
 Public Class R_AyumiSougou
-    Inherits SectionReport
+    Inherits R_ClassReport
 
-    Private ReadOnly lblClass As New AR.Label With {.Left = 0, .Top = 0.35F, .Width = 1.2F, .Height = 0.25F}
-    Private ReadOnly lblGakki As New AR.Label With {.Left = 1.2F, .Top = 0.35F, .Width = 1.5F, .Height = 0.25F}
     Private ReadOnly Detail As New AR.Detail With {.Height = 0.25F}
     Private ReadOnly txtSyoken As New AR.TextBox With {.DataField = "TSyoken", .Left = 0.4F, .Top = 0.25F, .Width = 6.9F, .Height = 0.5F, .Visible = False}
-    Private _Nen As Byte
-    Private _Kumi As String = ""
 
     Public Sub New()
         Dim header As New AR.PageHeader With {.Height = 1.2F}
@@ -37,40 +33,8 @@ Public Class R_AyumiSougou
     End Sub
 
     Private Shared Sub Cell(ByVal s As AR.Section, ByVal text As String, ByVal field As String, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single)
-        Dim c As AR.Label = If(field = "", New AR.Label, New AR.TextBox With {.DataField = field})
-        c.Text = text
-        c.Left = x
-        c.Top = y
-        c.Width = w
-        c.Height = h
-        c.Alignment = If(field = "JidoNm" OrElse field.Length > 2 AndAlso Not field.EndsWith("M"), TextAlignment.Left, TextAlignment.Center)
-        c.VerticalAlignment = VerticalTextAlignment.Middle
-        c.Border.LeftStyle = BorderLineStyle.Solid
-        c.Border.RightStyle = BorderLineStyle.Solid
-        c.Border.TopStyle = BorderLineStyle.Solid
-        c.Border.BottomStyle = BorderLineStyle.Solid
-        s.Controls.Add(c)
+        Box(s, text, field, x, y, w, h, If(field = "JidoNm" OrElse field.Length > 2 AndAlso Not field.EndsWith("M"), TextAlignment.Left, TextAlignment.Center))
     End Sub
-
-    Public WriteOnly Property SetNen As Byte
-        Set(value As Byte)
-            _Nen = value
-            lblClass.Text = _Nen & "年" & _Kumi & "組"
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKumi As String
-        Set(value As String)
-            _Kumi = value
-            lblClass.Text = _Nen & "年" & _Kumi & "組"
-        End Set
-    End Property
-
-    Public WriteOnly Property SetGakki As String
-        Set(value As String)
-            lblGakki.Text = value
-        End Set
-    End Property
 
     ''' <summary>The 総合所見 under each pupil's line (通知表).</summary>
     Public WriteOnly Property SetSyoken As Boolean

@@ -8,15 +8,11 @@ Imports AR = GrapeCity.ActiveReports.SectionReportModel
 ''' F_JIDOU_KATSUDOI.GetPrintData's (MeiboNo, JidoNm, Koudou1..10, KoudouSum, ClassKoudou*).
 ''' </summary>
 Public Class R_Jidou_KatsudoIGaki
-    Inherits SectionReport
+    Inherits R_ClassReport
 
     Protected Const ITEM_WIDTH As Single = 0.4F
     Protected ReadOnly lblTitle As New AR.Label With {.Left = 0, .Top = 0, .Width = 4, .Height = 0.35F, .Font = New Font("MS Gothic", 14)}
-    Protected ReadOnly lblClass As New AR.Label With {.Left = 0, .Top = 0.35F, .Width = 1.2F, .Height = 0.25F}
-    Protected ReadOnly lblGakki As New AR.Label With {.Left = 1.2F, .Top = 0.35F, .Width = 1.5F, .Height = 0.25F}
     Protected ReadOnly Header As New AR.PageHeader With {.Height = 1.3F}
-    Private _Nen As Byte
-    Private _Kumi As String = ""
 
     Public Sub New()
         Me.New({""}, ITEM_WIDTH)
@@ -57,40 +53,8 @@ Public Class R_Jidou_KatsudoIGaki
     End Function
 
     Private Shared Sub Cell(ByVal s As AR.Section, ByVal text As String, ByVal field As String, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single)
-        Dim c As AR.Label = If(field = "", New AR.Label, New AR.TextBox With {.DataField = field})
-        c.Text = text
-        c.Left = x
-        c.Top = y
-        c.Width = w
-        c.Height = h
-        c.Alignment = If(field = "JidoNm", TextAlignment.Left, TextAlignment.Center)
-        c.VerticalAlignment = VerticalTextAlignment.Middle
-        c.Border.LeftStyle = BorderLineStyle.Solid
-        c.Border.RightStyle = BorderLineStyle.Solid
-        c.Border.TopStyle = BorderLineStyle.Solid
-        c.Border.BottomStyle = BorderLineStyle.Solid
-        s.Controls.Add(c)
+        Box(s, text, field, x, y, w, h, If(field = "JidoNm", TextAlignment.Left, TextAlignment.Center))
     End Sub
-
-    Public WriteOnly Property SetNen As Byte
-        Set(value As Byte)
-            _Nen = value
-            lblClass.Text = _Nen & "年" & _Kumi & "組"
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKumi As String
-        Set(value As String)
-            _Kumi = value
-            lblClass.Text = _Nen & "年" & _Kumi & "組"
-        End Set
-    End Property
-
-    Public WriteOnly Property SetGakki As String
-        Set(value As String)
-            lblGakki.Text = value
-        End Set
-    End Property
 
 End Class
 
@@ -124,38 +88,9 @@ End Class
 Public Class R_Jidou_KatsudoIGaki_SIDO
     Inherits R_Jidou_KatsudoIGaki
 
-    Public m_intKeninsu As Integer
-    Private ReadOnly _Kenin As String() = {"", "", "", "", ""}
-
     Public WriteOnly Property P_校務支援連携 As Boolean
         Set(value As Boolean)
             lblTitle.Text = If(value, "行動の記録【指導要録】", "行動の記録")
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKenin1 As String
-        Set(value As String)
-            _Kenin(0) = value
-        End Set
-    End Property
-    Public WriteOnly Property SetKenin2 As String
-        Set(value As String)
-            _Kenin(1) = value
-        End Set
-    End Property
-    Public WriteOnly Property SetKenin3 As String
-        Set(value As String)
-            _Kenin(2) = value
-        End Set
-    End Property
-    Public WriteOnly Property SetKenin4 As String
-        Set(value As String)
-            _Kenin(3) = value
-        End Set
-    End Property
-    Public WriteOnly Property SetKenin5 As String
-        Set(value As String)
-            _Kenin(4) = value
         End Set
     End Property
 
@@ -185,38 +120,9 @@ End Class
 Public Class R_Jidou_KatsudoINen_SIDO
     Inherits R_Jidou_KatsudoINen
 
-    Public m_intKeninsu As Integer
-    Private ReadOnly _Kenin As String() = {"", "", "", "", ""}
-
     Public WriteOnly Property P_校務支援連携 As Boolean
         Set(value As Boolean)
             lblTitle.Text = If(value, "行動の記録【指導要録】", "行動の記録")
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKenin1 As String
-        Set(value As String)
-            _Kenin(0) = value
-        End Set
-    End Property
-    Public WriteOnly Property SetKenin2 As String
-        Set(value As String)
-            _Kenin(1) = value
-        End Set
-    End Property
-    Public WriteOnly Property SetKenin3 As String
-        Set(value As String)
-            _Kenin(2) = value
-        End Set
-    End Property
-    Public WriteOnly Property SetKenin4 As String
-        Set(value As String)
-            _Kenin(3) = value
-        End Set
-    End Property
-    Public WriteOnly Property SetKenin5 As String
-        Set(value As String)
-            _Kenin(4) = value
         End Set
     End Property
 

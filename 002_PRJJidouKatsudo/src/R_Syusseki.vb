@@ -11,18 +11,11 @@ Imports AR = GrapeCity.ActiveReports.SectionReportModel
 ''' for the halves) is "True" has left and prints grey; the TenFlg* columns themselves are not printed.
 ''' </summary>
 Public Class R_Syusseki_Base
-    Inherits SectionReport
-
-    Public m_intKeninsu As Integer
+    Inherits R_ClassReport
 
     Protected ReadOnly lblTitle As New AR.Label With {.Width = 5, .Height = 0.35F, .Font = New Font("MS Gothic", 14, FontStyle.Bold)}
-    Protected ReadOnly lblClass As New AR.Label With {.Top = 0.4F, .Width = 2.6F, .Height = 0.25F, .Font = New Font("MS Gothic", 11)}
-    Protected ReadOnly lblGakki As New AR.Label With {.Left = 2.7F, .Top = 0.4F, .Width = 3, .Height = 0.25F, .Font = New Font("MS Gothic", 11)}
     Private ReadOnly Header As New AR.PageHeader With {.Height = 1.5F}
     Private WithEvents Detail As New AR.Detail With {.Height = 0.22F}
-    Private ReadOnly _Kenin(4) As String
-    Private _Nen As Byte
-    Private _Kumi As String = ""
 
     Private Shared ReadOnly Captions As New Dictionary(Of String, String) From {
         {"MeiboNo", "番号"}, {"JidoNm", "氏名"}, {"Jnichi", "授業日数"}, {"Teishi", "出停"}, {"Kibiki", "忌引"},
@@ -32,6 +25,13 @@ Public Class R_Syusseki_Base
 
     Public Sub New(ByVal title As String)
         lblTitle.Text = title
+        For Each l As AR.Label In {lblClass, lblGakki}
+            l.Top = 0.4F
+            l.Font = New Font("MS Gothic", 11)
+        Next
+        lblClass.Width = 2.6F
+        lblGakki.Left = 2.7F
+        lblGakki.Width = 3
         PageSettings.Orientation = PageOrientation.Landscape
         PageSettings.Margins.Left = 0.4F
         PageSettings.Margins.Right = 0.4F
@@ -40,56 +40,6 @@ Public Class R_Syusseki_Base
         Sections.AddRange({Header, Detail})
         AddHandler ReportStart, AddressOf LayOut
     End Sub
-
-    Public WriteOnly Property SetNen As Byte
-        Set(value As Byte)
-            _Nen = value
-            lblClass.Text = _Nen & "年" & _Kumi & "組"
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKumi As String
-        Set(value As String)
-            _Kumi = value
-            lblClass.Text = _Nen & "年" & _Kumi & "組"
-        End Set
-    End Property
-
-    Public WriteOnly Property SetGakki As String
-        Set(value As String)
-            lblGakki.Text = value
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKenin1 As String
-        Set(value As String)
-            _Kenin(0) = value
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKenin2 As String
-        Set(value As String)
-            _Kenin(1) = value
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKenin3 As String
-        Set(value As String)
-            _Kenin(2) = value
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKenin4 As String
-        Set(value As String)
-            _Kenin(3) = value
-        End Set
-    End Property
-
-    Public WriteOnly Property SetKenin5 As String
-        Set(value As String)
-            _Kenin(4) = value
-        End Set
-    End Property
 
     ''' <summary>The heading under a field's name for its suffix: the term (1-3) or the year (9).</summary>
     Protected Overridable Function TermName(ByVal suffix As Integer) As String
@@ -153,20 +103,7 @@ Public Class R_Syusseki_Base
     End Sub
 
     Private Shared Sub Cell(ByVal s As AR.Section, ByVal text As String, ByVal field As String, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single, ByVal size As Single)
-        Dim c As AR.Label = If(field = "", New AR.Label, New AR.TextBox With {.DataField = field})
-        c.Text = text
-        c.Left = x
-        c.Top = y
-        c.Width = w
-        c.Height = h
-        c.Font = New Font("MS Gothic", size)
-        c.Alignment = If(field.StartsWith("JidoNm") OrElse field.StartsWith("Biko"), TextAlignment.Left, TextAlignment.Center)
-        c.VerticalAlignment = VerticalTextAlignment.Middle
-        c.Border.LeftStyle = BorderLineStyle.Solid
-        c.Border.RightStyle = BorderLineStyle.Solid
-        c.Border.TopStyle = BorderLineStyle.Solid
-        c.Border.BottomStyle = BorderLineStyle.Solid
-        s.Controls.Add(c)
+        Box(s, text, field, x, y, w, h, If(field.StartsWith("JidoNm") OrElse field.StartsWith("Biko"), TextAlignment.Left, TextAlignment.Center)).Font = New Font("MS Gothic", size)
     End Sub
 
 End Class
