@@ -594,7 +594,7 @@ Partial Public Class F_AYUMI_SOUGOU
     End Sub
 
     ''' <summary>
-    ''' 活動名の編集: the teacher's activity names (F_AyumiCmbList); on OK they are saved and the
+    ''' 活動名の編集: the teacher's activity names (F_AyumiCmbList); on OK the dialog saves them and the
     ''' lists built again, the screen's entries kept.
     ''' </summary>
     Private Sub btnWordChanged_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnWordChanged.Click
@@ -603,19 +603,6 @@ Partial Public Class F_AYUMI_SOUGOU
         Using frm As New F_AyumiCmbList
             If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         End Using
-        Try
-            DBGlobal.G_DB.Connect()
-            Try
-                DBGlobal.G_DB.BeginTransaction()
-                DBGlobal.G_TC.L_TC_KOMOKU.updateM_TC_KOMOKU()
-                DBGlobal.G_DB.Commit()
-            Catch ex As Exception
-                DBGlobal.G_DB.RollBack()
-                Throw
-            End Try
-        Finally
-            DBGlobal.G_DB.DisConnect(True)
-        End Try
         ProcSearch(画面表示理由.初期表示)
     End Sub
 

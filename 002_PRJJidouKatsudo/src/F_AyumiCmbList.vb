@@ -161,8 +161,21 @@ Public Class F_AyumiCmbList
 
     Private Function ProcExecute() As Boolean
 
-
         SetTC_KOMOKU()
+        ' The names are saved for the teacher as the dialog closes with OK.
+        Try
+            ComDB.DBGlobal.G_DB.Connect()
+            Try
+                ComDB.DBGlobal.G_DB.BeginTransaction()
+                ComDB.DBGlobal.G_TC.L_TC_KOMOKU.updateM_TC_KOMOKU()
+                ComDB.DBGlobal.G_DB.Commit()
+            Catch ex As Exception
+                ComDB.DBGlobal.G_DB.RollBack()
+                Throw
+            End Try
+        Finally
+            ComDB.DBGlobal.G_DB.DisConnect(True)
+        End Try
 
         Return True
 

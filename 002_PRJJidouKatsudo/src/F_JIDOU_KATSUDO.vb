@@ -473,19 +473,6 @@ Partial Public Class F_JIDOU_KATSUDO
             frm.exlkumi = C_CL.D_CL_INFO.Nen & "年" & C_CL.D_CL_INFO.Kumi & "組"
             If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         End Using
-        Try
-            DBGlobal.G_DB.Connect()
-            Try
-                DBGlobal.G_DB.BeginTransaction()
-                DBGlobal.G_TC.L_TC_KOMOKU.updateM_TC_KOMOKU()
-                DBGlobal.G_DB.Commit()
-            Catch ex As Exception
-                DBGlobal.G_DB.RollBack()
-                Throw
-            End Try
-        Finally
-            DBGlobal.G_DB.DisConnect(True)
-        End Try
         ShowJido()
     End Sub
 
