@@ -101,11 +101,10 @@ Public Class ClassDataTests
         Assert.Equal(1, d.UpdFlg)
         d = Mark(c, "J010101", 1, 8, "9")
         Assert.Equal({1, 1, 1, 1}, {d.Syuseki, d.Chikoku, d.Soutai, If(d.SyusekiKigo = "○", 1, 0)})
-        ' A holiday keeps no school day whatever the mode.
-        Dim hol As JD_SYUSSEKI_D = Mark(c, "J010101", 1, 11, "")
-        c.L_JD_SYUSSEKI_D.CalcSyusekiVal(c, 1, 1, 11, "J010101", LIST_JD_SYUSSEKI_D.算出モード.日付)
-        Assert.Equal({0, 0, 0}, {hol.Jnichi, hol.YouSyuseki, hol.Syuseki})
-        Assert.Equal(0, hol.UpdFlg)
+        ' A school day made a holiday (its code cleared) is no school day, whatever the mode.
+        Dim hol As JD_SYUSSEKI_D = Mark(c, "J010101", 1, 10, "")
+        c.L_JD_SYUSSEKI_D.CalcSyusekiVal(c, 1, 1, 10, "J010101", LIST_JD_SYUSSEKI_D.算出モード.日付)
+        Assert.Equal({0, 0, 0, 1}, {hol.Jnichi, hol.YouSyuseki, hol.Syuseki, hol.UpdFlg})
         ' Daily-screen marks become the code; clearing them leaves an unmarked school day.
         d = c.L_JD_SYUSSEKI_D.FindData("J010103", 1, 1, 7)
         d.SyusekiKigo = ""
@@ -137,6 +136,13 @@ Public Class ClassDataTests
         Assert.Equal({18, 0, 1, 17, 0, 0, 17, 1, 1}, counts(c.L_JD_INFO.FindData(1, "J010104")))
         Assert.Equal(0, c.L_JD_INFO.FindData(1, "J010110").Jnichi)      ' transferred in after April
         Assert.Equal("元気に登校している。", c.L_JD_INFO.FindData(1, "J010101").Biko)
+        ' A month without daily rows adds its monthly figures to the term, as its month block shows them.
+        c.L_JD_SYUSSEKI_M.SetData(New JD_SYUSSEKI_M With {.JidoId = "J010109", .Gaki = 1, .Month = 3, .Jnichi = 20, .Byouki = 1})
+        c.L_JD_INFO.CalcSyusekiVal(_TC, c, 1, "J010109")
+        c.L_JD_INFO_M.CalcSyusekiVal(_TC, c, 3, "J010109")
+        Assert.Equal({20, 0, 0, 20, 1, 0, 19, 0, 0}, counts(c.L_JD_INFO_M.FindData(3, "J010109")))
+        Assert.Equal({38, 0, 0, 38, 1, 0, 37, 0, 0}, counts(c.L_JD_INFO.FindData(1, "J010109")))
+        Assert.Equal({38, 0, 0, 38, 1, 0, 37, 0, 0}, counts(c.L_JD_INFO.FindData(9, "J010109")))
         ' Without daily rows the monthly figures count, and without those the term figures.
         Dim c2 As CL = Load("C0201")
         c2.L_JD_SYUSSEKI_D.RemoveAll(Function(d) d.JidoId = "J020102")

@@ -77,18 +77,13 @@ Public Class LIST_JD_SYUSSEKI_D
 
     ''' <summary>
     ''' Code → counts and marks. 8 is a day before transfer-in or after transfer-out: no school day
-    ''' for the pupil. An empty code (a holiday, or a school day not marked yet) keeps the day's
-    ''' school-day count and counts nothing else; any other code is a school day.
+    ''' for the pupil. An empty code is a holiday: no school day for anyone; any other code is a
+    ''' school day.
     ''' </summary>
     Friend Shared Sub FromBoValue(ByVal dat As JD_SYUSSEKI_D)
         Dim c As String = dat.BoValue
-        If c = "8" Then
-            dat.TenNyuSyu = 1
-            dat.Jnichi = 0
-        ElseIf c <> String.Empty Then
-            dat.TenNyuSyu = 0
-            dat.Jnichi = 1
-        End If
+        dat.TenNyuSyu = If(c = "8", 1, 0)
+        dat.Jnichi = If(c = "8" OrElse c = String.Empty, 0, 1)
         dat.Teishi = If(c = "2", 1, 0)
         dat.Kibiki = If(c = "3", 1, 0)
         dat.Byouki = If(c = "4", 1, 0)
