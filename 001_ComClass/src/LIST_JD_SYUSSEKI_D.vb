@@ -77,13 +77,22 @@ Public Class LIST_JD_SYUSSEKI_D
 
     ''' <summary>
     ''' Code → counts and marks. 8 is a day before transfer-in or after transfer-out: no school day
-    ''' for the pupil. An empty code is a holiday: no school day for anyone; any other code is a
+    ''' for the pupil. An empty code counts nothing else: a row whose code was cleared (it still
+    ''' holds a mark or 8) is a day made a holiday, no school day for anyone; a row never coded (a
+    ''' school day not marked yet, or a holiday) keeps its school-day count. Any other code is a
     ''' school day.
     ''' </summary>
     Friend Shared Sub FromBoValue(ByVal dat As JD_SYUSSEKI_D)
         Dim c As String = dat.BoValue
-        dat.TenNyuSyu = If(c = "8", 1, 0)
-        dat.Jnichi = If(c = "8" OrElse c = String.Empty, 0, 1)
+        Dim cleared As Boolean = c = String.Empty AndAlso (dat.TenNyuSyu = 1 OrElse
+            dat.SyusekiKigo & dat.TeishiKigo & dat.KibikiKigo & dat.ByoukiKigo & dat.JikoKigo & dat.ChikokuKigo & dat.SoutaiKigo <> String.Empty)
+        If c = "8" Then
+            dat.TenNyuSyu = 1
+            dat.Jnichi = 0
+        ElseIf c <> String.Empty OrElse cleared Then
+            dat.TenNyuSyu = 0
+            dat.Jnichi = If(cleared, 0, 1)
+        End If
         dat.Teishi = If(c = "2", 1, 0)
         dat.Kibiki = If(c = "3", 1, 0)
         dat.Byouki = If(c = "4", 1, 0)
