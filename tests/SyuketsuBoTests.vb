@@ -294,6 +294,7 @@ Public Class SyuketsuBoTests
             Click(_Form, "btnClose")
             Assert.Equal(18L, CLng(DbValue("SELECT count(*) FROM D_SYUSSEKI_D WHERE JidoId = 'J010101' AND Month = @p0", _Form._MonthVal)))
             Assert.Equal("", DbValue("SELECT BoValue FROM D_SYUSSEKI_D WHERE JidoId = 'J010101' AND Month = @p0 AND Day = 16", _Form._MonthVal))
+            Assert.Equal(13, CInt(DbValue("SELECT Jnichi FROM D_JIDO_INFO_M WHERE JidoId = 'J010101' AND Month = @p0", _Form._MonthVal)))
         Finally
             Exec({"UPDATE M_TC_PERIOD SET Period2T = '20261225' WHERE ClassId = 'C0101'",
                   "DELETE FROM M_TC_CALENDAR WHERE ClassId = 'C0101' AND Ymd = '20261216'"})
@@ -324,13 +325,25 @@ Public Class SyuketsuBoTests
         End Try
     End Sub
 
+    ' Closed from the remarks view: closing validates only the grid shown, as on Windows.
     <Fact>
     Public Sub Closing_saves_and_a_new_start_shows_the_marks()
         Start(12)
         Goto_(MEIBO1, 7)
         Spread("FpSpreadSyu").Cells(MEIBO1, COL_DAY0 + 7).Text = "事"
         CType(Member(_Form, "FpSpreadSyu"), ComSpread.ComSpread).DoValidatingEvent()
-        Click(_Form, "btnClose")
+        CType(Member(_Form, "rdbDisp2"), RadioButton).Checked = True
+        Application.DoEvents()
+        Spread("FpSpreadBko").Cells(MEIBO1, 12).Text = "7日 通院"
+        Dim thrown As Exception = Nothing
+        Dim onThrow As Threading.ThreadExceptionEventHandler = Sub(s, e) thrown = e.Exception
+        AddHandler Application.ThreadException, onThrow
+        Try
+            Click(_Form, "btnClose")
+        Finally
+            RemoveHandler Application.ThreadException, onThrow
+        End Try
+        Assert.Null(thrown)
         Assert.False(_Form.Visible)
         Assert.Equal("5", DbValue("SELECT BoValue FROM D_SYUSSEKI_D WHERE JidoId = 'J010101' AND Month = @p0 AND Day = 7", _Form._MonthVal))
         Assert.Equal("1", DbValue("SELECT BoValue FROM D_SYUSSEKI_D WHERE JidoId = 'J010101' AND Month = @p0 AND Day = 8", _Form._MonthVal))
@@ -340,6 +353,9 @@ Public Class SyuketsuBoTests
         Assert.Equal(0, _Messages)
         Assert.Equal("事", Spread("FpSpreadSyu").Cells(MEIBO1, COL_DAY0 + 7).Text)
         Assert.Equal({19, 0, 0, 19, 1, 0, 1, 18, 0, 0}, Totals(MEIBO1))
+        CType(Member(_Form, "rdbDisp2"), RadioButton).Checked = True
+        Application.DoEvents()
+        Assert.Equal("7日 通院", Spread("FpSpreadBko").Cells(MEIBO1, 12).Text)
     End Sub
 
     Private Shared Sub CallByNameNonPublic(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object)

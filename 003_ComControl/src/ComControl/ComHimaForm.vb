@@ -88,6 +88,40 @@ Namespace ComControl
                 e.Graphics.FillEllipse(b, 2, 2, 28, 28)
             End Using
         End Sub
+
+        Private _WmClose As Boolean
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            _WmClose = (m.Msg = &H10)       ' WM_CLOSE
+            Try
+                MyBase.WndProc(m)
+            Finally
+                _WmClose = False
+            End Try
+        End Sub
+
+        ''' <summary>
+        ''' Closing validates the active control and the controls it lies in, as on Windows; Mono's
+        ''' close would validate every child, hidden grids and grids never entered among them.
+        ''' </summary>
+        Public Overrides Function ValidateChildren() As Boolean
+            If Not _WmClose Then Return MyBase.ValidateChildren()
+            Dim c As Control = ActiveControl
+            Do While TypeOf c Is ContainerControl AndAlso CType(c, ContainerControl).ActiveControl IsNot Nothing
+                c = CType(c, ContainerControl).ActiveControl
+            Loop
+            Const ANY As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            Do While c IsNot Nothing AndAlso c IsNot Me
+                If c.CausesValidation Then
+                    Dim e As New System.ComponentModel.CancelEventArgs()
+                    GetType(Control).GetMethod("OnValidating", ANY).Invoke(c, {e})
+                    If e.Cancel Then Return False
+                    GetType(Control).GetMethod("OnValidated", ANY).Invoke(c, {EventArgs.Empty})
+                End If
+                c = c.Parent
+            Loop
+            Return True
+        End Function
     End Class
 
     ''' <summary>The kinds the screens pick for the frame; the screens pass some as numbers.</summary>
