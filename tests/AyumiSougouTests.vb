@@ -7,7 +7,8 @@ Imports Xunit
 
 ''' <summary>
 ''' 特別活動の記録・総合所見 (F_AYUMI_SOUGOU) and its dialogs (F_KATSUDO_PASTE, F_AyumiCmbList)
-''' driven through their own handlers, shown under Xvfb, on the sample database: teacher T001
+''' driven through their own handlers (the grids' cells through mouse and key messages), shown
+''' under Xvfb, on the sample database: teacher T001
 ''' (activity names 学級委員, 図書係 ... in M_TC_KOMOKU), class C0201 (ten pupils). Each test starts
 ''' with no records of the class, no findings, the sample's activity names and no saved settings;
 ''' message boxes are answered Yes from a timer, which also works the dialogs as Dialog says.
@@ -140,26 +141,53 @@ Public Class AyumiSougouTests
         Start(mode)
     End Sub
 
-    ''' <summary>A left click on the cell of the grid ("FpSpread1" or "FpSpread2").</summary>
-    Private Sub ClickCell(ByVal name As String, ByVal r As Integer, ByVal c As Integer)
-        Sheet(name).SetActiveCell(r, c)
-        Run(name & "_EditingControlClick", Grid(name), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
-    End Sub
+    Private Const WM_KEYDOWN As Integer = &H100
+    Private Const WM_KEYUP As Integer = &H101
+    Private Const WM_CHAR As Integer = &H102
+    Private Const WM_LBUTTONDOWN As Integer = &H201
+    Private Const WM_LBUTTONUP As Integer = &H202
 
-    ''' <summary>The key on the cell of the term grid; returns whether the key was taken.</summary>
-    Private Function KeyDown(ByVal r As Integer, ByVal c As Integer, ByVal key As Keys) As Boolean
-        Sheet("FpSpread1").SetActiveCell(r, c)
-        Dim e As New KeyEventArgs(key)
-        Run("FpSpread1_CustomEditingControlKeyDown", Grid("FpSpread1"), e)
-        Return e.SuppressKeyPress
+    ''' <summary>A window message to the control as the message loop hands it on: a key goes first to
+    ''' PreProcessMessage (the grid's key moves); returns True when that took it.</summary>
+    Private Shared Function Send(ByVal at As Control, ByVal msg As Integer, ByVal wParam As Integer, Optional ByVal lParam As Integer = 0) As Boolean
+        Dim m As Message = Message.Create(at.Handle, msg, New IntPtr(wParam), New IntPtr(lParam))
+        If msg <= WM_CHAR AndAlso at.PreProcessMessage(m) Then Return True
+        GetType(Control).GetMethod("WndProc", ANY).Invoke(at, {m})
+        Application.DoEvents()
+        Return False
     End Function
 
-    ''' <summary>An activity name as the list gives it (or typed) into the cell, then the cell left.</summary>
+    ''' <summary>The control that has the focus.</summary>
+    Private Function Focused() As Control
+        Return All(_Form).First(Function(x) x.Focused)
+    End Function
+
+    ''' <summary>A left click on the middle of the cell of the grid ("FpSpread1" or "FpSpread2"): the button
+    ''' pressed and let go on the control there, the grid or the editor that lies over the cell.</summary>
+    Private Sub ClickCell(ByVal name As String, ByVal r As Integer, ByVal c As Integer)
+        Dim g As ComSpread.ComSpread = Grid(name)
+        Dim s = g.ActiveSheet
+        Dim p As New Point(1 + CInt(Enumerable.Range(0, c).Sum(Function(i) s.Columns(i).Width) + s.Columns(c).Width / 2),
+                           1 + CInt(Enumerable.Range(0, r).Sum(Function(i) s.Rows(i).Height) + s.Rows(r).Height / 2))
+        Dim at As Control = If(g.GetChildAtPoint(p, GetChildAtPointSkip.Invisible), g)
+        p = at.PointToClient(g.PointToScreen(p))
+        Send(at, WM_LBUTTONDOWN, 1, p.Y << 16 Or p.X)
+        Send(at, WM_LBUTTONUP, 0, p.Y << 16 Or p.X)
+    End Sub
+
+    ''' <summary>A key pressed and let go where the focus is; a key that types ch gives it unless the key was taken.</summary>
+    Private Sub Press(ByVal key As Keys, Optional ByVal ch As Char = Nothing)
+        If Not Send(Focused(), WM_KEYDOWN, key) AndAlso ch <> Nothing Then Send(Focused(), WM_CHAR, AscW(ch))
+        Send(Focused(), WM_KEYUP, key)
+    End Sub
+
+    ''' <summary>Text typed into the cell after a click on it (its characters as the IME gives them), then Tab.</summary>
     Private Sub ChooseName(ByVal r As Integer, ByVal c As Integer, ByVal name As String)
-        Dim s = Sheet("FpSpread1")
-        s.SetActiveCell(r, c)
-        s.Cells(r, c).Value = name
-        Run("FpSpread1_LeaveCell", Grid("FpSpread1"), New FarPoint.Win.Spread.LeaveCellEventArgs(s, r, c, r, c + 1))
+        ClickCell("FpSpread1", r, c)
+        For Each ch As Char In name
+            Send(Focused(), WM_CHAR, AscW(ch))
+        Next
+        Press(Keys.Tab)
     End Sub
 
     ''' <summary>The names the cell's list offers.</summary>
@@ -210,15 +238,16 @@ Public Class AyumiSougouTests
         ClickCell("FpSpread1", ROW1, COL_GM)
         ClickCell("FpSpread1", ROW1 + 1, COL_GM)
         ClickCell("FpSpread1", ROW1 + 1, COL_GM)               ' a second click takes the mark off
-        Assert.True(KeyDown(ROW1, COL_JM, Keys.Z))
-        Assert.Equal(ROW1 + 1, s.ActiveRowIndex)                 ' and moves to the next pupil
-        Assert.False(KeyDown(ROW1, COL_G, Keys.Z))               ' Z is a letter in a name cell
-        Dim press As New KeyPressEventArgs("a"c)
-        s.SetActiveCell(ROW1, COL_GM)
-        Run("FpSpread1_CustomEditingControlKeyPress", Grid("FpSpread1"), press)
-        Assert.True(press.Handled)                               ' typing in a ○ cell is refused
+        ClickCell("FpSpread1", ROW1, COL_J)
+        Press(Keys.Tab)
+        Press(Keys.Z, "z"c)
+        Assert.Equal({ROW1 + 1, COL_JM}, {s.ActiveRowIndex, s.ActiveColumnIndex})   ' and moves to the next pupil
+        Press(Keys.X, "x"c)                                      ' typing in a ○ cell is refused
+        Press(Keys.Tab)
+        Press(Keys.Z, "z"c)
+        Assert.Equal("z", Grid("FpSpread1").EditingControl.Text) ' Z is a letter in a name cell
         Assert.Equal({"○", "○"}, Texts("FpSpread1", ROW1, COL_GM, COL_JM))
-        Assert.Equal("", s.Cells(ROW1 + 1, COL_GM).Text)
+        Assert.Equal({"", ""}, Texts("FpSpread1", ROW1 + 1, COL_GM, COL_JM))
         Dim info As ComClass.JD_INFO = _Form.C_CL.L_JD_INFO.FindData(1, "J020101")
         Assert.Equal({"図書係", "○", "", "○"}, {info.Gkatsu, info.GkatsuM, info.Jkatsu, info.JkatsuM})
     End Sub
@@ -247,13 +276,18 @@ Public Class AyumiSougouTests
         Assert.True(y.Cells(ROW1, 2).Locked)
         ClickCell("FpSpread2", ROW1, 2)                          ' a term's mark is shown only
         ClickCell("FpSpread2", ROW1, 5)
+        ClickCell("FpSpread2", ROW1, 5)                          ' a second click takes it off
+        Press(Keys.Z, "z"c)                                      ' Z gives it back and moves down
+        Assert.Equal({ROW1 + 1, 5}, {y.ActiveRowIndex, y.ActiveColumnIndex})
+        Press(Keys.X, "x"c)
         Paste("FpSpread2", ROW1 + 1, 9, "○" & vbLf & "x")
         Assert.Equal({"○", "○"}, Texts("FpSpread2", ROW1, 2, 5))
-        Assert.Equal({"○", ""}, {y.Cells(ROW1 + 1, 9).Text, y.Cells(ROW1 + 2, 9).Text})
+        Assert.Equal({"", "○", ""}, {y.Cells(ROW1 + 1, 5).Text, y.Cells(ROW1 + 1, 9).Text, y.Cells(ROW1 + 2, 9).Text})
         Click(Member(Of Control)("btnClose"))
         Restart(F_AYUMI_SOUGOU.起動モード.児童情報)
         SelectTerm(9)
-        Assert.Equal({"○", "○", "○"}, {Sheet("FpSpread2").Cells(ROW1, 2).Text, Sheet("FpSpread2").Cells(ROW1, 5).Text, Sheet("FpSpread2").Cells(ROW1 + 1, 9).Text})
+        y = Sheet("FpSpread2")
+        Assert.Equal({"○", "○", "", "○"}, {y.Cells(ROW1, 2).Text, y.Cells(ROW1, 5).Text, y.Cells(ROW1 + 1, 5).Text, y.Cells(ROW1 + 1, 9).Text})
     End Sub
 
     <Theory>

@@ -103,6 +103,7 @@ Partial Public Class F_AYUMI_SOUGOU
         '
         Me.FpSpread1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.FpSpread1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.FpSpread1.EditModePermanent = True
         Me.FpSpread1.Name = "FpSpread1"
         Me.FpSpread1.TabIndex = 1
         Me.FpSpread1.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.FpSpread1_Sheet1})
@@ -135,6 +136,7 @@ Partial Public Class F_AYUMI_SOUGOU
         '
         Me.FpSpread2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.FpSpread2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.FpSpread2.EditModePermanent = True
         Me.FpSpread2.Name = "FpSpread2"
         Me.FpSpread2.TabIndex = 2
         Me.FpSpread2.Visible = False
