@@ -327,6 +327,7 @@ Public Class AyumiSougouTests
         ChooseName(ROW1, COL_G, "保健係")
         ClickCell("FpSpread1", ROW1, COL_GM)
         ChooseName(ROW1, COL_J, "図書委員会")
+        ChooseName(ROW1 + 2, COL_G, "図書係")
         SelectTerm(2)
         ChooseName(ROW1, COL_J, "放送委員会")
         Dialog = Sub(f)
@@ -336,6 +337,9 @@ Public Class AyumiSougouTests
         Click(Member(Of Control)("btnGakiPaste"))
         Assert.Equal({"保健係", "○", "放送委員会"}, Texts("FpSpread1", ROW1, COL_G, COL_GM, COL_J))
         Assert.Equal("", Sheet("FpSpread1").Cells(ROW1 + 1, COL_G).Text)
+        ChooseName(ROW1 + 2, COL_G, "ab")                        ' not in the list: the pasted name stays
+        Assert.Equal("図書係", Sheet("FpSpread1").Cells(ROW1 + 2, COL_G).Text)
+        Assert.Equal("図書係", _Form.C_CL.L_JD_INFO.FindData(2, "J020103").Gkatsu)
         Assert.Equal(1, _Messages)                               ' the whole-class confirmation
         Assert.Equal("0", G_TC.L_TC_PRINT_DEFAULT.FindData("F_KATSUDO_PASTE").S02)   ' the ticks are kept
     End Sub

@@ -519,24 +519,23 @@ Partial Public Class F_AYUMI_SOUGOU
         If IsYearCol(FpSpread2_Sheet1.ActiveColumnIndex) Then e.Handled = True
     End Sub
 
+    ''' <summary>The value of the term grid's cell as it was when its editing began.</summary>
+    Private _EditOldValue As Object
+
+    Private Sub FpSpread1_EditModeOn(ByVal sender As Object, ByVal e As EventArgs) Handles FpSpread1.EditModeOn
+        _EditOldValue = FpSpread1_Sheet1.Cells(FpSpread1_Sheet1.ActiveRowIndex, FpSpread1_Sheet1.ActiveColumnIndex).Value
+    End Sub
+
     ''' <summary>
-    ''' An activity name that is not in its list is refused (the stored name comes back); the row
-    ''' then goes into the class data.
+    ''' An activity name that is not in its list is refused (the cell's value from before the edit
+    ''' comes back); the row then goes into the class data.
     ''' </summary>
     Private Sub CheckRow(ByVal r As Integer, ByVal c As Integer)
         If r <= ROW_Title3 OrElse r >= FpSpread1_Sheet1.RowCount Then Exit Sub
         If IsNameCol(c) Then
             Dim cell As Cell = FpSpread1_Sheet1.Cells(r, c)
             Dim ct As CellType.ComboBoxCellType = TryCast(cell.CellType, CellType.ComboBoxCellType)
-            If ct IsNot Nothing AndAlso Array.IndexOf(ct.Items, cell.Text) < 0 Then
-                Dim info As ComClass.JD_INFO = C_CL.L_JD_INFO.FindData(G_Gaki, CStr(FpSpread1_Sheet1.Cells(r, COL_JidoNm).Tag))
-                Select Case c
-                    Case COL_Gkatsu : cell.Value = info.Gkatsu
-                    Case COL_Jkatsu : cell.Value = info.Jkatsu
-                    Case COL_Ckatsu : cell.Value = info.Ckatsu
-                    Case Else : cell.Value = info.Gyoji
-                End Select
-            End If
+            If ct IsNot Nothing AndAlso Array.IndexOf(ct.Items, cell.Text) < 0 Then cell.Value = _EditOldValue
         End If
         SetRow(r)
     End Sub
