@@ -40,11 +40,10 @@ Public Class LIST_JD_INFO
 
     ''' <summary>
     ''' Works out the term's attendance totals (Gaki 9: the year) of one pupil, or of every pupil of
-    ''' prmCL when prmJidoId is "". A term is the sum of its months, each month taken from the
-    ''' pupil's daily rows when the month has any, else from the monthly figures (as
-    ''' LIST_JD_INFO_M does); a term with neither takes the term figures. The year is the sum of its
-    ''' terms. Months the teacher's settings leave out of attendance are skipped. The year record
-    ''' is worked out again each time.
+    ''' prmCL when prmJidoId is "". A term is the sum of its months, each taken as its month block
+    ''' takes it (LIST_JD_INFO_M.MonthRows: the daily rows, else the monthly figures); a term with
+    ''' neither takes the term figures. The year is the sum of its terms. Months the teacher's
+    ''' settings leave out of attendance are skipped. The year record is worked out again each time.
     ''' </summary>
     Public Sub CalcSyusekiVal(ByVal prmTC As ComTeacher.TC, ByVal prmCL As CL, ByVal prmGaki As Integer, ByVal prmJidoId As String)
         For Each jd As JD_BASE In prmCL.L_JD_BASE.LIST
@@ -63,10 +62,7 @@ Public Class LIST_JD_INFO
         For Each g As Integer In If(prmGaki = 9, {1, 2, 3}, {prmGaki})
             Dim src As New List(Of Object)
             For Each m As Integer In Enumerable.Range(1, 12)
-                If Not prmTC.SyuketsuMonthYuko(m) Then Continue For
-                Dim days = prmCL.L_JD_SYUSSEKI_D.FindList(prmJidoId, -1, m)
-                src.AddRange(If(days.Count > 0, days.FindAll(Function(d) d.Gaki = g).Cast(Of Object),
-                                prmCL.L_JD_SYUSSEKI_M.FindAll(Function(x) x.JidoId = prmJidoId AndAlso x.Gaki = g AndAlso x.Month = m).Cast(Of Object)))
+                If prmTC.SyuketsuMonthYuko(m) Then src.AddRange(LIST_JD_INFO_M.MonthRows(prmCL, prmJidoId, m, g))
             Next
             If src.Count = 0 Then src.AddRange(prmCL.L_JD_SYUSSEKI_S.FindAll(Function(s) s.JidoId = prmJidoId AndAlso s.Gaki = g))
             For Each s As Object In src

@@ -47,14 +47,23 @@ Public Class LIST_JD_INFO_M
         dat.Month = prmMonth
         ClassDB.ZeroCounts(dat)
         If prmTC.SyuketsuMonthYuko(prmMonth) Then
-            Dim days = prmCL.L_JD_SYUSSEKI_D.FindList(prmJidoId, -1, prmMonth)
-            Dim months = prmCL.L_JD_SYUSSEKI_M.FindAll(Function(m) m.JidoId = prmJidoId AndAlso m.Month = prmMonth)
-            For Each s As Object In If(days.Count > 0, days.Cast(Of Object), months.Cast(Of Object))
+            For Each s As Object In MonthRows(prmCL, prmJidoId, prmMonth, -1)
                 ClassDB.AddCounts(dat, s)
             Next
         End If
         SetData(dat)
     End Sub
+
+    ''' <summary>
+    ''' What the pupil's month counts from, in one term (-1: every term): the daily rows when the
+    ''' month has any, else the monthly figures. A term's total (LIST_JD_INFO) sums these.
+    ''' </summary>
+    Friend Shared Function MonthRows(ByVal prmCL As CL, ByVal prmJidoId As String, ByVal prmMonth As Integer, ByVal prmGaki As Integer) As IEnumerable(Of Object)
+        Dim inGaki = Function(g As Integer) prmGaki = -1 OrElse g = prmGaki
+        Dim days = prmCL.L_JD_SYUSSEKI_D.FindList(prmJidoId, -1, prmMonth)
+        If days.Count > 0 Then Return days.FindAll(Function(d) inGaki(d.Gaki)).Cast(Of Object)
+        Return prmCL.L_JD_SYUSSEKI_M.FindAll(Function(m) m.JidoId = prmJidoId AndAlso m.Month = prmMonth AndAlso inGaki(m.Gaki)).Cast(Of Object)
+    End Function
 
     ''' <summary>Writes the list over the class's rows of D_JIDO_INFO_M (in the caller's transaction).</summary>
     Public Sub updateD_JIDO_INFO_M()
