@@ -80,6 +80,7 @@ Public Class JD_SYUUAN
         prmDST.YojitsuKbn = YojitsuKbn
         prmDST.Comment = Comment
         prmDST.Holiday = Holiday
+        prmDST.DummyFlag = DummyFlag
 
         prmDST.Modules.Clear()
         For Each SRC As JD_MODULE In Modules
