@@ -127,7 +127,7 @@ Partial Public Class F_AYUMI_SOUGOU
     Private COL_CkatsuM9 As Integer = 13
     Private COL_GyojiM1 As Integer = 14
     Private COL_GyojiM2 As Integer = 15
-    Private COL_GyojiM3 As Integer = KENIN_T_HEIGHT_EX
+    Private COL_GyojiM3 As Integer = 16
     Private COL_GyojiM9 As Integer = 17
 
     Private COL_TSyoken As Integer = 2
@@ -350,6 +350,10 @@ Partial Public Class F_AYUMI_SOUGOU
         sf.LineAlignment = StringAlignment.Center
         e.Graphics.FillRectangle(bs, e.Bounds)
         e.Graphics.DrawString(title, e.Font, foreBrush, e.Bounds, sf)
+        sf.Dispose()
+        If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
+            bs.Dispose()
+        End If
 
     End Sub
 
