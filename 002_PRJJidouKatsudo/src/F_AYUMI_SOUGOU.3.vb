@@ -150,7 +150,8 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
                 ' For j = 3, 8, 13 the line goes under sheet rows 8, 13, 18. The last record also
                 ' gets one.
                 If (j + 1) Mod 5 = 4 OrElse j = dt.Rows.Count - 1 Then
-                    XlsCreator1.Cell("A" & (j + 5).ToString & ":" & ExcelEndRow & (j + 5).ToString).Attr.LineBottom(BorderStyle.Thin, xlColor.Black)
+                    Dim lineRow As Integer = If(j = dt.Rows.Count - 1, j + 4, j + 5)
+                    XlsCreator1.Cell("A" & lineRow.ToString & ":" & ExcelEndRow & lineRow.ToString).Attr.LineBottom(BorderStyle.Thin, xlColor.Black)
                 End If
             Next
 
