@@ -260,7 +260,7 @@ Partial Public Class F_JIDOU_KATSUDOI
         ' ControlSum runs once after the whole fill rather than per cell.
         ControlSum(-1, -1)
 
-        If G_Gaki <> 9 Then
+        If G_Gaki <> 9 OrElse (G_Gaki = 9 AndAlso rdbNenkan1.Checked) Then
             FpSpread1.Focus()
         Else
             FpSpread2.Focus()
