@@ -69,6 +69,7 @@ Partial Public Class F_JIDOU_KATSUDOI
 
         XlsCreator1.OpenBook(strSaveFilePath, String.Empty)
 
+        Try
         With XlsCreator1
             ' Must match the name built for the Interop lookup after CloseBook.
             .SheetName = C_CL.D_CL_INFO.Nen.ToString() & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"    'シート名指定
@@ -307,6 +308,10 @@ Partial Public Class F_JIDOU_KATSUDOI
             End If
 
         End With
+        Catch
+            XlsCreator1.CloseBook(False)
+            Throw
+        End Try
 
         ' The book must be saved and closed here, because Interop reopens the same file below.
         XlsCreator1.CloseBook(True)
@@ -418,7 +423,7 @@ Partial Public Class F_JIDOU_KATSUDOI
 
 
                     ' Set after the row insert, so these row numbers refer to the shifted layout.
-                    ExcelSheet.PageSetup.PrintTitleRows = "$2:$4"
+                    ExcelSheet.PageSetup.PrintTitleRows = "$2:$5"
 
                     '上書き保存
                     ExcelBook.Save()
