@@ -725,8 +725,10 @@ Partial Public Class F_SYUKETSU_D
                                 '2016/08/03 【詳細設計】№76 ADD E.N.D.'
                         End Select
 
-                        ' This applies to every header cell, whatever its column.
-                        .ActiveSheet.Cells(iRow, iCol).BackColor = Me.CLR_Header
+                        ' This applies to every header cell except the top-left title cell.
+                        If Not (iCol = 0 AndAlso iRow = Me.ROW_Title1) Then
+                            .ActiveSheet.Cells(iRow, iCol).BackColor = Me.CLR_Header
+                        End If
 
                     Next
                 Next
