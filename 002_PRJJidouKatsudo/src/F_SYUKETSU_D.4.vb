@@ -158,12 +158,12 @@ Partial Public Class F_SYUKETSU_D
                     '一覧情報の「項目表示内容」2～6(COLUMN)を順にループ
                     For c = 2 To 6 '項目表示内容情報のループ
                         '出欠情報設定 CHECK！
-                        If prmFpSpread.ActiveSheet.Cells(r, intCol).Text = "○" Then
+                        If WkFpSpread.ActiveSheet.Cells(r, intCol).Text = "○" Then
                             '指定位置のみ
                             If intCol = c Then
-                                prmFpSpread.ActiveSheet.Cells(r, c).Value = "○"
+                                WkFpSpread.ActiveSheet.Cells(r, c).Value = "○"
                             Else
-                                prmFpSpread.ActiveSheet.Cells(r, c).Value = String.Empty
+                                WkFpSpread.ActiveSheet.Cells(r, c).Value = String.Empty
                             End If
 
                         End If
