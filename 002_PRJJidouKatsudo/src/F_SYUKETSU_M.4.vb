@@ -213,9 +213,11 @@ Partial Public Class F_SYUKETSU_M
                                     End If
                             End Select
                     End Select
-                    ' Runs after the column-specific formatting for every header cell, including
-                    ' columns not listed above.
-                    FpSpread.ActiveSheet.Cells(row, col).BackColor = CLR_Header
+                    ' Runs after the column-specific formatting for every header cell except the
+                    ' roster-number column's first title row, including columns not listed above.
+                    If Not (col = COL_MeiboNo AndAlso row = ROW_Title1) Then
+                        FpSpread.ActiveSheet.Cells(row, col).BackColor = CLR_Header
+                    End If
                 Next
             Next
 
