@@ -124,7 +124,7 @@ Partial Public Class F_SYUKETSU_SUM : Inherits ComControl.ComHimaFormC
             Gakki.起動モード = PRJ_Syuuan.F_Gakki.Enum起動モード.学期設定
             Gakki.C_TCN = C_TCN
             Gakki.C_CL = C_CL
-            Gakki.ShowDialog(Me)
+            Gakki.ShowDialog(Me.Owner)
         End Using
         ' Class data is reloaded from the database after the term settings dialog and before the
         ' totals are recomputed, so the totals use the stored settings.
