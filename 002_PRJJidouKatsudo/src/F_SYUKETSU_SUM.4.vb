@@ -210,7 +210,7 @@ Partial Public Class F_SYUKETSU_SUM
                         ' on-screen FpSpreadPrint sheet is not changed.
                         FarPoint.Win.Serializer.SetObjectXml(Sheet, FarPoint.Win.Serializer.GetObjectXml(FpSpreadPrint.Sheets(0), "temp"), "temp")
                         Sheet.SheetName = "NewSheet"
-                        Dim Sp As New ComSpread.ComSpread
+                        Using Sp As New ComSpread.ComSpread
                         Sp.BorderCollapse = FpSpreadPrint.BorderCollapse
                         Sp.BorderStyle = FpSpreadPrint.BorderStyle
                         Sp.Sheets.Add(Sheet)
@@ -219,6 +219,7 @@ Partial Public Class F_SYUKETSU_SUM
                         ' In this path Temp_C stays Nothing. SyuketsuBoGakiPrint does the output
                         ' from the copied sheet instead of an ActiveReports report.
                         Print.SyuketsuBoGakiPrint(G_Gaki, TC_PRINT_PAPER_G_NAME)
+                        End Using
                     Else
                         If S09 Then
                             Temp_C = New R_SyuketsuBo_BIKO_KEN
