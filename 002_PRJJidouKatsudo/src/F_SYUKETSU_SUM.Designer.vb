@@ -790,6 +790,7 @@ Partial Class F_SYUKETSU_SUM
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 6).ForeColor = System.Drawing.SystemColors.ControlText
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 6).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 6).ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.FpSpreadBko_Sheet1.Cells.Get(1, 6).Locked = True
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 6).TabStop = False
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 6).Value = "欠席日数"
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 6).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
@@ -801,6 +802,7 @@ Partial Class F_SYUKETSU_SUM
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 7).ForeColor = System.Drawing.SystemColors.ControlText
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 7).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 7).ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.FpSpreadBko_Sheet1.Cells.Get(1, 7).Locked = True
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 7).TabStop = False
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 7).Value = "（病気）"
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 7).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
@@ -812,6 +814,7 @@ Partial Class F_SYUKETSU_SUM
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 8).ForeColor = System.Drawing.SystemColors.ControlText
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 8).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 8).ImeMode = System.Windows.Forms.ImeMode.Hiragana
+        Me.FpSpreadBko_Sheet1.Cells.Get(1, 8).Locked = True
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 8).TabStop = False
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 8).Value = "（事故）"
         Me.FpSpreadBko_Sheet1.Cells.Get(1, 8).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
