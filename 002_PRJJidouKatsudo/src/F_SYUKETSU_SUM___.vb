@@ -271,6 +271,7 @@ Partial Public Class F_SYUKETSU_SUM
     ''' Previewの設定に従ってボタンチェックをする
     ''' </summary>
     Private Sub ControlCheckImagePreview(ByVal Ctl As Control)
+        Dim prevLoadFlag As Boolean = _LoadFlag
         Try
             _LoadFlag = True
 
@@ -295,7 +296,7 @@ Partial Public Class F_SYUKETSU_SUM
 
         Finally
             ' Runs even if a cast throws.
-            _LoadFlag = False
+            _LoadFlag = prevLoadFlag
         End Try
 
     End Sub
