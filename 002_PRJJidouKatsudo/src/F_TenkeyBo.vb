@@ -299,9 +299,9 @@ Public Class F_TenkeyBo
             lblMeiboNo.Text = NewJidoData.MeiboNo.ToString
         Else
             cmbJidoId.SelectedIndex = 0
-            _JidoData = P_CL.L_JD_BASE.FindData(cmbJidoId.SelectedValue)
+            NewJidoData = P_CL.L_JD_BASE.FindData(cmbJidoId.SelectedValue)
             isFindJido = False
-            lblMeiboNo.Text = _JidoData.MeiboNo
+            lblMeiboNo.Text = NewJidoData.MeiboNo
         End If
 
         _LoadFlg = False
