@@ -441,10 +441,11 @@ Partial Public Class clsSyuketsuPrint
                     Case F_WHICHI.起動モード.日別
                         '日別データの取得
                         For L_Cnt_D = L_GakkiStartMonth To L_GakkiEndMonth
-                            ' Daily records here are summed without the SyuketsuMonthYuko month
+                            ' Daily records here are summed with the SyuketsuMonthYuko month
                             ' filter that the monthly branch and the term table apply.
                             For Each L_JD_SYUSSEKI_D In C_CL.L_JD_SYUSSEKI_D.FindList(L_JD_BASE.JidoId, L_Gakki, L_Cnt_D)
-                                If String.IsNullOrEmpty(L_JD_SYUSSEKI_D.JidoId) = False Then
+                                If String.IsNullOrEmpty(L_JD_SYUSSEKI_D.JidoId) = False AndAlso _
+                                    Me.C_TC.SyuketsuMonthYuko(L_JD_SYUSSEKI_D.Month) = True Then
                                     L_Sum_Jnichi += L_JD_SYUSSEKI_D.Jnichi
                                     L_Sum_Teishi += L_JD_SYUSSEKI_D.Teishi
                                     L_Sum_Kibiki += L_JD_SYUSSEKI_D.Kibiki
