@@ -118,7 +118,7 @@ Partial Public Class clsSyuketsuPrint
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 11), dr("ChikokuL").ToString)
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 12), dr("SoutaiL").ToString)
 
-                XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 15), dr("JidoNmR").ToString)
+                XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 15)).Value = dr("JidoNmR").ToString
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 16), dr("JnichiR").ToString)
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 17), dr("TeishiR").ToString)
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 18), dr("KibikiR").ToString)
@@ -237,7 +237,7 @@ Partial Public Class clsSyuketsuPrint
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 11), dr("ChikokuL").ToString)
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 12), dr("SoutaiL").ToString)
 
-                XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 15), dr("JidoNmR").ToString)
+                XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 15)).Value = dr("JidoNmR").ToString
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 16), dr("JnichiR").ToString)
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 17), dr("TeishiR").ToString)
                 XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(colCnt, 18), dr("KibikiR").ToString)
