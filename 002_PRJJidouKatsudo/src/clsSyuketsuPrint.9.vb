@@ -220,8 +220,7 @@ Partial Public Class clsSyuketsuPrint
                 ' _KeninX comes from the paper-size choice in the header/footer handler. Paper
                 ' sizes other than A3, A4, B4 and B5 keep whatever value it already had.
                 Dim tmpKeninX As Integer = _KeninX
-                Dim font As New System.Drawing.Font("ＭＳ ゴシック", 7.75!, Drawing.FontStyle.Regular, Drawing.GraphicsUnit.Point)
-                Dim sf As New Drawing.StringFormat()
+                Using font As New System.Drawing.Font("ＭＳ ゴシック", 7.75!, Drawing.FontStyle.Regular, Drawing.GraphicsUnit.Point), sf As New Drawing.StringFormat()
                 sf.Alignment = Drawing.StringAlignment.Center
                 sf.LineAlignment = Drawing.StringAlignment.Center
 
@@ -249,6 +248,7 @@ Partial Public Class clsSyuketsuPrint
 
                     tmpKeninX = tmpKeninX - KENIN_WIDTH
                 Next i
+                End Using
 
             End If
         End If
