@@ -220,7 +220,7 @@ Partial Public Class clsSyuketsuPrint
                 Select Case _ExecMode1
                     Case F_WHICHI.起動モード.日別
                         If jdBaseL.JidoId <> String.Empty Then
-                            Dim syussekiL As ComClass.JD_SYUSSEKI_D = C_CL.L_JD_SYUSSEKI_D.FindData(jdBaseL.JidoId, G_Gaki, prmMonth, prmDay)
+                            Dim syussekiL As ComClass.JD_SYUSSEKI_D = C_CL.L_JD_SYUSSEKI_D.FindData(jdBaseL.JidoId, prmGaki, prmMonth, prmDay)
                             ' A day with no record for this pupil leaves that side's mark columns
                             ' as DBNull rather than empty text.
                             If syussekiL.JidoId <> String.Empty Then
@@ -235,7 +235,7 @@ Partial Public Class clsSyuketsuPrint
                         End If
 
                         If jdBaseR.JidoId <> String.Empty Then
-                            Dim syussekiR As ComClass.JD_SYUSSEKI_D = C_CL.L_JD_SYUSSEKI_D.FindData(jdBaseR.JidoId, G_Gaki, prmMonth, prmDay)
+                            Dim syussekiR As ComClass.JD_SYUSSEKI_D = C_CL.L_JD_SYUSSEKI_D.FindData(jdBaseR.JidoId, prmGaki, prmMonth, prmDay)
                             If syussekiR.JidoId <> String.Empty Then
                                 dataRow("SyusekiKigoR") = syussekiR.SyusekiKigo
                                 dataRow("TeishiKigoR") = syussekiR.TeishiKigo
@@ -349,7 +349,7 @@ Partial Public Class clsSyuketsuPrint
                             ' In daily mode the month figure is built by adding up every daily
                             ' record for this pupil and month. A record with an empty JidoId adds
                             ' nothing.
-                            For Each syuL As ComClass.JD_SYUSSEKI_D In C_CL.L_JD_SYUSSEKI_D.FindList(jdBaseL.JidoId, G_Gaki, prmMonth)
+                            For Each syuL As ComClass.JD_SYUSSEKI_D In C_CL.L_JD_SYUSSEKI_D.FindList(jdBaseL.JidoId, prmGaki, prmMonth)
                                 If syuL.JidoId <> String.Empty Then
                                     Jnichi += syuL.Jnichi
                                     Teishi += syuL.Teishi
@@ -365,7 +365,7 @@ Partial Public Class clsSyuketsuPrint
                         End If
 
                         If jdBaseR.JidoId <> String.Empty Then
-                            For Each syuR As ComClass.JD_SYUSSEKI_D In C_CL.L_JD_SYUSSEKI_D.FindList(jdBaseR.JidoId, G_Gaki, prmMonth)
+                            For Each syuR As ComClass.JD_SYUSSEKI_D In C_CL.L_JD_SYUSSEKI_D.FindList(jdBaseR.JidoId, prmGaki, prmMonth)
                                 If syuR.JidoId <> String.Empty Then
                                     JnichiR += syuR.Jnichi
                                     TeishiR += syuR.Teishi
