@@ -63,6 +63,7 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
 
             'Excel出力テンプレート（エクセルファイル）を開く
             XlsCreator1.OpenBook(strFileName, String.Empty)
+            Try
 
             '組名をシート名にする
             XlsCreator1.SheetName = C_CL.D_CL_INFO.Nen.ToString() & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"
@@ -198,6 +199,10 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
 
             End If
 
+            Catch
+                XlsCreator1.CloseBook(False)
+                Throw
+            End Try
             'ファイルを閉じる
             XlsCreator1.CloseBook(True)
 

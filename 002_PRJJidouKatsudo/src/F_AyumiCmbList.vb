@@ -140,6 +140,7 @@ Public Class F_AyumiCmbList
             ' When the dialog returns no file name, nothing is written and no message is shown.
             If String.IsNullOrEmpty(savefileName) = False Then
                 XlsCreator1.OpenBook(savefileName, String.Empty)
+                Try
                 XlsCreator1.SheetName = "活動名一覧"
                 ' Data starts at sheet row 2; row 1 is not written here.
                 Dim jj As Integer = 2
@@ -151,6 +152,10 @@ Public Class F_AyumiCmbList
                     jj += 1
                 Next
 
+                Catch
+                    XlsCreator1.CloseBook(False)
+                    Throw
+                End Try
                 XlsCreator1.CloseBook(True)
                 clsMsg.ShowMessage(Me, clsMsg.メッセージID.メッセージ16)
             End If

@@ -59,6 +59,7 @@ Partial Public Class F_JIDOU_KATSUDOI
         SaveFile = clsUtil.ExcelSaveFileDialog(Me, strPath, OldFile)
         If Not String.IsNullOrEmpty(SaveFile) Then
             XlsCreator1.OpenBook(SaveFile, String.Empty)
+            Try
             XlsCreator1.SheetName = C_CL.D_CL_INFO.Nen.ToString & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"
             XlsCreator1.Cell("F1").Value = C_CL.D_CL_INFO.Nen.ToString & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"
 
@@ -183,6 +184,10 @@ Partial Public Class F_JIDOU_KATSUDOI
                 End If
             End If
 
+            Catch
+                XlsCreator1.CloseBook(False)
+                Throw
+            End Try
             XlsCreator1.CloseBook(True)
 
             If bln連携 = False Then

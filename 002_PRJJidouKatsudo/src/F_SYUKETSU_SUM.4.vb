@@ -399,6 +399,7 @@ Partial Public Class F_SYUKETSU_SUM
             End If
 
             XlsCreator1.OpenBook(strOutFile, String.Empty)
+            Try
             XlsCreator1.SheetName = C_CL.D_CL_INFO.Nen.ToString & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"
             If SyuketsuPrint._TC_PRINT_DEFAULT.S07 <> "1" Then
                 ' This deletion runs before any row is written, so the M and N letters used below
@@ -496,6 +497,10 @@ Partial Public Class F_SYUKETSU_SUM
                 End If
             End If
 
+            Catch
+                XlsCreator1.CloseBook(False)
+                Throw
+            End Try
             ' The book is closed here, before ProcExcelKenin is handed the same file path for the
             ' seal columns.
             XlsCreator1.CloseBook(True)

@@ -681,6 +681,7 @@ Partial Public Class clsSyuketsuPrint
 
         ' Cells are written into the file at the chosen path, not into the template path.
         XlsCreator1.OpenBook(L_SaveFile, String.Empty)
+        Try
 
         XlsCreator1.SheetName = Me.C_CL.D_CL_INFO.Nen.ToString + " 年 " + Me.C_CL.D_CL_INFO.Kumi + " 組"
 
@@ -744,6 +745,10 @@ Partial Public Class clsSyuketsuPrint
             End If
         End If
 
+        Catch
+            XlsCreator1.CloseBook(False)
+            Throw
+        End Try
         ' The book is closed with True before ProcExcelKenin receives the same path, so that step
         ' sees the file with the margin row already in place.
         XlsCreator1.CloseBook(True)

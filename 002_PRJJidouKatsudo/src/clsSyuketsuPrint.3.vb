@@ -75,6 +75,7 @@ Partial Public Class clsSyuketsuPrint
 
             'Excelファイルをオープン
             XlsCreator1.OpenBook(FilePath, String.Empty)
+            Try
 
             'シート選択
             XlsCreator1.SheetName = C_CL.D_CL_INFO.Nen & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"
@@ -150,6 +151,10 @@ Partial Public Class clsSyuketsuPrint
                 End If
 
             End If
+            Catch
+                XlsCreator1.CloseBook(False)
+                Throw
+            End Try
             ' The book is saved and closed before ProcExcelKenin is given the path, so it
             ' receives the written file.
             XlsCreator1.CloseBook(True)
@@ -209,6 +214,7 @@ Partial Public Class clsSyuketsuPrint
 
             'Excelファイルをオープン
             XlsCreator1.OpenBook(FilePath, String.Empty)
+            Try
 
             ' The day-count sheet is found by its template name. Renaming that sheet in the
             ' template breaks this lookup.
@@ -311,6 +317,10 @@ Partial Public Class clsSyuketsuPrint
                 End If
             Next
 
+            Catch
+                XlsCreator1.CloseBook(False)
+                Throw
+            End Try
             XlsCreator1.CloseBook(True)
 
             ' The approval step runs only in the two modes that loaded DefltKeninPrint. It

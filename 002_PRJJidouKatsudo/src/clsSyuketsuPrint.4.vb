@@ -79,6 +79,7 @@ Partial Public Class clsSyuketsuPrint
         ' shown.
         If String.IsNullOrEmpty(outputFileName) = False Then
             Me.XlsCreator1.OpenBook(outputFileName, String.Empty)
+            Try
 
             ' The template must contain a sheet named "サンプル（日数）". It is renamed to the class name.
             Me.XlsCreator1.SheetNo = Me.XlsCreator1.SheetNo2("サンプル（日数）")
@@ -297,6 +298,10 @@ Partial Public Class clsSyuketsuPrint
 
             Me.XlsCreator1.SheetNo() = 0
 
+            Catch
+                Me.XlsCreator1.CloseBook(False)
+                Throw
+            End Try
             ' CloseBook(True) saves the file before ProcExcelKenin reopens it by name, so the two
             ' calls must stay in this order.
             Me.XlsCreator1.CloseBook(True)

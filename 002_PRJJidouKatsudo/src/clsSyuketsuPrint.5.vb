@@ -62,6 +62,7 @@ Partial Public Class clsSyuketsuPrint
 
         'Excelのテンプレートオープン
         XlsCreator1.OpenBook(SaveFile, String.Empty)
+        Try
         ' The template must contain a sheet with exactly this name.
         XlsCreator1.SheetNo = XlsCreator1.SheetNo2("サンプル（日数）")
 
@@ -297,6 +298,10 @@ Partial Public Class clsSyuketsuPrint
         End If
 
         XlsCreator1.SheetNo = 0
+        Catch
+            XlsCreator1.CloseBook(False)
+            Throw
+        End Try
         XlsCreator1.CloseBook(True)
 
 

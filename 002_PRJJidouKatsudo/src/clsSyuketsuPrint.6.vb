@@ -100,6 +100,7 @@ Partial Public Class clsSyuketsuPrint
         If String.IsNullOrEmpty(strDefaultFile) Then Exit Sub
 
         XlsCreator1.OpenBook(strDefaultFile, "")
+        Try
 
         ' The template sheet is found by its name and renamed to the grade and class, so that name
         ' must exist in the template.
@@ -495,6 +496,10 @@ Partial Public Class clsSyuketsuPrint
 
         ' Sheet 0 is selected before the book is saved and closed.
         XlsCreator1.SheetNo = 0
+        Catch
+            XlsCreator1.CloseBook(False)
+            Throw
+        End Try
         XlsCreator1.CloseBook(True)
 
         ' The training sheet is written by reopening the saved file, so this must come after

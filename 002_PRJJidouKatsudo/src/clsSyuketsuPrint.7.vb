@@ -110,6 +110,7 @@ Partial Public Class clsSyuketsuPrint
         strDstPath = ComShare.clsUtil.ExcelSaveFileDialog(frmObj, strTmpBook, strDstBook)
         If String.IsNullOrEmpty(strDstPath) = False Then
             XlsCreator1.OpenBook(strDstPath, String.Empty)
+            Try
 
             'テンプレートシートを選択
             XlsCreator1.SheetNo = XlsCreator1.SheetNo2("サンプル（日数）")
@@ -279,6 +280,10 @@ Partial Public Class clsSyuketsuPrint
             'Top Sheet
             XlsCreator1.SheetNo = 0
 
+            Catch
+                XlsCreator1.CloseBook(False)
+                Throw
+            End Try
             ' ProcExcelKenin only receives the file path, so it runs after the book is closed.
             Call XlsCreator1.CloseBook(True)
 

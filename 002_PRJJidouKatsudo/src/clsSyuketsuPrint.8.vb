@@ -42,6 +42,8 @@ Partial Public Class clsSyuketsuPrint
         If (String.IsNullOrEmpty(SaveFilePath)) Then Exit Sub
 
         Me.XlsCreator1.OpenBook(SaveFilePath, String.Empty)
+        Dim tcPrintKenin As ComTeacher.TC_PRINT_DEFAULT = Nothing
+        Try
 
         Me.XlsCreator1.SheetName = Me.C_CL.D_CL_INFO.Nen.ToString & " 年 " & Me.C_CL.D_CL_INFO.Kumi & " 組"
 
@@ -160,8 +162,6 @@ Partial Public Class clsSyuketsuPrint
         Me.XlsCreator1.Cell("A1").Value = _PrintSheetNm & "　" & _PrintMonthNm
         Me.XlsCreator1.Cell("E1").Value = Me.PrintClassNm
 
-        Dim tcPrintKenin As ComTeacher.TC_PRINT_DEFAULT = Nothing
-
         If Me._TC_PRINT_DEFAULT.S09 = "1" Then  '通知表設定 S09
             tcPrintKenin = ChangeSyuketsuBoKenin(Me._TC_PRINT_DEFAULT)
         End If
@@ -173,6 +173,10 @@ Partial Public Class clsSyuketsuPrint
             Me.XlsCreator1.RowInsert(0, 1)
             Me.XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(1, 1)).RowHeight = Me.KENIN_MARGIN_EX
         End If
+        Catch
+            Me.XlsCreator1.CloseBook(False)
+            Throw
+        End Try
         ' The book must be saved and closed here because ProcExcelKenin reopens the same file
         ' through Excel.
         Me.XlsCreator1.CloseBook(True)
