@@ -930,9 +930,11 @@ Public Class F_SYUKETSU_S
                             End Select
                         Case Else
                     End Select
-                    ' This runs for every header cell after the Select, so CLR_Header is the
-                    ' colour that remains on both title rows.
-                    Actspd.ActiveSheet.Cells(intRow, intCol).BackColor = CLR_Header
+                    ' This runs for every header cell after the Select, except the roster-number
+                    ' column's first title row.
+                    If Not (intCol = COL_MeiboNo AndAlso intRow = ROW_Title1) Then
+                        Actspd.ActiveSheet.Cells(intRow, intCol).BackColor = CLR_Header
+                    End If
                 Next
             Next
         Next
