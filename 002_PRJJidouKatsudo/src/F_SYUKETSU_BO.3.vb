@@ -420,7 +420,7 @@ Partial Public Class F_SYUKETSU_BO
                         ' sheet, so the print spread does not take the form's own sheet.
                         FarPoint.Win.Serializer.SetObjectXml(newSheet, FarPoint.Win.Serializer.GetObjectXml(FpSpreadPrint.Sheets(0), "temp"), "temp")
                         newSheet.SheetName = "NewSheet"
-                        Dim FpSpread As New ComSpread.ComSpread
+                        Using FpSpread As New ComSpread.ComSpread
                         FpSpread.BorderCollapse = FpSpreadPrint.BorderCollapse
                         FpSpread.BorderStyle = FpSpreadPrint.BorderStyle
                         FpSpread.Sheets.Add(newSheet)
@@ -430,6 +430,7 @@ Partial Public Class F_SYUKETSU_BO
                         ' 印刷処理
                         obj.P_OutputGaki = frmWhichi.P_OUTPUTGAKI
                         obj.SyuketsuBoMonthPrint(_Month, Me.TC_PRINT_PAPER_NAME)
+                        End Using
                     Finally
                         ' This only drops the local reference.
                         If obj IsNot Nothing Then
