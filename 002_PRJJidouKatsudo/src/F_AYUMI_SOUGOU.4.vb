@@ -224,6 +224,7 @@ Partial Public Class F_AYUMI_SOUGOU
     ''' Previewの設定に従ってボタンチェックをする
     ''' </summary>
     Private Sub ControlCheckImagePreview(ByVal Ctl As Control)
+        Dim prevLoadFlag As Boolean = _LoadFlag
         Try
             _LoadFlag = True
             For Each Con As Control In Ctl.Controls
@@ -236,7 +237,7 @@ Partial Public Class F_AYUMI_SOUGOU
                 ControlCheckImagePreview(Con)
             Next Con
         Finally
-            _LoadFlag = False
+            _LoadFlag = prevLoadFlag
         End Try
         If Not _Preview Then _ImagePreview.Hide()
     End Sub
