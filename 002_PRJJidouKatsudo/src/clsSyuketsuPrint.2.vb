@@ -717,7 +717,7 @@ Partial Public Class clsSyuketsuPrint
             XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 8), L_DR.Item("ChikokuKigoL").ToString)
             XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 9), L_DR.Item("SoutaiKigoL").ToString)
 
-            XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 12), L_DR.Item("JidoNmR").ToString)
+            XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 12)).Value = L_DR.Item("JidoNmR").ToString
 
             XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 13), L_DR.Item("SyusekiKigoR").ToString)
             XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 14), L_DR.Item("TeishiKigoR").ToString)
