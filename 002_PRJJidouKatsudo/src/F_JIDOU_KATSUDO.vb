@@ -439,6 +439,8 @@ Partial Public Class F_JIDOU_KATSUDO
         sf.LineAlignment = StringAlignment.Center
         e.Graphics.FillRectangle(bs, e.Bounds)
         e.Graphics.DrawString(title, e.Font, Brushes.Black, e.Bounds, sf)
+        sf.Dispose()
+        If bs IsNot b AndAlso bs IsNot Brushes.Gainsboro Then bs.Dispose()
     End Sub
 
     ''' <summary>前学期の貼り付け: the ticked activities (name and ○) of the previous term, for this pupil.</summary>
