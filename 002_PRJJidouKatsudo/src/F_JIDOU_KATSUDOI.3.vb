@@ -89,7 +89,7 @@ Partial Public Class F_JIDOU_KATSUDOI
         ControlSum(-1, -1)
 
         'フォーカスを1回目の先頭セルへ
-        If G_Gaki <> 9 Then
+        If G_Gaki <> 9 OrElse (G_Gaki = 9 AndAlso rdbNenkan1.Checked) Then
             FpSpread1.Focus()
         Else
             FpSpread2.Focus()
