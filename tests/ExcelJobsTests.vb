@@ -97,6 +97,18 @@ Public Class ExcelJobsTests
     End Sub
 
     <Fact>
+    Public Sub Behaviour_year_list_under_the_seal_boxes_repeats_its_four_heading_rows()
+        G_Gaki = 9
+        Dim ws = Excel(New F_JIDOU_KATSUDOI With {.ExecMode = F_JIDOU_KATSUDOI.起動モード.指導要録},
+                       Sub(f)
+                           Ctl(Of RadioButton)(f, "rdbNenkan2").Checked = True
+                           CallHandler(f, "OnExcelButton")
+                       End Sub)
+        Assert.Equal("行動の記録一覧表【年間】", ws.Cells("A2").Text)            ' under a row for the seals
+        Assert.EndsWith("!$2:$5", ws.PrinterSettings.RepeatRows.Address)    ' down to the term names
+    End Sub
+
+    <Fact>
     Public Sub Register_year_book_from_the_totals_has_the_year_counts_and_seals()
         G_ClassId = "C0101" : G_Gaki = 9
         Dim cl As New ComClass.CL()
