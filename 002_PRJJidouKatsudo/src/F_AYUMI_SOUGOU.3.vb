@@ -194,7 +194,7 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
                     ' and the 48-point box below it. It also pushes the headings down to rows 2 to
                     ' 4.
                     XlsCreator1.RowInsert(0, 1)
-                    XlsCreator1.Cell("B1").RowHeight = 65
+                    XlsCreator1.Cell("B1").RowHeight = KENIN_MARGIN_EX
                 End If
 
             End If
@@ -236,16 +236,16 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
                         ' Example: with l = 500 and S01 = 3, boxes 3, 2 and 1 start at 451, 403
                         ' and 355. Box 1 ends up leftmost.
                         Dim l As Integer = CInt(CType(objRng(1, Me._OutPutDateCol + 1), Excel.Range).Left.ToString())
-                        Dim t1 As Integer = l - 48 - 1
+                        Dim t1 As Integer = l - KENIN_WIDTH_EX - 1
 
                         ' Only S01 values 1 to 5 have caption text. A higher count adds boxes with
                         ' empty captions.
                         For i As Integer = CInt(DB.S01) To 1 Step -1
 
-                            Dim objT1 As Excel.Shape = sh.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, t1, 0, 48, 16)
+                            Dim objT1 As Excel.Shape = sh.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, t1, KENIN_Y_EX, KENIN_WIDTH_EX, KENIN_T_HEIGHT_EX)
                             ' This is an empty 48 by 48 box directly under the caption. It gets no
                             ' text or font.
-                            Dim objT2 As Excel.Shape = sh.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, t1, 16, 48, 48)
+                            Dim objT2 As Excel.Shape = sh.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, t1, KENIN_T_HEIGHT_EX, KENIN_WIDTH_EX, KENIN_HEIGHT_EX)
 
                             Try
 
@@ -283,7 +283,7 @@ Partial Public Class F_AYUMI_SOUGOU : Inherits ComControl.ComHimaFormC
 
                             End Try
 
-                            t1 = t1 - (48)
+                            t1 = t1 - KENIN_WIDTH_EX
 
                         Next
 

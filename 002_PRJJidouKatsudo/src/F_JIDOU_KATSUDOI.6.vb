@@ -178,7 +178,7 @@ Partial Public Class F_JIDOU_KATSUDOI
                         ' row below moves down by one, which is why the print titles are $2:$4
                         ' rather than rows 1 to 3.
                         XlsCreator1.RowInsert(0, 1)
-                        XlsCreator1.Cell("B1").RowHeight = 65
+                        XlsCreator1.Cell("B1").RowHeight = KENIN_MARGIN_EX
 
                     End If
                 End If
@@ -239,7 +239,7 @@ Partial Public Class F_JIDOU_KATSUDOI
                         ' The boxes are laid out right to left, ending at the left edge of
                         ' column N (_OutPutDateCol + 1). For example, if N starts at 600 pt,
                         ' the first box sits at 551 and the next at 503, each 48 wide.
-                        PointWidth = CInt(CType(xlsRange(1, _OutPutDateCol + 1), Excel.Range).Left.ToString) - 48 - 1
+                        PointWidth = CInt(CType(xlsRange(1, _OutPutDateCol + 1), Excel.Range).Left.ToString) - KENIN_WIDTH_EX - 1
 
                         ' Counting down means box 1, holding S02, ends up leftmost. Values of
                         ' i above 5 match no case and get an empty label.
@@ -247,9 +247,9 @@ Partial Public Class F_JIDOU_KATSUDOI
 
                             ' Label box at the top, 16 high. The box below it is 48 high (16 +
                             ' 32), so the pair fills 64 of the 65-point row.
-                            xlShapeText1 = xlsSheet.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, PointWidth, 0, 48, height)
+                            xlShapeText1 = xlsSheet.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, PointWidth, KENIN_Y_EX, KENIN_WIDTH_EX, height)
                             ' Left without text as a blank box for the teacher to write in.
-                            xlShapeText2 = xlsSheet.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, PointWidth, height, 48, height + 16 * 2)
+                            xlShapeText2 = xlsSheet.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, PointWidth, height, KENIN_WIDTH_EX, height + 16 * 2)
 
                             Try
                                 InsText = String.Empty
@@ -293,7 +293,7 @@ Partial Public Class F_JIDOU_KATSUDOI
                                 End If
                             End Try
 
-                            PointWidth = PointWidth - 48
+                            PointWidth = PointWidth - KENIN_WIDTH_EX
 
                         Next
 
@@ -338,7 +338,7 @@ Partial Public Class F_JIDOU_KATSUDOI
             End If
 
             ' The constant is passed as a message ID. It is shown only after a file was saved.
-            Call ComShare.MS.clsMsg.ShowMessage(Me, CType(KENIN_T_HEIGHT_EX, ComShare.MS.clsMsg.メッセージID))
+            Call ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.メッセージ16)
         End If
 
     End Sub

@@ -299,7 +299,7 @@ Partial Public Class F_JIDOU_KATSUDOI
                         XlsCreator1.RowInsert(0, 1)
                         ' 65 points holds the 16-point title box and the 48-point box under it,
                         ' both drawn from the top of the sheet.
-                        XlsCreator1.Cell("B1").RowHeight = 65
+                        XlsCreator1.Cell("B1").RowHeight = KENIN_MARGIN_EX
                     End If
 
                 End If
@@ -363,16 +363,16 @@ Partial Public Class F_JIDOU_KATSUDOI
                     ' 48-point width ends one point short of that edge. Each later box moves 48
                     ' points further left: with that edge at 800 and S01 = 3, boxes start at 751,
                     ' 703 and 655.
-                    Dim intX As Integer = CInt(CType(ExcelCells(1, _OutPutDateCol + 1), Excel.Range).Left.ToString()) - 48 - 1
+                    Dim intX As Integer = CInt(CType(ExcelCells(1, _OutPutDateCol + 1), Excel.Range).Left.ToString()) - KENIN_WIDTH_EX - 1
 
                     ' Counting down puts the highest index in the rightmost box and index 1 in the
                     ' leftmost. Indexes 1 to 5 take their labels from S02 to S06, and any index
                     ' above 5 gets an empty label.
                     For index As Integer = CInt(DefaultRecord.S01) To 1 Step -1
 
-                        ExcelShapeTitle = ExcelSheet.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, intX, 0, 48, 16)
+                        ExcelShapeTitle = ExcelSheet.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, intX, KENIN_Y_EX, KENIN_WIDTH_EX, KENIN_T_HEIGHT_EX)
                         ' The box sits under its 16-point title and fills 16 to 64.
-                        ExcelShape = ExcelSheet.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, intX, 16, 48, 48)
+                        ExcelShape = ExcelSheet.Shapes.AddTextbox(Office.MsoTextOrientation.msoTextOrientationHorizontal, intX, KENIN_T_HEIGHT_EX, KENIN_WIDTH_EX, KENIN_HEIGHT_EX)
 
                         ' Both shapes are released on every pass so COM references do not pile up
                         ' across the loop.
@@ -417,7 +417,7 @@ Partial Public Class F_JIDOU_KATSUDOI
                         End Try
 
 
-                        intX = intX - 48
+                        intX = intX - KENIN_WIDTH_EX
 
                     Next
 
@@ -472,7 +472,7 @@ Partial Public Class F_JIDOU_KATSUDOI
 
         ' Reached only when the export finishes. A cancelled dialog returns earlier, and errors
         ' propagate.
-        ComShare.MS.clsMsg.ShowMessage(Me, KENIN_T_HEIGHT_EX)
+        ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.メッセージ16)
 
     End Sub
 
