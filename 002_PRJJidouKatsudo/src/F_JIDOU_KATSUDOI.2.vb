@@ -212,11 +212,11 @@ Partial Public Class F_JIDOU_KATSUDOI
         If G_Gaki = 9 Then
             ' Term 9 and the other terms ask with different messages; answering No leaves every
             ' cell unchanged.
-            If ShowMessage(Me, 368) = Windows.Forms.DialogResult.No Then
+            If ShowMessage(Me, メッセージID.年間_全て丸) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
         Else
-            If ShowMessage(Me, 286) = Windows.Forms.DialogResult.No Then
+            If ShowMessage(Me, メッセージID.全学期_全て丸) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
         End If

@@ -63,7 +63,7 @@ Partial Public Class F_SYUKETSU_BO
             subChkMonth()
             If ExecGyoujiyotei() Then
                 ' The month is passed in full-width digits, so month 4 is shown as "４".
-                ComShare.MS.clsMsg.ShowMessage(Me.Owner, CType(520, ComShare.MS.clsMsg.メッセージID), StrConv(_Month.ToString(), VbStrConv.Wide))
+                ComShare.MS.clsMsg.ShowMessage(Me.Owner, ComShare.MS.clsMsg.メッセージID.行事予定未登録, StrConv(_Month.ToString(), VbStrConv.Wide))
                 CloseTenkey()
                 Me.Hide()
                 ' G_Gaki is saved before the event schedule dialog and restored after it, so any
@@ -128,7 +128,7 @@ Partial Public Class F_SYUKETSU_BO
             cmbMonth.SelectedValue = month
             subChkMonth()
             If ExecGyoujiyotei() Then
-                ComShare.MS.clsMsg.ShowMessage(Me, CType(520, ComShare.MS.clsMsg.メッセージID), StrConv(_Month.ToString(), VbStrConv.Wide))
+                ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.行事予定未登録, StrConv(_Month.ToString(), VbStrConv.Wide))
                 CloseTenkey()
                 Me.Hide()
                 Dim gaki As Integer = ComShare.GL.clsGlobal.G_Gaki
@@ -216,7 +216,7 @@ Partial Public Class F_SYUKETSU_BO
     End Sub
 
     Private Sub btnClear_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClear.Click
-        If ComShare.MS.clsMsg.ShowMessage(Me, CType(287, ComShare.MS.clsMsg.メッセージID)) = DialogResult.No Then
+        If ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.出席簿クリア確認) = DialogResult.No Then
             Return
         End If
         Me.AllClearUndoRedo()
@@ -427,7 +427,7 @@ Partial Public Class F_SYUKETSU_BO
         ' Without term periods, the term settings screen opens first. If it is cancelled, this
         ' form closes and nothing more is loaded.
         If C_TCN.L_TC_PERIOD.LIST.Count = 0 Then
-            ComShare.MS.clsMsg.ShowMessage(Me, CType(519, ComShare.MS.clsMsg.メッセージID))
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.学期期間未設定)
             Me.Hide()
             Dim cancelClick As Boolean = False
             Using frm As New PRJ_Syuuan.F_Gakki()
@@ -445,7 +445,7 @@ Partial Public Class F_SYUKETSU_BO
             _ClassReload = True
         End If
         If ExecGyoujiyotei() Then
-            ComShare.MS.clsMsg.ShowMessage(Me, CType(520, ComShare.MS.clsMsg.メッセージID), StrConv(_Month.ToString(), VbStrConv.Wide))
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.行事予定未登録, StrConv(_Month.ToString(), VbStrConv.Wide))
             Me.Hide()
             Dim gaki As Integer = ComShare.GL.clsGlobal.G_Gaki
             Using frm As New PRJ_Gyoujiyotei.F_Gyoujiyotei()
