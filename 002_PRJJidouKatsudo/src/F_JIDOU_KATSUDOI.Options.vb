@@ -212,11 +212,11 @@ Partial Public Class F_JIDOU_KATSUDOI
         If G_Gaki = 9 Then
             ' Term 9 and the other terms ask with different messages; answering No leaves every
             ' cell unchanged.
-            If ShowMessage(Me, 368) = Windows.Forms.DialogResult.No Then
+            If ShowMessage(Me, メッセージID.年間_全て丸) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
         Else
-            If ShowMessage(Me, 286) = Windows.Forms.DialogResult.No Then
+            If ShowMessage(Me, メッセージID.全学期_全て丸) = Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
         End If
@@ -260,7 +260,7 @@ Partial Public Class F_JIDOU_KATSUDOI
         ' ControlSum runs once after the whole fill rather than per cell.
         ControlSum(-1, -1)
 
-        If G_Gaki <> 9 Then
+        If G_Gaki <> 9 OrElse (G_Gaki = 9 AndAlso rdbNenkan1.Checked) Then
             FpSpread1.Focus()
         Else
             FpSpread2.Focus()

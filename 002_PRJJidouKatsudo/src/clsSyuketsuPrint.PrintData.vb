@@ -441,10 +441,11 @@ Partial Public Class clsSyuketsuPrint
                     Case F_WHICHI.起動モード.日別
                         '日別データの取得
                         For L_Cnt_D = L_GakkiStartMonth To L_GakkiEndMonth
-                            ' Daily records here are summed without the SyuketsuMonthYuko month
+                            ' Daily records here are summed with the SyuketsuMonthYuko month
                             ' filter that the monthly branch and the term table apply.
                             For Each L_JD_SYUSSEKI_D In C_CL.L_JD_SYUSSEKI_D.FindList(L_JD_BASE.JidoId, L_Gakki, L_Cnt_D)
-                                If String.IsNullOrEmpty(L_JD_SYUSSEKI_D.JidoId) = False Then
+                                If String.IsNullOrEmpty(L_JD_SYUSSEKI_D.JidoId) = False AndAlso _
+                                    Me.C_TC.SyuketsuMonthYuko(L_JD_SYUSSEKI_D.Month) = True Then
                                     L_Sum_Jnichi += L_JD_SYUSSEKI_D.Jnichi
                                     L_Sum_Teishi += L_JD_SYUSSEKI_D.Teishi
                                     L_Sum_Kibiki += L_JD_SYUSSEKI_D.Kibiki
@@ -680,6 +681,7 @@ Partial Public Class clsSyuketsuPrint
 
         ' Cells are written into the file at the chosen path, not into the template path.
         XlsCreator1.OpenBook(L_SaveFile, String.Empty)
+        Try
 
         XlsCreator1.SheetName = Me.C_CL.D_CL_INFO.Nen.ToString + " 年 " + Me.C_CL.D_CL_INFO.Kumi + " 組"
 
@@ -715,7 +717,7 @@ Partial Public Class clsSyuketsuPrint
             XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 8), L_DR.Item("ChikokuKigoL").ToString)
             XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 9), L_DR.Item("SoutaiKigoL").ToString)
 
-            XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 12), L_DR.Item("JidoNmR").ToString)
+            XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 12)).Value = L_DR.Item("JidoNmR").ToString
 
             XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 13), L_DR.Item("SyusekiKigoR").ToString)
             XlsCreator1.SetNumValueInt(ComShare.clsUtil.ExlR1C1ToA1(L_Cnt_Row, 14), L_DR.Item("TeishiKigoR").ToString)
@@ -743,6 +745,10 @@ Partial Public Class clsSyuketsuPrint
             End If
         End If
 
+        Catch
+            XlsCreator1.CloseBook(False)
+            Throw
+        End Try
         ' The book is closed with True before ProcExcelKenin receives the same path, so that step
         ' sees the file with the margin row already in place.
         XlsCreator1.CloseBook(True)

@@ -210,7 +210,7 @@ Partial Public Class F_SYUKETSU_SUM
                         ' on-screen FpSpreadPrint sheet is not changed.
                         FarPoint.Win.Serializer.SetObjectXml(Sheet, FarPoint.Win.Serializer.GetObjectXml(FpSpreadPrint.Sheets(0), "temp"), "temp")
                         Sheet.SheetName = "NewSheet"
-                        Dim Sp As New ComSpread.ComSpread
+                        Using Sp As New ComSpread.ComSpread
                         Sp.BorderCollapse = FpSpreadPrint.BorderCollapse
                         Sp.BorderStyle = FpSpreadPrint.BorderStyle
                         Sp.Sheets.Add(Sheet)
@@ -219,6 +219,7 @@ Partial Public Class F_SYUKETSU_SUM
                         ' In this path Temp_C stays Nothing. SyuketsuBoGakiPrint does the output
                         ' from the copied sheet instead of an ActiveReports report.
                         Print.SyuketsuBoGakiPrint(G_Gaki, TC_PRINT_PAPER_G_NAME)
+                        End Using
                     Else
                         If S09 Then
                             Temp_C = New R_SyuketsuBo_BIKO_KEN
@@ -398,6 +399,7 @@ Partial Public Class F_SYUKETSU_SUM
             End If
 
             XlsCreator1.OpenBook(strOutFile, String.Empty)
+            Try
             XlsCreator1.SheetName = C_CL.D_CL_INFO.Nen.ToString & " 年 " & C_CL.D_CL_INFO.Kumi & " 組"
             If SyuketsuPrint._TC_PRINT_DEFAULT.S07 <> "1" Then
                 ' This deletion runs before any row is written, so the M and N letters used below
@@ -495,6 +497,10 @@ Partial Public Class F_SYUKETSU_SUM
                 End If
             End If
 
+            Catch
+                XlsCreator1.CloseBook(False)
+                Throw
+            End Try
             ' The book is closed here, before ProcExcelKenin is handed the same file path for the
             ' seal columns.
             XlsCreator1.CloseBook(True)
