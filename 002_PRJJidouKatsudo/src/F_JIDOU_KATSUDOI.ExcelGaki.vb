@@ -337,7 +337,7 @@ Partial Public Class F_JIDOU_KATSUDOI
 
             End If
 
-            ' The constant is passed as a message ID. It is shown only after a file was saved.
+            ' Shown only after a file was saved.
             Call ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.メッセージ16)
         End If
 
