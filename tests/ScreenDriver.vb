@@ -40,6 +40,17 @@ Module ScreenDriver
         End Try
     End Sub
 
+    ''' <summary>Runs the action while the database refuses writes to M_PRINT_DEFAULT, the last table a screen's save writes.</summary>
+    Public Sub RefusingSaves(ByVal prmAction As Action)
+        Exec({"CREATE FUNCTION refuse() RETURNS trigger LANGUAGE plpgsql AS $$BEGIN RAISE EXCEPTION 'refused'; END$$",
+              "CREATE TRIGGER refuse BEFORE INSERT OR UPDATE OR DELETE ON M_PRINT_DEFAULT EXECUTE FUNCTION refuse()"})
+        Try
+            prmAction()
+        Finally
+            Exec({"DROP FUNCTION refuse() CASCADE"})
+        End Try
+    End Sub
+
     Public Function Ctl(Of T As Control)(ByVal f As Form, ByVal prmName As String) As T
         Return CType(f.Controls.Find(prmName, True)(0), T)
     End Function

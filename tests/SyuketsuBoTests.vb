@@ -325,7 +325,8 @@ Public Class SyuketsuBoTests
         End Try
     End Sub
 
-    ' Closed from the remarks view: closing validates only the grid shown, as on Windows.
+    ' Closed from the remarks view: closing validates only the grid shown, as on Windows. A close
+    ' that the database refuses is rolled back, and the next close writes the marks again.
     <Fact>
     Public Sub Closing_saves_and_a_new_start_shows_the_marks()
         Start(12)
@@ -335,6 +336,8 @@ Public Class SyuketsuBoTests
         CType(Member(_Form, "rdbDisp2"), RadioButton).Checked = True
         Application.DoEvents()
         Spread("FpSpreadBko").Cells(MEIBO1, 12).Text = "7日 通院"
+        RefusingSaves(Sub() Assert.ThrowsAny(Of Exception)(Sub() Click(_Form, "btnClose")))
+        Assert.True(_Form.Visible)
         Dim thrown As Exception = Nothing
         Dim onThrow As Threading.ThreadExceptionEventHandler = Sub(s, e) thrown = e.Exception
         AddHandler Application.ThreadException, onThrow

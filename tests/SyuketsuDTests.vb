@@ -4,8 +4,8 @@ Imports Xunit
 
 ''' <summary>
 ''' The daily attendance screen (F_SYUKETSU_D) over the sample database, teacher T001 in 2026,
-''' class C0101, on 12 May (a day the sample leaves empty): marks set through the screen's own
-''' handlers, saved by closing it, read back by a new start. The day's rows are removed before and
+''' class C0101, on 12 and 13 May (days the sample leaves empty): marks set through the screen's own
+''' handlers, saved by closing it, read back by a new start. The days' rows are removed before and
 ''' after.
 ''' </summary>
 Public Class SyuketsuDTests
@@ -26,7 +26,7 @@ Public Class SyuketsuDTests
     End Sub
 
     Private Shared Sub CleanUp()
-        Exec({"DELETE FROM D_SYUSSEKI_D WHERE Month = 2 AND Day = 12 AND JidoId IN (SELECT JidoId FROM M_JIDO WHERE ClassId = 'C0101')",
+        Exec({"DELETE FROM D_SYUSSEKI_D WHERE Month = 2 AND Day IN (12, 13) AND JidoId IN (SELECT JidoId FROM M_JIDO WHERE ClassId = 'C0101')",
               "DELETE FROM M_PRINT_DEFAULT WHERE TeacherId = @p0 AND Title = @p1"}, "T001", "F_SYUKETSU")
     End Sub
 
@@ -61,6 +61,9 @@ Public Class SyuketsuDTests
             Click(f, 4, Jiko)
             Click(f, 4, Jiko)                                          ' a second click takes it off
             Assert.Equal("", Sheet(f).Cells(4, Jiko).Text)
+            ' A close that the database refuses is rolled back; the next one writes the day left again.
+            Ctl(Of ComboBox)(f, "cmbDay").SelectedValue = 13
+            RefusingSaves(Sub() Assert.ThrowsAny(Of Exception)(Sub() ScreenDriver.Click(f, "btnClose")))
             f.Close()
         End Using
 

@@ -528,15 +528,14 @@ Partial Public Class F_SYUKETSU_BO
                 ComDB.DBGlobal.G_DB.BeginTransaction()
                 '２０１３/０５/１３　１０：１９修正
                 C_CL.L_JD_SYUSSEKI_D.updateD_SYUSSEKI_D()
-                ' Update flags are cleared before commit. If a later step fails, the rollback does
-                ' not restore them.
-                C_CL.L_JD_SYUSSEKI_D.ClearUpdFlg_D_SYUSSEKI_D()
                 '２０１３/０５/１３　１０：１９修正
                 C_CL.L_JD_INFO_M.updateD_JIDO_INFO_M()  ' 面談事項のデータを更新
                 ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.updateM_PRINT_DEFAULT()
                 C_CL.L_JD_SYUSSEKI_BO.Update()
-                ' All five updates commit together or not at all.
+                ' All four updates commit together or not at all.
                 ComDB.DBGlobal.G_DB.Commit()
+                ' Update flags are cleared only after the commit, so a rolled-back save is written again.
+                C_CL.L_JD_SYUSSEKI_D.ClearUpdFlg_D_SYUSSEKI_D()
                 Return True
             Catch ex As Exception
                 ' After the rollback the exception goes to the caller. Finally disconnects on

@@ -579,14 +579,14 @@ Partial Public Class F_SYUKETSU_D
                 '日次出欠データをＤＢに一括登録
                 C_CL.L_JD_SYUSSEKI_D.updateD_SYUSSEKI_D()
 
-                'フラグクリア
-                C_CL.L_JD_SYUSSEKI_D.ClearUpdFlg_D_SYUSSEKI_D()
-
                 '印刷設定データ (Ｍ_通知表時数通知期間設定)
                 G_TC.L_TC_PRINT_DEFAULT.updateM_PRINT_DEFAULT()
 
                 'コミット
                 G_DB.Commit()
+
+                'フラグクリア
+                C_CL.L_JD_SYUSSEKI_D.ClearUpdFlg_D_SYUSSEKI_D()
 
                 'トランザクション処理終了
 
