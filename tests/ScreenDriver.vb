@@ -40,7 +40,7 @@ Module ScreenDriver
         End Try
     End Sub
 
-    ''' <summary>Runs the action while the database refuses writes to M_PRINT_DEFAULT, the last table a screen's save writes.</summary>
+    ''' <summary>Runs the action while the database refuses writes to M_PRINT_DEFAULT, a table both screens' saves write after the daily rows.</summary>
     Public Sub RefusingSaves(ByVal prmAction As Action)
         Exec({"CREATE FUNCTION refuse() RETURNS trigger LANGUAGE plpgsql AS $$BEGIN RAISE EXCEPTION 'refused'; END$$",
               "CREATE TRIGGER refuse BEFORE INSERT OR UPDATE OR DELETE ON M_PRINT_DEFAULT EXECUTE FUNCTION refuse()"})
